@@ -1,0 +1,194 @@
+Imports System.IO
+
+Public Class CleanupForm
+    Dim mainForm As MainForm3
+    Dim isCleared As Boolean
+    Dim formMode As Integer = 1
+
+    Public Sub New()
+        InitializeComponent()
+        AddHandler Me.KeyDown, AddressOf CleanupForm_KeyDown
+        AddHandler Me.Load, AddressOf CleanupForm_Load
+        AddHandler Me.FormClosing, AddressOf CleanupForm_FormClosing
+        AddHandler Button3.Click, AddressOf Button3_Click
+    End Sub
+
+#Region "初始化"
+    Private Sub CleanupForm_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        AppSettings.SaveSetting(Me.Name, StringTable.ReadText5474Length22(), Me.WindowState.ToString)
+        ' Size is stored only in the Normal state, because a maximized or minimized form's size is
+        ' not its restore size.
+        If Me.WindowState = FormWindowState.Normal Then AppSettings.SaveSetting(Me.Name, StringTable.ReadText5208Length16(), AppSettings.Get_Form_Size(Me))
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        ' This is set before any prompt, so it stays True even if the user backs out.
+        isCleared = True
+
+        '清除資料庫
+        Dim ProjectPath As String
+        Dim DirArray, DirArrayTemp, DirArray2, DirArray2Temp, DirArray3, DirArray3Temp As String()
+        Dim i3, i3Temp As Integer
+        Dim result As DialogResult
+        Dim i1, i1Temp, i2, i2Temp As Integer
+
+        ProjectPath = AppSettings.ProjectInfo.PathPrefix & AppSettings.ProjectInfo.Folder & StringTable.ReadText2068Length10() & AppSettings.ProjectInfo.ProjectName & StringTable.ReadText768Length8()
+
+        ' GetFiles runs before the HasProject check, so both folders must exist even with no
+        ' project open, or it throws. Each list is taken once, so files created later are not
+        ' deleted.
+        DirArray = IO.Directory.GetFiles(ProjectPath, StringTable.TextAt4472Len10())
+        DirArrayTemp = IO.Directory.GetFiles(AppSettings.DataPath, StringTable.TextAt4472Len10())
+        DirArray2 = IO.Directory.GetFiles(ProjectPath, StringTable.TextAt4392Len10())
+        DirArray2Temp = IO.Directory.GetFiles(AppSettings.DataPath, StringTable.TextAt4392Len10())
+        DirArray3 = IO.Directory.GetFiles(ProjectPath, StringTable.TextAt14236Len10())
+        DirArray3Temp = IO.Directory.GetFiles(AppSettings.DataPath, StringTable.TextAt14236Len10())
+
+        ' These files are deleted before any prompt, so they go even when the user later answers
+        ' No or no project is open.
+        For i3 = 0 To DirArray3.Length - 1
+            File.Delete(DirArray3(i3))
+        Next i3
+        For i3Temp = 0 To DirArray3Temp.Length - 1
+            File.Delete(DirArray3Temp(i3Temp))
+        Next i3Temp
+
+        If AppSettings.HasProject Then
+            ' The prompt appears only if the project folder holds at least one file of the first
+            ' pattern. Otherwise nothing more is deleted, but the database is still recreated.
+            If DirArray.Length - 1 >= 0 Then
+                result = MessageBox.Show(StringTable.TextAt1410Len86(), Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                If result = DialogResult.No Then
+                    ' This path always creates a new main window, while the others reuse one that
+                    ' is still open.
+                    mainForm = New MainForm3
+                    mainForm.Show()
+                    Me.Close()
+                    Exit Sub
+                End If
+
+                For i1 = 0 To DirArray.Length - 1
+                    File.Delete(DirArray(i1))
+                Next i1
+                For i1Temp = 0 To DirArrayTemp.Length - 1
+                    File.Delete(DirArrayTemp(i1Temp))
+                Next i1Temp
+                For i2 = 0 To DirArray2.Length - 1
+                    File.Delete(DirArray2(i2))
+                Next i2
+                For i2Temp = 0 To DirArray2Temp.Length - 1
+                    File.Delete(DirArray2Temp(i2Temp))
+                Next i2Temp
+            End If
+
+            AppSettings.CreateDatabase()
+        End If
+
+        If mainForm Is Nothing OrElse mainForm.IsDisposed = True Then mainForm = New MainForm3
+        mainForm.Show()
+        Me.Close()
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        '清除資料庫
+
+        isCleared = True
+
+        ' With no project open, this button only returns to the main window and deletes nothing.
+        If AppSettings.HasProject Then
+            Dim TargetPath, ProjectPath, fileName, SourceDir As String
+            Dim answer As DialogResult
+            Dim SourcePath As String
+            Dim DirArray, DirArrayTemp, DirArray2, DirArray2Temp, DirArray3, DirArray3Temp As String()
+            Dim result As DialogResult
+            Dim i1, i1Temp, i2, i2Temp, i3, i3Temp As Integer
+
+            ProjectPath = AppSettings.ProjectInfo.PathPrefix & AppSettings.ProjectInfo.Folder & StringTable.ReadText2068Length10() & AppSettings.ProjectInfo.ProjectName & StringTable.ReadText768Length8()
+
+            DirArray = IO.Directory.GetFiles(ProjectPath, StringTable.TextAt4472Len10())
+            DirArrayTemp = IO.Directory.GetFiles(AppSettings.DataPath, StringTable.TextAt4472Len10())
+            DirArray2 = IO.Directory.GetFiles(ProjectPath, StringTable.TextAt4392Len10())
+            DirArray2Temp = IO.Directory.GetFiles(AppSettings.DataPath, StringTable.TextAt4392Len10())
+            DirArray3 = IO.Directory.GetFiles(ProjectPath, StringTable.TextAt14236Len10())
+            DirArray3Temp = IO.Directory.GetFiles(AppSettings.DataPath, StringTable.TextAt14236Len10())
+
+            If DirArray.Length - 1 >= 0 Then
+                result = MessageBox.Show(StringTable.TextAt1410Len86(), Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                If result = DialogResult.No Then
+                    If mainForm Is Nothing OrElse mainForm.IsDisposed = True Then mainForm = New MainForm3
+                    mainForm.Show()
+                    Me.Close()
+                    Exit Sub
+                End If
+
+                For i1 = 0 To DirArray.Length - 1
+                    File.Delete(DirArray(i1))
+                Next i1
+                For i1Temp = 0 To DirArrayTemp.Length - 1
+                    File.Delete(DirArrayTemp(i1Temp))
+                Next i1Temp
+                For i2 = 0 To DirArray2.Length - 1
+                    File.Delete(DirArray2(i2))
+                Next i2
+                For i2Temp = 0 To DirArray2Temp.Length - 1
+                    File.Delete(DirArray2Temp(i2Temp))
+                Next i2Temp
+                For i3 = 0 To DirArray3.Length - 1
+                    File.Delete(DirArray3(i3))
+                Next i3
+                For i3Temp = 0 To DirArray3Temp.Length - 1
+                    File.Delete(DirArray3Temp(i3Temp))
+                Next i3Temp
+
+                ' The matching files in DataPath were already deleted above, so this copy only
+                ' brings over what is left.
+                SourceDir = AppSettings.DataPath
+                ' Dir keeps one shared enumeration that Dir() continues; any other Dir call inside
+                ' this loop would restart it. SourcePath is built as DataPath plus the name, so
+                ' DataPath must end with a path separator.
+                fileName = Dir(SourceDir, FileAttribute.Normal)
+                While fileName <> ""
+                    ' Two names from the string table are never copied.
+                    If Not fileName = StringTable.ReadText768Length2() And Not fileName = StringTable.ReadText3954Length4() Then
+                        SourcePath = AppSettings.DataPath + fileName
+                        TargetPath = AppSettings.ProjectInfo.PathPrefix & AppSettings.ProjectInfo.Folder & StringTable.ReadText2068Length10() & AppSettings.ProjectInfo.ProjectName & StringTable.ReadText768Length10() & fileName
+                        FileCopy(SourcePath, TargetPath)
+                    End If
+                    fileName = Dir()
+                End While
+
+                AppSettings.SetSetting(AppSettings.DataPath, False)
+
+                If mainForm Is Nothing OrElse mainForm.IsDisposed = True Then mainForm = New MainForm3
+                mainForm.Show()
+                Me.Close()
+                Exit Sub
+            End If
+
+            ' This is reached only when the project has no files of the first pattern. The default
+            ' button is No.
+            answer = MessageBox.Show(StringTable.DecodeTextAt3508Len40(), StringTable.ReadDialogCaption(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
+            If answer = DialogResult.Yes Then
+                AppSettings.CreateDatabase()
+                If mainForm Is Nothing OrElse mainForm.IsDisposed = True Then mainForm = New MainForm3
+                mainForm.Show()
+                Me.Close()
+                Exit Sub
+            End If
+            If answer = DialogResult.No Then
+                If mainForm Is Nothing OrElse mainForm.IsDisposed = True Then mainForm = New MainForm3
+                mainForm.Show()
+                Me.Close()
+                Exit Sub
+            End If
+        Else
+            If mainForm Is Nothing OrElse mainForm.IsDisposed = True Then mainForm = New MainForm3
+            mainForm.Show()
+            Me.Close()
+        End If
+
+    End Sub
+
+#End Region
+
+End Class

@@ -1,0 +1,773 @@
+Imports FarPoint.Win.Spread
+Imports FarPoint.Win.Spread.Model
+Imports FarPoint.Win.Spread.CellType
+
+''' <summary>
+''' Cable master entry screen. Rows are 1-based in ArrKeibuData and 0-based in the sheet. Columns 0
+''' to 5 hold setsumei, keibumei, the column 2 flag, taiyoryo, Taikyutema and tanraku.
+''' </summary>
+Friend Class MainForm2
+    Dim frmShisan As CleanupForm
+    Dim frmTopPan As MainForm3
+    Dim frmMenu As MainForm
+    Dim frmTyosei As MainForm5
+    Dim backGamen1 As Boolean
+    Dim closingGamen As Boolean
+    Dim changeGamen As Boolean
+    Dim cmsSpread As ContextMenuStrip
+    Dim _strData1(,) As String = New String(-1, -1) {}
+    Dim _strData2(,) As String = New String(-1, -1) {}
+    Dim _strData3(,) As String = New String(-1, -1) {}
+    Private WithEvents datamodel As DefaultSheetDataModel
+    Dim dataChanged As Boolean
+    Dim CboBikouValue As New FarPoint.Win.Spread.CellType.ComboBoxCellType()
+    '' 保存フラグ
+    Dim bolHozon As Boolean
+    Dim strKeibumei As String
+    Dim strSetsumei As String
+    Dim strTanMat1 As String
+    Dim strTanMat2 As String
+    Dim strTanMat3 As String
+    Dim msGamenCnt As String
+    Dim intCntEnter As Integer
+    Dim MsgStrchk As String
+    Dim ArrTanmat() As String = {}
+    Dim TeikakuA As Single
+    Dim TanHasu As Single
+    Dim strTanMat As String
+    Dim Kasan As Single
+    Dim KasanA As Single
+    Dim CntSukeru As Integer
+    Dim strMsgTanRaku As String
+    Dim CntTeikaku As Integer
+    Dim longHasu As Single
+    Dim ArrTeikakuF1() As Single
+    Dim ArrTeikakuF2() As Single
+    Dim ArrKeibumei() As String
+    Dim KeibuCnt As Integer
+    Dim ArrTanraku() As Single
+    Dim ArrKyouyou() As Single
+    Dim ArrSukeru() As String
+    Dim intMaxCnt As Integer
+    Dim ArrKeibuData() As GridCalculator.GridRow
+    Dim FrmMenuFlg As Boolean
+    Dim MsgFlg As Boolean
+    Friend Shared _sharedIndexes() As Integer
+    Friend Shared _sharedItems As ArrayList
+
+    Public Sub New()
+        InitializeComponent()
+        AddHandler Me.Load, AddressOf MainForm2_Load
+        AddHandler ExtraButton.Click, AddressOf ExtraButton_Click
+        AddHandler PrintMenu.Click, AddressOf PrintMenu_Click
+    End Sub
+
+    '----+----1----+----2----+----3----+----4----+----5----+----6----+----7----+----8----+----9----+----0----+----1
+    Private Sub MainForm2_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+        'ファイル入力値をスプレッドに表示
+
+        Me.Cursor = Cursors.WaitCursor
+        Spread.SuspendLayout()
+
+        Dim intCol As Integer
+        Dim intResult As Integer
+
+        ' The saved table is loaded only when Tag holds this marker; any other Tag leaves the grid
+        ' as it is. Tag is cleared when the file read fails.
+        If Me.Tag.ToString() = StringTable.ReadText8788Length8() Then
+
+            changeGamen = False
+
+            Dim i As Integer
+            Dim p As Integer
+            Dim intMode As Integer = 0
+            GridCalculator.TableFileIO(intMode, intMaxCnt, ArrKeibuData, Nothing)
+            If GridCalculator.FileErrorFlg Then
+                changeGamen = True
+                bolHozon = False
+                Me.Tag = ""
+                MessageBox.Show(StringTable.TextAt17246Len86(), StringTable.TextAt4266Len32(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            End If
+
+            ' ArrKeibuData is 1-based, so entry i fills sheet row i - 1.
+            For i = 1 To intMaxCnt
+                For intCol = 0 To Sheet.ColumnCount - 1
+                    Select Case intCol
+                        Case 0
+                            Sheet.Cells(i - 1, intCol).Text = Trim(ArrKeibuData(i).setsumei)
+                        Case 1
+                            Sheet.Cells(i - 1, intCol).Text = ArrKeibuData(i).keibumei
+                        Case 2
+                            ' The file stores teiseibunkatu as 1 or 2, while the cell holds 0 or
+                            ' 1. A stored 1 shows as 0 and any other value shows as 1.
+                            ' GetSpreadData maps back: 0 becomes 1, and any other value becomes 2.
+                            If ArrKeibuData(i).teiseibunkatu = 1 Then
+                                Sheet.Cells(i - 1, intCol).Value = 0
+                            Else
+                                Sheet.Cells(i - 1, intCol).Value = 1
+                            End If
+                        Case 3
+                            Sheet.Cells(i - 1, intCol).Text = CStr(ArrKeibuData(i).taiyoryo)
+                        Case 4
+                            Sheet.Cells(i - 1, intCol).Text = CStr(ArrKeibuData(i).Taikyutema)
+                        Case 5
+                            Sheet.Cells(i - 1, intCol).Text = CStr(CInt(ArrKeibuData(i).tanraku))
+                    End Select
+                Next
+
+                GridCalculator.CalculateCable(intResult, ArrKeibuData(i).taiyoryo, ArrKeibuData(i).Taikyutema, Trim(ArrKeibuData(i).keibumei), ArrTanmat, ArrTeikakuF1, ArrTeikakuF2, TeikakuA, ArrTanraku, ArrKyouyou, ArrSukeru, longHasu, TanHasu, strTanMat, Kasan, KasanA)
+                ArrKeibuData(intMaxCnt).kakuseibunkatu = CShort(intResult)
+
+                ' Result -1 paints columns 0 to 5 red, 2 paints them green, and 1 leaves them
+                ' unchanged. A result of 0 leaves the loaded row uncoloured.
+                If intResult <> 0 Then
+                    For p = 0 To 5
+                        Select Case intResult
+                            Case 1
+                            Case 0
+                                Spread.ActiveSheet.Cells(i - 1, p).ResetBackColor()
+                            Case -1
+                                Spread.ActiveSheet.Cells(i - 1, p).BackColor = System.Drawing.Color.Red
+                            Case 2
+                                Spread.ActiveSheet.Cells(i - 1, p).BackColor = System.Drawing.Color.Green
+                        End Select
+                    Next
+                End If
+            Next
+            ' Both flags are set only after the grid is filled. Leaving a cell starts
+            ' recalculating only from now, and the filling itself does not count as an unsaved
+            ' edit.
+            changeGamen = True
+            bolHozon = False
+        End If
+
+        Spread.ResumeLayout(True)
+        Me.Cursor = Cursors.Default
+        System.Windows.Forms.Cursor.Current = Cursors.Default
+        Application.DoEvents()
+
+    End Sub
+
+    Private Sub MainForm2_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        Call GridCalculator.WriteIniString(Me.Name, StringTable.ReadText5474Length22(), Me.WindowState.ToString())
+        ' Bounds are stored only in the normal state, so a maximised or minimised size never
+        ' replaces the saved position.
+        If Me.WindowState = FormWindowState.Normal Then
+            Call GridCalculator.WriteIniString(Me.Name, StringTable.ReadText5208Length16(), GridCalculator.GetLocationString(Me))
+        End If
+    End Sub
+
+    '' キー押下時の処理、F1押下時ヘルプ起動
+    '----+----1----+----2----+----3----+----4----+----5----+----6----+----7----+----8----+----9----+----0----+----1----+----2----+----3----+----4
+    Private Sub MainForm2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        '' F1キー押下時ヘルプ起動
+        Select Case e.KeyCode
+            Case System.Windows.Forms.Keys.F1
+                Call GridCalculator.FunctionKey_F1()
+            Case System.Windows.Forms.Keys.Escape
+                SaveButton.PerformClick()
+        End Select
+
+    End Sub
+
+    Private Sub MainForm2_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        ' closingGamen and backGamen1 are set by paths that have already opened the next screen,
+        ' so closing must not open another.
+        If closingGamen Then
+            Exit Sub
+        End If
+        If backGamen1 Then
+            Exit Sub
+        End If
+        ' In debug mode, closing goes to MainForm3 after a confirm through MainForm4 and to
+        ' MainForm otherwise. Outside debug mode it goes to MainForm5, reusing a live instance.
+        If MainForm._debugMode Then
+            If FrmMenuFlg Then
+                frmTopPan = New MainForm3
+                frmTopPan.Show()
+            Else
+                frmMenu = New MainForm
+                frmMenu.Show()
+            End If
+        Else
+            If frmTyosei Is Nothing OrElse frmTyosei.IsDisposed Then
+                frmTyosei = New MainForm5
+            End If
+            Call frmTyosei.Show()
+        End If
+    End Sub
+
+    Private Sub SaveButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.Click
+        ' Debug mode leaves without checking or saving, and FormClosing then opens the menu.
+        If MainForm._debugMode Then
+            Me.Close()
+            Exit Sub
+        End If
+
+        Dim result As DialogResult
+        If Not CheckData(1) Then
+            ' The default answer is No. Yes leaves for MainForm5 without saving. No reruns the
+            ' check in mode 0 to show the message and select the bad cell.
+            result = MessageBox.Show(StringTable.TextAt10734Len58(), StringTable.TextAt186Len20(), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
+            If result = DialogResult.Yes Then
+                closingGamen = True
+                If frmTyosei Is Nothing OrElse frmTyosei.IsDisposed Then
+                    frmTyosei = New MainForm5
+                End If
+                Call frmTyosei.Show()
+                Me.Close()
+                Exit Sub
+            End If
+            CheckData(0)
+            Exit Sub
+        End If
+
+        Call GetSpreadData()
+        Dim intMode As Integer = 1
+        GridCalculator.TableFileIO(intMode, intMaxCnt, ArrKeibuData, Nothing)
+        ' ChangeFlg is OR-ed, not overwritten, so an earlier change stays flagged after a save
+        ' with no new edits.
+        GridCalculator.ChangeFlg = GridCalculator.ChangeFlg Or bolHozon
+        If frmTyosei Is Nothing OrElse frmTyosei.IsDisposed Then
+            frmTyosei = New MainForm5
+        End If
+        Call frmTyosei.Show()
+        Me.Close()
+    End Sub
+
+    Private Sub ConfirmButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConfirmButton.Click
+        Dim frmKakunin As MainForm4
+        Dim intMode As Integer
+
+        If MainForm._debugMode Then
+            ' GetFilteredSpreadData changes nothing when no column is filtered, so the file is
+            ' then written from whatever ArrKeibuData already held.
+            Call GetFilteredSpreadData()
+            intMode = 1
+            GridCalculator.FilterTableFileIO(intMode, intMaxCnt, ArrKeibuData, Nothing)
+            GridCalculator.FilterTableUpdate()
+            frmKakunin = New MainForm4
+            frmKakunin.ShowDialog()
+            FrmMenuFlg = True
+            Me.Close()
+            Exit Sub
+        End If
+
+        If Not CheckData(0) Then
+            Exit Sub
+        End If
+
+        ' Set before Close so that FormClosing opens no screen of its own; CleanupForm is shown
+        ' instead.
+        backGamen1 = True
+        Call GetSpreadData()
+        intMode = 1
+        GridCalculator.TableFileIO(intMode, intMaxCnt, ArrKeibuData, Nothing)
+        GridCalculator.ChangeFlg = GridCalculator.ChangeFlg Or bolHozon
+        If frmShisan Is Nothing OrElse frmShisan.IsDisposed Then
+            frmShisan = New CleanupForm
+        End If
+        Call frmShisan.Show()
+        Me.Close()
+    End Sub
+
+    Private Sub datamodel_Changed(ByVal sender As Object, ByVal e As SheetDataModelEventArgs) Handles datamodel.Changed
+        ' Other model events, such as rows added or removed, leave bolHozon unchanged.
+        If e.Type = SheetDataModelEventType.CellsUpdated Then
+            dataChanged = True
+            bolHozon = dataChanged
+        End If
+    End Sub
+
+    Private Sub CutCell_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Spread.ActiveSheet.ClipboardCut()
+    End Sub
+
+    Private Sub CopyCell_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Spread.ActiveSheet.ClipboardCopy()
+    End Sub
+
+    Private Sub PasteCell_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Spread.ActiveSheet.ClipboardPaste()
+    End Sub
+
+    Private Sub InsertCell_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Call Insert_ToolStripMenuItem2(Sheet)
+    End Sub
+
+    Private Sub DeleteCell_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Call delete_ToolStripMenuItem2(Sheet)
+    End Sub
+
+    Private Sub Insert_ToolStripMenuItem2(ByVal spdSheet As SheetView)
+        Dim minRow As Integer
+        Dim wcheck As Boolean
+        Dim maxRow As Integer
+
+        '' 範囲選択判定
+        If spdSheet.Models.Selection.AnchorRow < spdSheet.Models.Selection.LeadRow Then
+            minRow = spdSheet.Models.Selection.AnchorRow
+            maxRow = spdSheet.Models.Selection.LeadRow - minRow + 1
+        Else
+            minRow = spdSheet.Models.Selection.LeadRow
+            maxRow = spdSheet.Models.Selection.AnchorRow - minRow + 1
+        End If
+
+        Dim i As Integer
+        For i = 1 To maxRow
+            ' Rows 6000 - maxRow to 5999 are the ones the insert pushes past index 5999. Text in
+            ' their column 0 raises the warning.
+            If Sheet.Cells(6000 - i, 0).Text <> "" Then
+                MessageBox.Show(StringTable.TextAt19794Len62(), StringTable.TextAt186Len20(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                wcheck = False
+            Else
+                wcheck = True
+            End If
+        Next
+        If wcheck = True Then
+            spdSheet.AddUnboundRows(minRow, maxRow)
+            ' This trims the rows that the insert pushed beyond index 5999.
+            spdSheet.RemoveRows(6000, maxRow)
+        End If
+    End Sub
+
+    Private Sub delete_ToolStripMenuItem2(ByVal spdSheet As SheetView)
+        Dim minRow As Integer
+        Dim maxRow As Integer
+
+        '' 範囲選択判定
+        If spdSheet.Models.Selection.AnchorRow < spdSheet.Models.Selection.LeadRow Then
+            minRow = spdSheet.Models.Selection.AnchorRow
+            maxRow = spdSheet.Models.Selection.LeadRow - minRow + 1
+        Else
+            minRow = spdSheet.Models.Selection.LeadRow
+            maxRow = spdSheet.Models.Selection.AnchorRow - minRow + 1
+        End If
+        spdSheet.RemoveRows(minRow, maxRow)
+        spdSheet.AddUnboundRows(6000, maxRow)
+    End Sub
+
+    ' 小-大に並び替え
+    Private Sub anchuusort(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' The table is marked as changed before sorting, even when nothing ends up moving.
+        bolHozon = True
+        Dim Int_RowCount As Integer
+        Dim Int_I As Integer
+        Dim intvalnum As Integer = 0
+        Dim Int_J As Integer
+        Dim bufA As String
+        Dim bufB As String
+
+        ''一行目を取得 空の行が表れた時点の行は保存する
+        For Int_I = 0 To Sheet.Rows.Count - 1
+            '' 値が空の場合下記break
+            If Trim(Sheet.Cells(Int_I, 1).Text) = "" Then
+                intvalnum = Int_I
+                Exit For
+            End If
+        Next
+
+        ' Only the rows above the first empty column 1 are sorted. If no row has an empty column
+        ' 1, intvalnum stays 0 and nothing moves. With rows 0 to 3 filled, intvalnum is 4 and rows
+        ' 0 to 3 are compared.
+        For Int_I = 0 To intvalnum
+            For Int_J = Int_I + 1 To intvalnum - 1
+                ' Val reads only the leading number, so "12AB" sorts as 12.
+                If Val(Sheet.Cells(Int_I, 1).Text) > Val(Sheet.Cells(Int_J, 1).Text) Then
+
+                    ' Only cell text is swapped, so back colours set by the cable check stay with
+                    ' the row position, not with the moved data.
+                    For Int_RowCount = 0 To Sheet.ColumnCount - 1
+                        bufA = Sheet.Cells(Int_I, Int_RowCount).Text
+                        bufB = Sheet.Cells(Int_J, Int_RowCount).Text
+                        Sheet.Cells(Int_I, Int_RowCount).Text = bufB
+                        Sheet.Cells(Int_J, Int_RowCount).Text = bufA
+                    Next
+
+                Else
+                    ' Ties are broken by column 0 only when the column 1 text is identical, not
+                    ' merely equal in value. "AB" and "CD" both read as 0 and are left in place.
+                    If Sheet.Cells(Int_I, 1).Text = Sheet.Cells(Int_J, 1).Text Then
+                        If Sheet.Cells(Int_I, 0).Text > Sheet.Cells(Int_J, 0).Text Then
+                            ''入れかえ処理
+                            For Int_RowCount = 0 To Sheet.ColumnCount - 1
+                                bufA = Sheet.Cells(Int_I, Int_RowCount).Text
+                                bufB = Sheet.Cells(Int_J, Int_RowCount).Text
+                                Sheet.Cells(Int_I, Int_RowCount).Text = bufB
+                                Sheet.Cells(Int_J, Int_RowCount).Text = bufA
+                            Next
+                        End If
+                    End If
+                End If
+
+            Next
+        Next
+
+    End Sub
+
+    Private Sub Cut_ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CutMenu.Click
+        Spread.ActiveSheet.ClipboardCut()
+    End Sub
+
+    Private Sub Copy_ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CopyMenu.Click
+        Spread.ActiveSheet.ClipboardCopy()
+    End Sub
+
+    Private Sub Paste_ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PasteMenu.Click
+        Spread.ActiveSheet.ClipboardPaste()
+    End Sub
+
+    Private Sub Insert_ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles InsertMenu.Click
+        Call Insert_ToolStripMenuItem2(Sheet)
+    End Sub
+
+    Private Sub Delete_ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteMenu.Click
+        Call delete_ToolStripMenuItem2(Sheet)
+    End Sub
+
+    '' 並び替え
+    Private Sub Lineup_ToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LineupMenu.Click
+        anchuusort(sender, e)
+    End Sub
+
+#Region "Spread Event"
+
+    Private Sub Sheet_CellChanged(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.SheetViewEventArgs) Handles Sheet.CellChanged
+
+        ' Uses the active cell, not the cell named in e.
+        If Sheet.ActiveColumnIndex = 3 Then
+            If Sheet.ActiveCell.Text = StringTable.ReadText3Length2() Then
+                Sheet.ActiveCell.Text = Nothing
+            End If
+        ElseIf Sheet.ActiveColumnIndex = 4 Then
+            If Sheet.ActiveCell.Text = StringTable.ReadText3Length2() Then
+                Sheet.ActiveCell.Text = Nothing
+            End If
+        End If
+    End Sub
+
+    Private Sub Spread_ClipboardPasting(ByVal sender As Object, ByVal e As ClipboardPastingEventArgs) Handles Spread.ClipboardPasting
+        ' While a cell editor is open, the paste is marked handled so the grid does not paste over
+        ' the selection.
+        If Spread.EditMode = True Then
+            e.Handled = True
+        Else
+            e.Handled = False
+        End If
+    End Sub
+
+    '' スプレットキー判定
+    '----+----1----+----2----+----3----+----4----+----5----+----6----+----7----+----8----+----9----+----0----+----1----+----2----+----3----+----4
+    Private Sub Spd_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Spread.KeyDown
+        Select Case e.KeyCode
+            Case System.Windows.Forms.Keys.F2
+                ' Replace mode is off only while the editor starts, so F2 keeps the existing text.
+                ' It is restored so that typing into a cell without F2 still replaces its content.
+                Spread.EditModeReplace = False
+                Spread.StartCellEditing(e, False)
+                Spread.EditModeReplace = True
+            Case System.Windows.Forms.Keys.Escape
+                If Spread.EditMode Then
+                    Spread.CancelCellEditing()
+                End If
+        End Select
+    End Sub
+
+    Private Sub Spread_EditModeOn(ByVal sender As Object, ByVal e As System.EventArgs) Handles Spread.EditModeOn
+        ' While editing, keys go to the editing control rather than the grid, so the same handler
+        ' is hooked there. EditModeOff removes it, so it is not added twice.
+        AddHandler Spread.EditingControl.KeyDown, AddressOf Spd_KeyDown
+    End Sub
+
+    Private Sub Spread_EditModeOff(ByVal sender As Object, ByVal e As System.EventArgs) Handles Spread.EditModeOff
+        RemoveHandler Spread.EditingControl.KeyDown, AddressOf Spd_KeyDown
+    End Sub
+
+    Private Sub Spread_LeaveCell(ByVal sender As Object, ByVal e As LeaveCellEventArgs) Handles Spread.LeaveCell
+        Dim intResult As Integer
+        ' Recalculates only for columns 3 and 4, and only when row 0 of that column has text.
+        If changeGamen AndAlso (Sheet.ActiveColumnIndex = 3 Or Sheet.ActiveColumnIndex = 4) AndAlso Trim(Sheet.Cells(0, Sheet.ActiveColumnIndex).Text) <> "" Then
+            ' changeGamen is false throughout loading, so leaving a cell then never recalculates.
+            ' It is also held false until this row is coloured.
+            changeGamen = False
+            Dim sngTeikaku1 As Single
+            Dim sngTeikaku2 As Single
+            ' A column 2 value of 1 is the single-value case, so column 3 feeds both arguments.
+            ' GetSpreadData does the same when it copies taiyoryo into Taikyutema.
+            If Val(Sheet.Cells(Sheet.ActiveRowIndex, 2).Value) = 1 Then
+                sngTeikaku1 = CSng(Val(Sheet.Cells(Sheet.ActiveRowIndex, 3).Text))
+                sngTeikaku2 = sngTeikaku1
+            Else
+                sngTeikaku1 = CSng(Val(Sheet.Cells(Sheet.ActiveRowIndex, 3).Text))
+                sngTeikaku2 = CSng(Val(Sheet.Cells(Sheet.ActiveRowIndex, 4).Text))
+            End If
+            ' The result colours the row as on load: 0 clears, -1 is red, 2 is green and 1 leaves
+            ' it unchanged.
+            GridCalculator.CalculateCable(intResult, sngTeikaku1, sngTeikaku2, Trim(Sheet.Cells(Sheet.ActiveRowIndex, 1).Text), ArrTanmat, ArrTeikakuF1, ArrTeikakuF2, TeikakuA, ArrTanraku, ArrKyouyou, ArrSukeru, longHasu, TanHasu, strTanMat, Kasan, KasanA)
+            Dim p As Integer
+            For p = 0 To 5
+                Select Case intResult
+                    Case 1
+                    Case 0
+                        Spread.ActiveSheet.Cells(Sheet.ActiveRowIndex, p).ResetBackColor()
+                    Case -1
+                        Spread.ActiveSheet.Cells(Sheet.ActiveRowIndex, p).BackColor = System.Drawing.Color.Red
+                    Case 2
+                        Spread.ActiveSheet.Cells(Sheet.ActiveRowIndex, p).BackColor = System.Drawing.Color.Green
+                End Select
+            Next
+            changeGamen = True
+        End If
+    End Sub
+
+#End Region
+
+#Region "function"
+
+    ''' <summary>
+    ''' Stops at the first problem found and returns False. Mode 0 shows its message and selects the
+    ''' offending cell. Mode 1 only reports, which lets SaveButton_Click ask whether to leave
+    ''' unsaved.
+    ''' </summary>
+    Private Function CheckData(Optional ByVal mode As Integer = 0) As Boolean
+        Dim intCol As Integer
+        If IsNothing(mode) Then
+            mode = 0
+        End If
+        Dim chkFlg As Boolean
+        Dim intIdx As Integer
+        Dim intCnt As Integer
+        Dim strMsg As String = ""
+        chkFlg = True
+        intCnt = 0
+        Dim intRow As Integer
+
+        ' First pass: a row with an empty column 0 but text in any other column is an error on
+        ' column 0.
+        For intRow = 0 To Sheet.Rows.Count - 1
+            If Sheet.Cells(intRow, 0).Text.Trim() = "" Then
+                For intCol = 1 To Sheet.ColumnCount - 1
+                    If Sheet.Cells(intRow, intCol).Text.Trim() <> "" Then
+                        intCol = 0
+                        strMsg = StringTable.DecodeTextAt19276Len36()
+                        Exit For
+                    End If
+                Next
+                If strMsg <> "" Then
+                    Exit For
+                End If
+            End If
+        Next
+
+        If strMsg = "" Then
+            For intRow = 0 To Sheet.Rows.Count - 1
+                If Sheet.Cells(intRow, 0).Text.Trim() <> "" Then
+                    If Sheet.Cells(intRow, 1).Text.Trim() = "" Then
+                        intCol = 1
+                        strMsg = StringTable.TextAt18938Len28()
+                        Exit For
+                    End If
+                    For intIdx = 1 To KeibuCnt
+                        ' After trimming, column 1 must equal one of ArrKeibumei(1) to
+                        ' ArrKeibumei(KeibuCnt). With KeibuCnt 0, every filled row fails here.
+                        If Sheet.Cells(intRow, 1).Text.Trim() = ArrKeibumei(intIdx) Then
+                            Exit For
+                        End If
+                    Next
+                    If intIdx > KeibuCnt Then
+                        intCol = 1
+                        strMsg = StringTable.TextAt18664Len38()
+                        Exit For
+                    End If
+                    If Sheet.Cells(intRow, 2).Text.Trim() = "" Then
+                        intCol = 2
+                        strMsg = StringTable.TextAt18232Len26()
+                        Exit For
+                    End If
+                    For intIdx = 0 To 1
+                        If Val(Sheet.Cells(intRow, 2).Value) = intIdx Then
+                            Exit For
+                        End If
+                    Next
+                    If intIdx > 2 Then
+                        intCol = 2
+                        strMsg = StringTable.TextAt18022Len36()
+                        Exit For
+                    End If
+                    Select Case intIdx
+                        Case 0
+                            ' A column 2 value of 0 needs both column 3 and column 4 above zero. A
+                            ' value of 1 needs only column 3, since column 4 is taken from column
+                            ' 3 when saving. Any other value skips both checks.
+                            If Val(Sheet.Cells(intRow, 3).Text) <= 0 Or Val(Sheet.Cells(intRow, 4).Text) <= 0 Then
+                                If Val(Sheet.Cells(intRow, 3).Text) <= 0 Then
+                                    intCol = 3
+                                ElseIf Val(Sheet.Cells(intRow, 4).Text) <= 0 Then
+                                    intCol = 4
+                                End If
+                                strMsg = StringTable.TextAt394Len96()
+                                Exit For
+                            End If
+                        Case 1
+                            If Val(Sheet.Cells(intRow, 3).Text) <= 0 Then
+                                intCol = 3
+                                strMsg = StringTable.TextAt16742Len86()
+                                Exit For
+                            End If
+                    End Select
+                    ' Val treats empty or non-numeric text as 0, so such a column 5 fails too.
+                    If Val(Sheet.Cells(intRow, 5).Text) <= 0 Then
+                        intCol = 5
+                        strMsg = StringTable.DecodeTextAt15688Len50()
+                        Exit For
+                    End If
+                End If
+            Next
+        End If
+
+        If strMsg <> "" Then
+            chkFlg = False
+            If mode = 0 Then
+                MessageBox.Show(strMsg, StringTable.TextAt186Len20(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                ' Exit For leaves intRow on the failing row, so this selects the cell that caused
+                ' the message.
+                Spread.ActiveSheet.SetActiveCell(intRow, intCol)
+                Spread.ShowActiveCell(VerticalPosition.Nearest, HorizontalPosition.Nearest)
+            End If
+        End If
+        Return chkFlg
+    End Function
+
+    Private Sub GetSpreadData()
+        Dim intResult As Integer
+        intMaxCnt = 0
+        ArrKeibuData = New GridCalculator.GridRow(0) {}
+        Dim intCol As Integer
+        Dim intRow As Integer
+        For intRow = 0 To Sheet.Rows.Count - 1
+            For intCol = 0 To Sheet.Columns.Count - 1
+                If intCol = 0 Then
+                    ' Collection stops at the first row whose column 0 text is exactly empty, so
+                    ' rows below a blank row are neither saved nor recalculated. A row holding
+                    ' only spaces is not blank here, though CheckData trims.
+                    If Sheet.Cells(intRow, intCol).Text = "" Then
+                        Exit Sub
+                    End If
+                    intMaxCnt += 1
+                    ' The array is 1-based. Slot 0 stays empty and renban runs from 1 to
+                    ' intMaxCnt, the layout MainForm2_Shown reads back into sheet row i - 1.
+                    ReDim Preserve ArrKeibuData(intMaxCnt)
+                    ArrKeibuData(intMaxCnt).renban = CShort(intMaxCnt)
+                End If
+                Select Case intCol
+                    Case 0
+                        ' LSet pads or cuts the text to exactly 32 characters, so a 40-character
+                        ' text is stored as its first 32.
+                        ArrKeibuData(intMaxCnt).setsumei = LSet(Sheet.Cells(intRow, intCol).Text, 32)
+                    Case 1
+                        ArrKeibuData(intMaxCnt).keibumei = LSet(Sheet.Cells(intRow, intCol).Text, 32)
+                    Case 2
+                        If CShort(Val(Sheet.Cells(intRow, intCol).Value)) = 0 Then
+                            ArrKeibuData(intMaxCnt).teiseibunkatu = 1
+                        Else
+                            ArrKeibuData(intMaxCnt).teiseibunkatu = 2
+                        End If
+                    Case 3
+                        ' Unlike Val, CSng raises an exception on empty or non-numeric text.
+                        ArrKeibuData(intMaxCnt).taiyoryo = CSng(Sheet.Cells(intRow, intCol).Text)
+                    Case 4
+                        ' Column 2 is read before column 4 in this loop, so teiseibunkatu is
+                        ' already set here. When it is 2, the column 4 text is ignored and the
+                        ' column 3 value is copied, matching the single-value case in
+                        ' Spread_LeaveCell.
+                        If ArrKeibuData(intMaxCnt).teiseibunkatu = 2 Then
+                            ArrKeibuData(intMaxCnt).Taikyutema = ArrKeibuData(intMaxCnt).taiyoryo
+                        Else
+                            ArrKeibuData(intMaxCnt).Taikyutema = CSng(Val(Sheet.Cells(intRow, intCol).Text))
+                        End If
+                    Case 5
+                        ' CInt rounds half to even before CShort narrows, so 2.5 gives 2 and 3.5
+                        ' gives 4. A value above 32767 raises an OverflowException.
+                        ArrKeibuData(intMaxCnt).tanraku = CShort(CInt(Val(Sheet.Cells(intRow, intCol).Text)))
+                End Select
+            Next
+            GridCalculator.CalculateCable(intResult, ArrKeibuData(intMaxCnt).taiyoryo, ArrKeibuData(intMaxCnt).Taikyutema, Trim(ArrKeibuData(intMaxCnt).keibumei), ArrTanmat, ArrTeikakuF1, ArrTeikakuF2, TeikakuA, ArrTanraku, ArrKyouyou, ArrSukeru, longHasu, TanHasu, strTanMat, Kasan, KasanA)
+            ArrKeibuData(intMaxCnt).kakuseibunkatu = CShort(intResult)
+        Next
+    End Sub
+
+    Private Sub GetFilteredSpreadData()
+        Dim filtered As Boolean
+        Dim intResult As Integer
+        IsSheetFiltered(filtered)
+        If filtered Then
+            Dim intCol As Integer
+            Dim intIdx As Integer
+            ' These are the rows passing every column filter. Collection stops at the first such
+            ' row with an empty column 0.
+            Dim intRows() As Integer = Sheet.RowFilter.GetIntersectedFilteredInRows()
+            intMaxCnt = 0
+            ArrKeibuData = New GridCalculator.GridRow(0) {}
+            For intIdx = 0 To intRows.Count - 1
+                For intCol = 0 To Sheet.Columns.Count - 1
+                    If intCol = 0 Then
+                        If Sheet.Cells(intRows(intIdx), intCol).Text = "" Then
+                            Exit Sub
+                        End If
+                        intMaxCnt += 1
+                        ReDim Preserve ArrKeibuData(intMaxCnt)
+                        ArrKeibuData(intMaxCnt).renban = CShort(intMaxCnt)
+                    End If
+                    Select Case intCol
+                        Case 0
+                            ArrKeibuData(intMaxCnt).setsumei = LSet(Sheet.Cells(intRows(intIdx), intCol).Text, 32)
+                        Case 1
+                            ArrKeibuData(intMaxCnt).keibumei = LSet(Sheet.Cells(intRows(intIdx), intCol).Text, 32)
+                        Case 2
+                            If CShort(Val(Sheet.Cells(intRows(intIdx), intCol).Value)) = 0 Then
+                                ArrKeibuData(intMaxCnt).teiseibunkatu = 1
+                            Else
+                                ArrKeibuData(intMaxCnt).teiseibunkatu = 2
+                            End If
+                        Case 3
+                            ArrKeibuData(intMaxCnt).taiyoryo = CSng(Sheet.Cells(intRows(intIdx), intCol).Text)
+                        Case 4
+                            If ArrKeibuData(intMaxCnt).teiseibunkatu = 2 Then
+                                ArrKeibuData(intMaxCnt).Taikyutema = ArrKeibuData(intMaxCnt).taiyoryo
+                            Else
+                                ArrKeibuData(intMaxCnt).Taikyutema = CSng(Val(Sheet.Cells(intRows(intIdx), intCol).Text))
+                            End If
+                        Case 5
+                            ArrKeibuData(intMaxCnt).tanraku = CShort(CInt(Val(Sheet.Cells(intRows(intIdx), intCol).Text)))
+                    End Select
+                Next
+                GridCalculator.CalculateCable(intResult, ArrKeibuData(intMaxCnt).taiyoryo, ArrKeibuData(intMaxCnt).Taikyutema, Trim(ArrKeibuData(intMaxCnt).keibumei), ArrTanmat, ArrTeikakuF1, ArrTeikakuF2, TeikakuA, ArrTanraku, ArrKyouyou, ArrSukeru, longHasu, TanHasu, strTanMat, Kasan, KasanA)
+                ArrKeibuData(intMaxCnt).kakuseibunkatu = CShort(intResult)
+            Next
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Only columns 0 to 5 are checked, the same columns the grid fills and saves.
+    ''' </summary>
+    Private Sub IsSheetFiltered(ByRef filtered As Boolean)
+        If Sheet.RowFilter.IsFiltered(0) Then
+            filtered = True
+        ElseIf Sheet.RowFilter.IsFiltered(1) Then
+            filtered = True
+        ElseIf Sheet.RowFilter.IsFiltered(2) Then
+            filtered = True
+        ElseIf Sheet.RowFilter.IsFiltered(3) Then
+            filtered = True
+        ElseIf Sheet.RowFilter.IsFiltered(4) Then
+            filtered = True
+        ElseIf Sheet.RowFilter.IsFiltered(5) Then
+            filtered = True
+        Else
+            filtered = False
+        End If
+    End Sub
+
+#End Region
+
+End Class

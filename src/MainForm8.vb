@@ -1,0 +1,83 @@
+Imports VB = Microsoft.VisualBasic
+
+Imports FarPoint.Win
+Imports FarPoint.Win.Spread
+Imports FarPoint.Win.Spread.CellType
+
+Imports FarPoint.Excel
+Partial Public Class MainForm8
+
+    '共通宣言
+
+    Dim printcount As Integer
+    Const OLD_ALSTOCK_BASE0301COLOR = "ＡＬ歩留表ｽﾃﾝｶﾗｰ）"
+    Const OLD_ALSTOCK_BASE0301 = "ＡＬ歩留表（ﾌﾞﾗｯｸ）"
+    Const OLD_HASAMIKOMIZAI_PARTS_LIST_OTR = "障子集成材製品寸法一覧"
+
+    '条件
+    Private gcstCarType As Short
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    Private Sub getList(ByRef setstring As String, ByRef set_list() As String, ByRef rtncnt As Integer)
+        Dim nowval As String
+        Dim delimstring As String
+        Dim ibuflen As Integer
+        Dim outbuf As String
+        Dim i As Integer
+        Dim flg As Integer
+        rtncnt = 0
+        ' A trailing delimiter is appended so the last field is emitted inside the loop without a
+        ' separate flush.
+        nowval = setstring & CStr(StringTable.ReadText160Length2())
+        ibuflen = Len(nowval)
+        outbuf = ""
+        flg = 0
+        For i = 1 To ibuflen
+            delimstring = Mid(nowval, i, 1)
+            ' This character toggles a quoted state and is itself dropped; delimiters inside it
+            ' stay in the field.
+            If delimstring = CStr(StringTable.ReadText3148Length2()) Then
+                If flg = 0 Then
+                    flg = 1
+                Else
+                    flg = 0
+                End If
+            ElseIf delimstring = CStr(StringTable.ReadText160Length2()) Then
+                If flg = 0 Then
+                    rtncnt = rtncnt + 1
+                    ' Fields fill set_list from index 1, so the caller must size the array to at
+                    ' least the field count plus one.
+                    set_list(rtncnt) = outbuf
+                    outbuf = ""
+                End If
+            Else
+                outbuf = outbuf & Mid(nowval, i, 1)
+            End If
+        Next i
+    End Sub
+
+    Private Sub MainForm8_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) _
+            Handles Me.FormClosing
+        ' Any non-empty Tag means work is running, so every close path is refused.
+        If Me.Tag.ToString() <> "" Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub Closing_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        Select Case e.KeyCode
+            Case Keys.F1
+                Call AppSettings.ファンクションキー一覧()
+            Case Keys.Escape
+                ' Escape still goes through FormClosing and its Tag check.
+                Me.Close()
+        End Select
+    End Sub
+
+    Private Sub Button3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button3.Click
+        Me.Close()
+    End Sub
+End Class
