@@ -14,11 +14,32 @@ Public Class CleanupForm
     End Sub
 
 #Region "初始化"
+    Private Sub CleanupForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        AppSettings.RestoreForm(Me, StringTable.ReadText5474Length22(), StringTable.ReadText5208Length16())
+    End Sub
+
+    Private Sub CleanupForm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+        Select Case e.KeyCode
+            Case Keys.F1
+                AppSettings.ShowHelp()
+            Case Keys.Escape
+                Me.Close()
+        End Select
+    End Sub
+
+    Private Sub CleanupForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+        ' Button1 and Button2 have already opened the menu; leaving any other way opens it here.
+        If Not isCleared Then
+            If mainForm Is Nothing OrElse mainForm.IsDisposed = True Then mainForm = New MainForm3
+            mainForm.Show()
+        End If
+    End Sub
+
     Private Sub CleanupForm_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         AppSettings.SaveSetting(Me.Name, StringTable.ReadText5474Length22(), Me.WindowState.ToString)
         ' Size is stored only in the Normal state, because a maximized or minimized form's size is
         ' not its restore size.
-        If Me.WindowState = FormWindowState.Normal Then AppSettings.SaveSetting(Me.Name, StringTable.ReadText5208Length16(), AppSettings.Get_Form_Size(Me))
+        If Me.WindowState = FormWindowState.Normal Then AppSettings.SaveSetting(Me.Name, StringTable.ReadText5208Length16(), AppSettings.GetFormBounds(Me))
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -187,6 +208,11 @@ Public Class CleanupForm
             Me.Close()
         End If
 
+    End Sub
+
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' Leaves without clearing anything; FormClosing opens the menu.
+        Me.Close()
     End Sub
 
 #End Region

@@ -8,7 +8,7 @@ Friend Class HelpForm
     Private Sub HelpForm_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.F1 Then
             e.Handled = True
-            AppSettings.es()
+            AppSettings.ShowHelp()
         ElseIf e.KeyCode = Keys.Escape Then
             e.Handled = True
             Me.Close()

@@ -34,9 +34,11 @@ Public Class MainForm
   Dim FORM_2 As MainForm2
   Dim FORM_6 As MainForm6
   Dim PLANILHA As SpreadsheetForm
-  Dim FORM_AT As at
-  Dim FORM_AU As au
-  Dim FORM_B As b
+  Dim FORM_AT As MainForm8
+  Dim FORM_AU As MainForm9
+  Dim FORM_B As SpreadEditorForm
+  ' Set when a screen opened from here takes over, so closing does not also open the menu.
+  Dim OUTRA_TELA As Boolean
   Friend Shared _debugMode As Boolean
 
   Sub New()
@@ -68,25 +70,55 @@ Public Class MainForm
     Me.Tag = ""
 
   End Sub
+
+  Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    ' The boxes are filled while Tag holds the marker, so filling them marks nothing changed.
+    Me.Tag = CStr(StringTable.ReadText8788Length8())
+    AppSettings.RestoreForm(Me, CStr(StringTable.ReadText5474Length22()), CStr(StringTable.ReadText5208Length16()))
+    PathInput.Text = AppSettings.ProjectInfo.PathPrefix
+    FilterInput.Text = AppSettings.ProjectInfo.ProjectName
+  End Sub
+
+  Private Sub MainForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    ' A running job is stopped through Escape or CancelAction, never by closing.
+    If EXPORTANDO Then
+      e.Cancel = True
+      Exit Sub
+    End If
+    ' Leaving goes back to the menu unless a screen opened from here has taken over.
+    If Not OUTRA_TELA Then
+      If ICs Is Nothing OrElse ICs.IsDisposed Then ICs = New MainForm3
+      ICs.Show()
+    End If
+  End Sub
+
+  Private Sub MainForm_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    AppSettings.SaveSetting(Me.Name, CStr(StringTable.ReadText5474Length22()), Me.WindowState.ToString())
+    ' Bounds are saved only in the Normal state, so a maximized size never replaces them.
+    If Me.WindowState = FormWindowState.Normal Then
+      AppSettings.SaveSetting(Me.Name, CStr(StringTable.ReadText5208Length16()), AppSettings.GetFormBounds(Me))
+    End If
+  End Sub
+
 #Region "Fechar pelo teclado"
   Private Sub Form_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
     Select Case e.KeyCode
       Case Keys.F1
-        ' Help opens only when no job is running and ef is not set.
+        ' Help opens only when no job is running and fg_buildModify is not set.
         If EXPORTANDO = False Then
-          If Not AppSettings.ef Then AppSettings.es()
+          If Not GridCalculator.fg_buildModify Then AppSettings.ShowHelp()
         End If
       Case Keys.Escape
-        ' While a job runs, Escape never closes the form. Yes sets em, which asks the job to stop.
+        ' While a job runs, Escape never closes the form. Yes sets MODerr, which asks the job to stop.
         If EXPORTANDO Then
           If MessageBox.Show(CStr(StringTable.TextAt8666Len42()), CStr(StringTable.TextAt8226Len22()), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-            AppSettings.em = True
+            GridCalculator.MODerr = True
           End If
         Else
-          If AppSettings.ef Then
+          If GridCalculator.fg_buildModify Then
             Dim res_form As DialogResult = MessageBox.Show(CStr(StringTable.TextAt1552Len38()), CStr(StringTable.TextAt1132Len18()), MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If res_form = DialogResult.Yes Then
-              AppSettings.em = True
+              GridCalculator.MODerr = True
             End If
           Else
             ' While the extension list is open, Escape only clears the open flag. The form closes
@@ -103,34 +135,57 @@ Public Class MainForm
 #End Region
 
   Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PathInput.TextChanged
-    ' Edits made while Tag holds the marker value leave ek unchanged. Any other edit to the path
-    ' sets ek.
+    ' Edits made while Tag holds the marker value leave DataChanged unchanged. Any other edit to the path
+    ' sets DataChanged.
     If Me.Tag.ToString() <> CStr(StringTable.ReadText8788Length8()) Then
-      AppSettings.ek = True
+      AppSettings.DataChanged = True
     End If
+    ' The path box holds the folder the project lives in.
+    AppSettings.ProjectInfo.PathPrefix = PathInput.Text
   End Sub
 
   Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FilterInput.TextChanged
-    ' Same rule as the path box: edits made while Tag holds the marker value don't set ek.
+    ' Same rule as the path box: edits made while Tag holds the marker value don't set DataChanged.
     If Me.Tag.ToString() <> CStr(StringTable.ReadText8788Length8()) Then
-      AppSettings.ek = True
+      AppSettings.DataChanged = True
+    End If
+    ' The filter box holds the project's name.
+    AppSettings.ProjectInfo.ProjectName = FilterInput.Text
+  End Sub
+
+  Private Sub TextBox_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    CType(sender, TextBox).SelectAll()
+  End Sub
+
+  Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    ' The path box takes the folder of the chosen file.
+    If SourceDialog.ShowDialog() = DialogResult.OK Then
+      PathInput.Text = IO.Path.GetDirectoryName(SourceDialog.FileName)
     End If
   End Sub
 
   Private Sub CopiarArquivosBase()
-    ' eq runs on C before any file is copied.
-    AppSettings.eq(AppSettings.C, False)
+    ' SetSetting runs on DataPath before any file is copied.
+    AppSettings.SetSetting(AppSettings.DataPath, False)
     Dim destino, arquivo, pasta, origem As String
-    pasta = AppSettings.ei.ev & AppSettings.ei.eu & CStr(StringTable.ReadText2068Length10()) & AppSettings.ei.et & CStr(StringTable.ReadText768Length10())
+    pasta = AppSettings.ProjectInfo.PathPrefix & AppSettings.ProjectInfo.Folder & CStr(StringTable.ReadText2068Length10()) & AppSettings.ProjectInfo.ProjectName & CStr(StringTable.ReadText768Length10())
+    ScanProgress.Value = 0
+    ScanProgress.Maximum = IO.Directory.GetFiles(pasta).Length
     ' Dir keeps one shared search state. Each Dir() call continues this search, so calling
     ' Dir(path) anywhere inside the loop would restart it.
     arquivo = Dir(pasta, FileAttribute.Normal)
     Do While arquivo <> ""
+      ' Each file shows in StatusText and ScanProgress; DoEvents lets Escape and CancelAction ask
+      ' to stop, and a stop ends the copy.
+      StatusText.Text = arquivo
+      ScanProgress.PerformStep()
+      Application.DoEvents()
+      If GridCalculator.MODerr Then Exit Do
       ' These two names are always skipped. Every other file in the folder is copied under the
-      ' AppSettings.C prefix.
+      ' AppSettings.DataPath prefix.
       If arquivo <> CStr(StringTable.ReadText768Length2()) And arquivo <> CStr(StringTable.ReadText3954Length4()) Then
-        origem = AppSettings.ei.ev & AppSettings.ei.eu & CStr(StringTable.ReadText2068Length10()) & AppSettings.ei.et & CStr(StringTable.ReadText768Length10()) & arquivo
-        destino = AppSettings.C & arquivo
+        origem = AppSettings.ProjectInfo.PathPrefix & AppSettings.ProjectInfo.Folder & CStr(StringTable.ReadText2068Length10()) & AppSettings.ProjectInfo.ProjectName & CStr(StringTable.ReadText768Length10()) & arquivo
+        destino = AppSettings.DataPath & arquivo
         FileCopy(origem, destino)
       End If
       arquivo = Dir()
@@ -141,7 +196,7 @@ Public Class MainForm
     ExisteArquivoFiltrado = True
     Dim arquivo, pasta As String
     Dim achou As Boolean = False
-    pasta = AppSettings.ei.ev & AppSettings.ei.eu & CStr(StringTable.ReadText2068Length10()) & AppSettings.ei.et & CStr(StringTable.ReadText768Length10())
+    pasta = AppSettings.ProjectInfo.PathPrefix & AppSettings.ProjectInfo.Folder & CStr(StringTable.ReadText2068Length10()) & AppSettings.ProjectInfo.ProjectName & CStr(StringTable.ReadText768Length10())
     arquivo = Dir(pasta, FileAttribute.Normal)
     Do While arquivo <> ""
       ' A file counts only if one of the three texts appears anywhere in its name. The loop stops
@@ -159,7 +214,7 @@ Public Class MainForm
     ExisteArquivo = True
     Dim arquivo, pasta As String
     Dim achou As Boolean = False
-    pasta = AppSettings.ei.ev & AppSettings.ei.eu & CStr(StringTable.ReadText2068Length10()) & AppSettings.ei.et & CStr(StringTable.ReadText768Length10())
+    pasta = AppSettings.ProjectInfo.PathPrefix & AppSettings.ProjectInfo.Folder & CStr(StringTable.ReadText2068Length10()) & AppSettings.ProjectInfo.ProjectName & CStr(StringTable.ReadText768Length10())
     arquivo = Dir(pasta, FileAttribute.Normal)
     Do While arquivo <> ""
       ' This is true for any file except the two skipped names.
@@ -171,6 +226,80 @@ Public Class MainForm
     Loop
     ExisteArquivo = achou
   End Function
+
+  Private Sub ScanAction_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    ' The data screen of the chosen menu opens modally, with the Tag its Shown loads on.
+    Dim tela As Form = Nothing
+    Select Case AppSettings.SelectedMenu
+      Case 1
+        FORM_AT = New MainForm8
+        tela = FORM_AT
+      Case 2
+        FORM_AU = New MainForm9
+        FORM_AU.Tag = "CalcFlag"
+        tela = FORM_AU
+      Case 3
+        FORM_B = New SpreadEditorForm
+        FORM_B.Tag = CStr(StringTable.ReadText8788Length8())
+        tela = FORM_B
+    End Select
+    tela.ShowDialog()
+    tela.Dispose()
+  End Sub
+
+  Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    ' While the job runs, Escape and CancelAction ask to stop it and closing is refused.
+    EXPORTANDO = True
+    GridCalculator.fg_buildModify = True
+    GridCalculator.MODerr = False
+    If ExisteArquivoFiltrado() Then CopiarArquivosBase()
+    EXPORTANDO = False
+    GridCalculator.fg_buildModify = False
+    If GridCalculator.MODerr Then Exit Sub
+
+    ' The table editor of the chosen menu takes over; the marker in its Tag makes it load the table.
+    Dim tela As Form = Nothing
+    Select Case AppSettings.SelectedMenu
+      Case 1
+        FORM_2 = New MainForm2
+        tela = FORM_2
+      Case 2
+        FORM_6 = New MainForm6
+        tela = FORM_6
+      Case 3
+        PLANILHA = New SpreadsheetForm
+        tela = PLANILHA
+    End Select
+    tela.Tag = CStr(StringTable.ReadText8788Length8())
+    tela.Show()
+    OUTRA_TELA = True
+    Me.Close()
+  End Sub
+
+  Private Sub Button6_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    ' CleanupForm works on the project's files, so it opens only when the project holds any.
+    If Not ExisteArquivo() Then
+      StatusText.Text = CStr(StringTable.TextAt17246Len86())
+      Exit Sub
+    End If
+    Dim limpeza As New CleanupForm
+    limpeza.Show()
+    OUTRA_TELA = True
+    Me.Close()
+  End Sub
+
+  Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    ' During a job this asks to stop it, as Escape does.
+    If EXPORTANDO Then Form_KeyDown(sender, New KeyEventArgs(Keys.Escape))
+  End Sub
+
+  Private Sub ExitAction_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Me.Close()
+  End Sub
+
+  Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    AppSettings.ShowHelp()
+  End Sub
 
 #Region "Controles para multiselecao"
   Private Sub ComboBox1_DropDown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExtensionPicker.DropDown

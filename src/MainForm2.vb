@@ -4,7 +4,7 @@ Imports FarPoint.Win.Spread.CellType
 
 ''' <summary>
 ''' Cable master entry screen. Rows are 1-based in ArrKeibuData and 0-based in the sheet. Columns 0
-''' to 5 hold setsumei, keibumei, the column 2 flag, taiyoryo, Taikyutema and tanraku.
+''' to 5 hold Code, Name, the column 2 Flag, Value, Value2 and Count.
 ''' </summary>
 Friend Class MainForm2
     Dim frmShisan As CleanupForm
@@ -62,6 +62,34 @@ Friend Class MainForm2
         AddHandler PrintMenu.Click, AddressOf PrintMenu_Click
     End Sub
 
+    ''' <summary>
+    ''' Builds the right-click menu, hooks the sheet's data model so edits set bolHozon, sets up the
+    ''' column 2 flag cell, reads the valid names from the master list and restores the window.
+    ''' </summary>
+    Private Sub MainForm2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        cmsSpread = New ContextMenuStrip
+        cmsSpread.Items.Add("CutCell", Nothing, AddressOf CutCell_Click)
+        cmsSpread.Items.Add("CopyCell", Nothing, AddressOf CopyCell_Click)
+        cmsSpread.Items.Add("PasteCell", Nothing, AddressOf PasteCell_Click)
+        cmsSpread.Items.Add("InsertCell", Nothing, AddressOf InsertCell_Click)
+        cmsSpread.Items.Add("DeleteCell", Nothing, AddressOf DeleteCell_Click)
+        Spread.ContextMenuStrip = cmsSpread
+
+        datamodel = CType(Sheet.Models.Data, DefaultSheetDataModel)
+
+        ' Column 2 holds the index of its item, 0 or 1; the items are the values 1 and 2 that
+        ' the file stores for them.
+        CboBikouValue.Items = New String() {"1", "2"}
+        CboBikouValue.EditorValue = EditorValue.Index
+        Sheet.Columns(2).CellType = CboBikouValue
+
+        ' ArrKeibumei is 1-based, as CheckData reads it.
+        Dim strRates(,) As String = Nothing
+        KeibuCnt = GridCalculator.ReadMasterList(ArrKeibumei, strRates)
+
+        AppSettings.RestoreForm(Me, StringTable.ReadText5474Length22(), StringTable.ReadText5208Length16())
+    End Sub
+
     '----+----1----+----2----+----3----+----4----+----5----+----6----+----7----+----8----+----9----+----0----+----1
     Private Sub MainForm2_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         'ファイル入力値をスプレッドに表示
@@ -94,29 +122,29 @@ Friend Class MainForm2
                 For intCol = 0 To Sheet.ColumnCount - 1
                     Select Case intCol
                         Case 0
-                            Sheet.Cells(i - 1, intCol).Text = Trim(ArrKeibuData(i).setsumei)
+                            Sheet.Cells(i - 1, intCol).Text = Trim(ArrKeibuData(i).Code)
                         Case 1
-                            Sheet.Cells(i - 1, intCol).Text = ArrKeibuData(i).keibumei
+                            Sheet.Cells(i - 1, intCol).Text = ArrKeibuData(i).Name
                         Case 2
-                            ' The file stores teiseibunkatu as 1 or 2, while the cell holds 0 or
+                            ' The file stores Flag as 1 or 2, while the cell holds 0 or
                             ' 1. A stored 1 shows as 0 and any other value shows as 1.
                             ' GetSpreadData maps back: 0 becomes 1, and any other value becomes 2.
-                            If ArrKeibuData(i).teiseibunkatu = 1 Then
+                            If ArrKeibuData(i).Flag = 1 Then
                                 Sheet.Cells(i - 1, intCol).Value = 0
                             Else
                                 Sheet.Cells(i - 1, intCol).Value = 1
                             End If
                         Case 3
-                            Sheet.Cells(i - 1, intCol).Text = CStr(ArrKeibuData(i).taiyoryo)
+                            Sheet.Cells(i - 1, intCol).Text = CStr(ArrKeibuData(i).Value)
                         Case 4
-                            Sheet.Cells(i - 1, intCol).Text = CStr(ArrKeibuData(i).Taikyutema)
+                            Sheet.Cells(i - 1, intCol).Text = CStr(ArrKeibuData(i).Value2)
                         Case 5
-                            Sheet.Cells(i - 1, intCol).Text = CStr(CInt(ArrKeibuData(i).tanraku))
+                            Sheet.Cells(i - 1, intCol).Text = CStr(CInt(ArrKeibuData(i).Count))
                     End Select
                 Next
 
-                GridCalculator.CalculateCable(intResult, ArrKeibuData(i).taiyoryo, ArrKeibuData(i).Taikyutema, Trim(ArrKeibuData(i).keibumei), ArrTanmat, ArrTeikakuF1, ArrTeikakuF2, TeikakuA, ArrTanraku, ArrKyouyou, ArrSukeru, longHasu, TanHasu, strTanMat, Kasan, KasanA)
-                ArrKeibuData(intMaxCnt).kakuseibunkatu = CShort(intResult)
+                GridCalculator.CalculateCable(intResult, ArrKeibuData(i).Value, ArrKeibuData(i).Value2, Trim(ArrKeibuData(i).Name), ArrTanmat, ArrTeikakuF1, ArrTeikakuF2, TeikakuA, ArrTanraku, ArrKyouyou, ArrSukeru, longHasu, TanHasu, strTanMat, Kasan, KasanA)
+                ArrKeibuData(intMaxCnt).Status = CShort(intResult)
 
                 ' Result -1 paints columns 0 to 5 red, 2 paints them green, and 1 leaves them
                 ' unchanged. A result of 0 leaves the loaded row uncoloured.
@@ -149,11 +177,11 @@ Friend Class MainForm2
     End Sub
 
     Private Sub MainForm2_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
-        Call GridCalculator.WriteIniString(Me.Name, StringTable.ReadText5474Length22(), Me.WindowState.ToString())
+        Call AppSettings.SaveSetting(Me.Name, StringTable.ReadText5474Length22(), Me.WindowState.ToString())
         ' Bounds are stored only in the normal state, so a maximised or minimised size never
         ' replaces the saved position.
         If Me.WindowState = FormWindowState.Normal Then
-            Call GridCalculator.WriteIniString(Me.Name, StringTable.ReadText5208Length16(), GridCalculator.GetLocationString(Me))
+            Call AppSettings.SaveSetting(Me.Name, StringTable.ReadText5208Length16(), AppSettings.GetFormBounds(Me))
         End If
     End Sub
 
@@ -163,7 +191,7 @@ Friend Class MainForm2
         '' F1キー押下時ヘルプ起動
         Select Case e.KeyCode
             Case System.Windows.Forms.Keys.F1
-                Call GridCalculator.FunctionKey_F1()
+                Call AppSettings.ShowHelp()
             Case System.Windows.Forms.Keys.Escape
                 SaveButton.PerformClick()
         End Select
@@ -225,9 +253,9 @@ Friend Class MainForm2
         Call GetSpreadData()
         Dim intMode As Integer = 1
         GridCalculator.TableFileIO(intMode, intMaxCnt, ArrKeibuData, Nothing)
-        ' ChangeFlg is OR-ed, not overwritten, so an earlier change stays flagged after a save
+        ' DataChanged is OR-ed, not overwritten, so an earlier change stays flagged after a save
         ' with no new edits.
-        GridCalculator.ChangeFlg = GridCalculator.ChangeFlg Or bolHozon
+        AppSettings.DataChanged = AppSettings.DataChanged Or bolHozon
         If frmTyosei Is Nothing OrElse frmTyosei.IsDisposed Then
             frmTyosei = New MainForm5
         End If
@@ -263,12 +291,39 @@ Friend Class MainForm2
         Call GetSpreadData()
         intMode = 1
         GridCalculator.TableFileIO(intMode, intMaxCnt, ArrKeibuData, Nothing)
-        GridCalculator.ChangeFlg = GridCalculator.ChangeFlg Or bolHozon
+        AppSettings.DataChanged = AppSettings.DataChanged Or bolHozon
         If frmShisan Is Nothing OrElse frmShisan.IsDisposed Then
             frmShisan = New CleanupForm
         End If
         Call frmShisan.Show()
         Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Prints columns 0 to 5 with paper code 6. ItemTable is laid out as (column, row) and grown
+    ''' before the empty column 0 test, so it ends with one blank row, as in the sibling editors.
+    ''' </summary>
+    Private Sub ExtraButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        PrintPreviewForm._paperCode = 6
+        Dim frmPrint As New PrintPreviewForm
+        Dim intColMax As Integer = 5
+        ReDim GridCalculator.ItemTable(intColMax, 0)
+        Dim intRow As Integer
+        Dim intCol As Integer
+        For intRow = 0 To Sheet.RowCount - 1
+            ReDim Preserve GridCalculator.ItemTable(intColMax, intRow)
+            If Sheet.Cells(intRow, 0).Text = "" Then
+                Exit For
+            End If
+            For intCol = 0 To intColMax
+                GridCalculator.ItemTable(intCol, intRow) = Sheet.Cells(intRow, intCol).Text
+            Next
+        Next
+        frmPrint.ShowDialog()
+    End Sub
+
+    Private Sub PrintMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ExtraButton_Click(sender, e)
     End Sub
 
     Private Sub datamodel_Changed(ByVal sender As Object, ByVal e As SheetDataModelEventArgs) Handles datamodel.Changed
@@ -493,7 +548,7 @@ Friend Class MainForm2
             Dim sngTeikaku1 As Single
             Dim sngTeikaku2 As Single
             ' A column 2 value of 1 is the single-value case, so column 3 feeds both arguments.
-            ' GetSpreadData does the same when it copies taiyoryo into Taikyutema.
+            ' GetSpreadData does the same when it copies Value into Value2.
             If Val(Sheet.Cells(Sheet.ActiveRowIndex, 2).Value) = 1 Then
                 sngTeikaku1 = CSng(Val(Sheet.Cells(Sheet.ActiveRowIndex, 3).Text))
                 sngTeikaku2 = sngTeikaku1
@@ -654,45 +709,45 @@ Friend Class MainForm2
                         Exit Sub
                     End If
                     intMaxCnt += 1
-                    ' The array is 1-based. Slot 0 stays empty and renban runs from 1 to
+                    ' The array is 1-based. Slot 0 stays empty and RowNo runs from 1 to
                     ' intMaxCnt, the layout MainForm2_Shown reads back into sheet row i - 1.
                     ReDim Preserve ArrKeibuData(intMaxCnt)
-                    ArrKeibuData(intMaxCnt).renban = CShort(intMaxCnt)
+                    ArrKeibuData(intMaxCnt).RowNo = CShort(intMaxCnt)
                 End If
                 Select Case intCol
                     Case 0
                         ' LSet pads or cuts the text to exactly 32 characters, so a 40-character
                         ' text is stored as its first 32.
-                        ArrKeibuData(intMaxCnt).setsumei = LSet(Sheet.Cells(intRow, intCol).Text, 32)
+                        ArrKeibuData(intMaxCnt).Code = LSet(Sheet.Cells(intRow, intCol).Text, 32)
                     Case 1
-                        ArrKeibuData(intMaxCnt).keibumei = LSet(Sheet.Cells(intRow, intCol).Text, 32)
+                        ArrKeibuData(intMaxCnt).Name = LSet(Sheet.Cells(intRow, intCol).Text, 32)
                     Case 2
                         If CShort(Val(Sheet.Cells(intRow, intCol).Value)) = 0 Then
-                            ArrKeibuData(intMaxCnt).teiseibunkatu = 1
+                            ArrKeibuData(intMaxCnt).Flag = 1
                         Else
-                            ArrKeibuData(intMaxCnt).teiseibunkatu = 2
+                            ArrKeibuData(intMaxCnt).Flag = 2
                         End If
                     Case 3
                         ' Unlike Val, CSng raises an exception on empty or non-numeric text.
-                        ArrKeibuData(intMaxCnt).taiyoryo = CSng(Sheet.Cells(intRow, intCol).Text)
+                        ArrKeibuData(intMaxCnt).Value = CSng(Sheet.Cells(intRow, intCol).Text)
                     Case 4
-                        ' Column 2 is read before column 4 in this loop, so teiseibunkatu is
+                        ' Column 2 is read before column 4 in this loop, so Flag is
                         ' already set here. When it is 2, the column 4 text is ignored and the
                         ' column 3 value is copied, matching the single-value case in
                         ' Spread_LeaveCell.
-                        If ArrKeibuData(intMaxCnt).teiseibunkatu = 2 Then
-                            ArrKeibuData(intMaxCnt).Taikyutema = ArrKeibuData(intMaxCnt).taiyoryo
+                        If ArrKeibuData(intMaxCnt).Flag = 2 Then
+                            ArrKeibuData(intMaxCnt).Value2 = ArrKeibuData(intMaxCnt).Value
                         Else
-                            ArrKeibuData(intMaxCnt).Taikyutema = CSng(Val(Sheet.Cells(intRow, intCol).Text))
+                            ArrKeibuData(intMaxCnt).Value2 = CSng(Val(Sheet.Cells(intRow, intCol).Text))
                         End If
                     Case 5
                         ' CInt rounds half to even before CShort narrows, so 2.5 gives 2 and 3.5
                         ' gives 4. A value above 32767 raises an OverflowException.
-                        ArrKeibuData(intMaxCnt).tanraku = CShort(CInt(Val(Sheet.Cells(intRow, intCol).Text)))
+                        ArrKeibuData(intMaxCnt).Count = CShort(CInt(Val(Sheet.Cells(intRow, intCol).Text)))
                 End Select
             Next
-            GridCalculator.CalculateCable(intResult, ArrKeibuData(intMaxCnt).taiyoryo, ArrKeibuData(intMaxCnt).Taikyutema, Trim(ArrKeibuData(intMaxCnt).keibumei), ArrTanmat, ArrTeikakuF1, ArrTeikakuF2, TeikakuA, ArrTanraku, ArrKyouyou, ArrSukeru, longHasu, TanHasu, strTanMat, Kasan, KasanA)
-            ArrKeibuData(intMaxCnt).kakuseibunkatu = CShort(intResult)
+            GridCalculator.CalculateCable(intResult, ArrKeibuData(intMaxCnt).Value, ArrKeibuData(intMaxCnt).Value2, Trim(ArrKeibuData(intMaxCnt).Name), ArrTanmat, ArrTeikakuF1, ArrTeikakuF2, TeikakuA, ArrTanraku, ArrKyouyou, ArrSukeru, longHasu, TanHasu, strTanMat, Kasan, KasanA)
+            ArrKeibuData(intMaxCnt).Status = CShort(intResult)
         Next
     End Sub
 
@@ -716,33 +771,33 @@ Friend Class MainForm2
                         End If
                         intMaxCnt += 1
                         ReDim Preserve ArrKeibuData(intMaxCnt)
-                        ArrKeibuData(intMaxCnt).renban = CShort(intMaxCnt)
+                        ArrKeibuData(intMaxCnt).RowNo = CShort(intMaxCnt)
                     End If
                     Select Case intCol
                         Case 0
-                            ArrKeibuData(intMaxCnt).setsumei = LSet(Sheet.Cells(intRows(intIdx), intCol).Text, 32)
+                            ArrKeibuData(intMaxCnt).Code = LSet(Sheet.Cells(intRows(intIdx), intCol).Text, 32)
                         Case 1
-                            ArrKeibuData(intMaxCnt).keibumei = LSet(Sheet.Cells(intRows(intIdx), intCol).Text, 32)
+                            ArrKeibuData(intMaxCnt).Name = LSet(Sheet.Cells(intRows(intIdx), intCol).Text, 32)
                         Case 2
                             If CShort(Val(Sheet.Cells(intRows(intIdx), intCol).Value)) = 0 Then
-                                ArrKeibuData(intMaxCnt).teiseibunkatu = 1
+                                ArrKeibuData(intMaxCnt).Flag = 1
                             Else
-                                ArrKeibuData(intMaxCnt).teiseibunkatu = 2
+                                ArrKeibuData(intMaxCnt).Flag = 2
                             End If
                         Case 3
-                            ArrKeibuData(intMaxCnt).taiyoryo = CSng(Sheet.Cells(intRows(intIdx), intCol).Text)
+                            ArrKeibuData(intMaxCnt).Value = CSng(Sheet.Cells(intRows(intIdx), intCol).Text)
                         Case 4
-                            If ArrKeibuData(intMaxCnt).teiseibunkatu = 2 Then
-                                ArrKeibuData(intMaxCnt).Taikyutema = ArrKeibuData(intMaxCnt).taiyoryo
+                            If ArrKeibuData(intMaxCnt).Flag = 2 Then
+                                ArrKeibuData(intMaxCnt).Value2 = ArrKeibuData(intMaxCnt).Value
                             Else
-                                ArrKeibuData(intMaxCnt).Taikyutema = CSng(Val(Sheet.Cells(intRows(intIdx), intCol).Text))
+                                ArrKeibuData(intMaxCnt).Value2 = CSng(Val(Sheet.Cells(intRows(intIdx), intCol).Text))
                             End If
                         Case 5
-                            ArrKeibuData(intMaxCnt).tanraku = CShort(CInt(Val(Sheet.Cells(intRows(intIdx), intCol).Text)))
+                            ArrKeibuData(intMaxCnt).Count = CShort(CInt(Val(Sheet.Cells(intRows(intIdx), intCol).Text)))
                     End Select
                 Next
-                GridCalculator.CalculateCable(intResult, ArrKeibuData(intMaxCnt).taiyoryo, ArrKeibuData(intMaxCnt).Taikyutema, Trim(ArrKeibuData(intMaxCnt).keibumei), ArrTanmat, ArrTeikakuF1, ArrTeikakuF2, TeikakuA, ArrTanraku, ArrKyouyou, ArrSukeru, longHasu, TanHasu, strTanMat, Kasan, KasanA)
-                ArrKeibuData(intMaxCnt).kakuseibunkatu = CShort(intResult)
+                GridCalculator.CalculateCable(intResult, ArrKeibuData(intMaxCnt).Value, ArrKeibuData(intMaxCnt).Value2, Trim(ArrKeibuData(intMaxCnt).Name), ArrTanmat, ArrTeikakuF1, ArrTeikakuF2, TeikakuA, ArrTanraku, ArrKyouyou, ArrSukeru, longHasu, TanHasu, strTanMat, Kasan, KasanA)
+                ArrKeibuData(intMaxCnt).Status = CShort(intResult)
             Next
         End If
     End Sub

@@ -7,11 +7,17 @@ Partial Class MainForm3
     Friend Shared _isClosing As Boolean
 
     Private frm As MainForm
-    Private frm_pog As AboutForm
+    Private frm_pog As HelpForm
 
     Public Sub New()
         InitializeComponent()
         AddHandler Load, AddressOf MainForm3_Load
+    End Sub
+
+    Private Sub MainForm3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' A menu that opens anew logs out when closed, whatever an earlier menu click left.
+        _isClosing = False
+        AppSettings.RestoreForm(Me, DirectCast(StringTable.ReadText5474Length22(), String), DirectCast(StringTable.ReadText5208Length16(), String))
     End Sub
 
     Private Sub M_Close(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -22,7 +28,7 @@ Partial Class MainForm3
             AppSettings.FinishApplication(1)
 
             If frm_pog Is Nothing OrElse frm_pog.IsDisposed Then
-                frm_pog = New AboutForm
+                frm_pog = New HelpForm
             End If
             frm_pog.Show()
             ' Close is re-entered from FormClosing; the flag already set True makes the nested
@@ -33,10 +39,10 @@ Partial Class MainForm3
 
     Private Sub Menu_end(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' The designer sets Name to "Menu", so settings are stored under that key.
-        AppSettings.SaveFormSetting(Me.Name, DirectCast(StringTable.ReadText5474Length22(), String), Me.WindowState.ToString())
+        AppSettings.SaveSetting(Me.Name, DirectCast(StringTable.ReadText5474Length22(), String), Me.WindowState.ToString())
         ' Size is saved only in Normal state, so maximized bounds never overwrite it.
         If Me.WindowState = FormWindowState.Normal Then
-            AppSettings.SaveFormSetting(Me.Name, DirectCast(StringTable.ReadText5208Length16(), String), AppSettings.GetFormSizeText(Me))
+            AppSettings.SaveSetting(Me.Name, DirectCast(StringTable.ReadText5208Length16(), String), AppSettings.GetFormBounds(Me))
         End If
     End Sub
 

@@ -54,6 +54,90 @@ Friend Class MainForm4
         AddHandler Me.Load, AddressOf FormLOTSplit_Load
     End Sub
 
+    ''' <summary>
+    ''' Reads the filtered table the opener has just written. Each row is one piece type, 1-based:
+    ''' the count from Count, the two sides from Value and Value2 and the kind from Flag.
+    ''' </summary>
+    Private Sub FormLOTSplit_Load(ByVal sender As Object, ByVal e As EventArgs)
+        Dim RowCnt As Integer
+        Dim J As Integer
+        GridCalculator.FilterTableFileIO(0, RowCnt, PndRows, Nothing)
+        ReDim fPNCnt(RowCnt)
+        ReDim fPfE1(RowCnt)
+        ReDim fPfE2(RowCnt)
+        ReDim fPKind(RowCnt)
+        For J = 1 To RowCnt
+            fPNCnt(J) = PndRows(J).Count
+            fPfE1(J) = CInt(PndRows(J).Value)
+            fPfE2(J) = CInt(PndRows(J).Value2)
+            fPKind(J) = PndRows(J).Flag
+        Next
+        PoCnt = 0
+    End Sub
+
+    ''' <summary>
+    ''' Runs the fit once. Each section is the largest first side by the largest second side of the
+    ''' types with stock, so the first of them always fits unturned and every section places at
+    ''' least one piece. Sections are filled through pnSection until no piece is left, PndOrder is
+    ''' full or MODerr asks to stop; fg_buildModify is set meanwhile.
+    ''' </summary>
+    Private Sub FormLOTSplit_Activated(ByVal sender As Object, ByVal e As EventArgs)
+        Dim X As Integer, JS As Integer, JE As Integer
+        Dim RA As Single, RC As Single
+        Dim Bp As String = ""
+        Dim Mode As Integer = 1
+        Dim LenA As Integer, LenB As Integer
+        Dim SpecCnt As Integer
+        Dim Sections As Integer
+        Dim Total As Integer, LeftCnt As Integer
+        Dim J As Integer
+
+        ' Set before the run, because the Escape question activates the dialog again meanwhile.
+        If IsFinished Then
+            Exit Sub
+        End If
+        IsFinished = True
+        SpecCnt = UBound(fPNCnt)
+        For J = 1 To SpecCnt
+            If fPNCnt(J) > 0 Then
+                LenA = Math.Max(LenA, fPfE1(J))
+                LenB = Math.Max(LenB, fPfE2(J))
+            End If
+        Next
+        Total = PiecesLeft()
+        LeftCnt = Total
+        ProgressBar1.Maximum = Total
+        GridCalculator.MODerr = False
+        GridCalculator.fg_buildModify = True
+        Do
+            ProgressBar1.Value = Total - LeftCnt
+            Label2.Text = CStr(Total - LeftCnt)
+            Label5.Text = CStr(Sections)
+            Label8.Text = CStr(RA)
+            ' Lets Escape in, which may set MODerr.
+            Application.DoEvents()
+            If LeftCnt = 0 Or PoCnt >= 3000 Or GridCalculator.MODerr Then
+                Exit Do
+            End If
+            Call pnSection(X, JS, JE, RA, RC, Bp, Mode, Mode, Mode, Mode, Mode, LenA, LenB, SpecCnt)
+            LeftCnt = PiecesLeft()
+            Sections = Sections + 1
+        Loop
+        GridCalculator.fg_buildModify = False
+    End Sub
+
+    ''' <summary>
+    ''' The pieces still in stock: the sum of the positive counts, as pnSpec takes them.
+    ''' </summary>
+    Private Function PiecesLeft() As Integer
+        Dim J As Integer
+        For J = 1 To UBound(fPNCnt)
+            If fPNCnt(J) > 0 Then
+                PiecesLeft = PiecesLeft + fPNCnt(J)
+            End If
+        Next
+    End Function
+
     Private Sub FormLOTSplit_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
         Dim ii As DialogResult
         Dim KeyCode As Keys = e.KeyCode

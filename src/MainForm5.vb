@@ -86,7 +86,50 @@ Partial Class MainForm5
         SaveEntries()
         ' This uses Or so a change flagged by another window is never cleared by this one.
         AppSettings.DataChanged = AppSettings.DataChanged Or RefreshData
+        ' Like the discard path, saving returns to the main window.
+        If _language Is Nothing OrElse _language.IsDisposed Then
+            _language = New MainForm()
+        End If
+        _language.Show()
         Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' The name must not be empty, and each number box (AmountTextBox, TextBox9 to TextBox11) must
+    ''' hold a number. Stops at the first problem found and returns False. Mode 0 shows its message
+    ''' and puts the focus on the offending box; mode 1 only reports.
+    ''' </summary>
+    Private Function CheckEntries(ByVal mode As Integer) As Boolean
+        Dim box As TextBox = Nothing
+        Dim msg As String = ""
+        If NameTextBox.Text.Trim() = "" Then
+            box = NameTextBox
+            msg = StringTable.DecodeTextAt13530Len34()
+        Else
+            For Each numberBox As TextBox In New TextBox() {AmountTextBox, TextBox9, TextBox10, TextBox11}
+                If Not IsNumeric(numberBox.Text) Then
+                    box = numberBox
+                    msg = StringTable.DecodeTextAt15688Len50()
+                    Exit For
+                End If
+            Next
+        End If
+        If box Is Nothing Then Return True
+        If mode = 0 Then
+            MessageBox.Show(msg, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            box.Focus()
+        End If
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Writes each entry whose change the form tracks to the settings store, under the form's name
+    ''' and the control's name.
+    ''' </summary>
+    Private Sub SaveEntries()
+        For Each entry As Control In New Control() {TextBox1, TextBox2, TextBox3, TextBox4, TextBox5, TextBox6, TextBox8, TextBox9, TextBox10, TextBox11, NameTextBox, AmountTextBox, ComboBox3, ItemList}
+            AppSettings.SaveSetting(Me.Name, entry.Name, entry.Text)
+        Next
     End Sub
 
     Private Sub TextBox1_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TextBox1.TextChanged

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Grid entry form with code, name, value and count in columns 0 to 3. saCrt_Data is the 1-based
-''' row buffer passed to AppSettings for reading and writing.
+''' row buffer passed to GridCalculator for reading and writing.
 ''' </summary>
 Friend Class MainForm6
     Dim cls_CleanupForm As CleanupForm
@@ -24,7 +24,7 @@ Friend Class MainForm6
     Dim Cur_Col() As String
     Dim Cur_Max_Rcnt As Integer
 
-    Dim saCrt_Data() As AppSettings.Cell
+    Dim saCrt_Data() As GridCalculator.GridRow
 
     Dim strSORT_COLUMN1 As String
     Dim strSORT_COLUMN2 As String
@@ -63,6 +63,29 @@ Friend Class MainForm6
 
     End Sub
 
+    ''' <summary>
+    ''' Takes MenuNo from the menu chosen in MainForm3, offers the master list names in column 1 and
+    ''' restores the window.
+    ''' </summary>
+    Private Sub MainForm6_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        MenuNo = AppSettings.SelectedMenu
+
+        ' Cur_by_Col is 1-based, as Input_Check reads it; the combo takes the names without slot 0.
+        Dim saRates(,) As String = Nothing
+        Cur_by_Max_Rcnt = GridCalculator.ReadMasterList(Cur_by_Col, saRates)
+        Dim saItems(Cur_by_Max_Rcnt - 1) As String
+        If Cur_by_Max_Rcnt > 0 Then
+            Array.Copy(Cur_by_Col, 1, saItems, 0, Cur_by_Max_Rcnt)
+        End If
+        ComboBoxCellType1.Items = saItems
+        ComboBoxCellType1.Editable = True
+        SheetView.Columns(1).CellType = ComboBoxCellType1
+
+        AppSettings.RestoreForm(Me, StringTable.ReadText5474Length22(), StringTable.ReadText5208Length16())
+
+    End Sub
+
     Private Sub MainForm6_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
 
         Cursor = Cursors.WaitCursor
@@ -85,9 +108,9 @@ Friend Class MainForm6
             Dim iMode As Integer
 
             ' After either branch, the loop below fills and colors the grid again from saCrt_Data.
-            If GlobalFlags.AltMode Then
+            If MainForm._debugMode Then
                 iMode = 0
-                AppSettings.ReadWriteFilteredCells(iMode, Cur_Max_Rcnt, saCrt_Data, Nothing)
+                GridCalculator.FilterTableFileIO(iMode, Cur_Max_Rcnt, saCrt_Data, Nothing)
 
                 ' saCrt_Data is 1-based, so element iRowCnt goes to grid row iRowCnt - 1.
                 For iRowCnt = 1 To Cur_Max_Rcnt
@@ -105,7 +128,7 @@ Friend Class MainForm6
                         End Select
                     Next
 
-                    AppSettings.EvaluateCell(iResult, saCrt_Data(iRowCnt).Value, saCrt_Data(iRowCnt).Value2, Trim(saCrt_Data(iRowCnt).Name), saToName, Cur_by_Width, Pre_by_Width, sUnitPrice, Cur_Width, Pre_Width, Cur_Col, sAutoDate, sUnitPrice2, sUnitType, iVat_Rate, iProfit_Rate)
+                    GridCalculator.CalculateCable(iResult, saCrt_Data(iRowCnt).Value, saCrt_Data(iRowCnt).Value2, Trim(saCrt_Data(iRowCnt).Name), saToName, Cur_by_Width, Pre_by_Width, sUnitPrice, Cur_Width, Pre_Width, Cur_Col, sAutoDate, sUnitPrice2, sUnitType, iVat_Rate, iProfit_Rate)
 
                     ' Only -1 (red) and 2 (green) change the color here. A result of 1 keeps the
                     ' current color, and 0 is excluded by this test.
@@ -126,12 +149,12 @@ Friend Class MainForm6
                 Next
             Else
                 iMode = 0
-                AppSettings.ReadWriteCells(iMode, Cur_Max_Rcnt, saCrt_Data, Nothing)
+                GridCalculator.TableFileIO(iMode, Cur_Max_Rcnt, saCrt_Data, Nothing)
             End If
 
             ' Flags and Tag are reset before the message. The loop below still runs with whatever
             ' count the read left.
-            If AppSettings.ReadError Then
+            If GridCalculator.FileErrorFlg Then
                 sw_ReadEvent = True
                 sw_DataChange = False
                 Me.Tag = ""
@@ -153,7 +176,7 @@ Friend Class MainForm6
                     End Select
                 Next
 
-                AppSettings.EvaluateCell(iResult, saCrt_Data(iRowCnt).Value, saCrt_Data(iRowCnt).Value2, Trim(saCrt_Data(iRowCnt).Name), saToName, Cur_by_Width, Pre_by_Width, sUnitPrice, Cur_Width, Pre_Width, Cur_Col, sAutoDate, sUnitPrice2, sUnitType, iVat_Rate, iProfit_Rate)
+                GridCalculator.CalculateCable(iResult, saCrt_Data(iRowCnt).Value, saCrt_Data(iRowCnt).Value2, Trim(saCrt_Data(iRowCnt).Name), saToName, Cur_by_Width, Pre_by_Width, sUnitPrice, Cur_Width, Pre_Width, Cur_Col, sAutoDate, sUnitPrice2, sUnitType, iVat_Rate, iProfit_Rate)
 
                 If iResult <> 0 Then
                     For iColorCnt2 = 0 To 3
@@ -198,8 +221,22 @@ Friend Class MainForm6
         ' Size is stored only in the Normal state, so a maximized or minimized size never
         ' overwrites it.
         If Me.WindowState = System.Windows.Forms.FormWindowState.Normal Then
-            AppSettings.SaveSetting(Me.Name, StringTable.ReadText5208Length16(), AppSettings.FormSize(Me))
+            AppSettings.SaveSetting(Me.Name, StringTable.ReadText5208Length16(), AppSettings.GetFormBounds(Me))
         End If
+
+    End Sub
+
+    ''' <summary>
+    ''' F1 shows help and Escape closes through Button4, as the sibling forms handle them.
+    ''' </summary>
+    Private Sub MainForm6_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+
+        Select Case e.KeyCode
+            Case System.Windows.Forms.Keys.F1
+                AppSettings.ShowHelp()
+            Case System.Windows.Forms.Keys.Escape
+                Button4.PerformClick()
+        End Select
 
     End Sub
 
@@ -244,8 +281,8 @@ Friend Class MainForm6
         If MainForm._debugMode Then
             Collect_Filtered_Rows()
             iMode = 1
-            AppSettings.ReadWriteFilteredCells(iMode, Cur_Max_Rcnt, saCrt_Data, Nothing)
-            AppSettings.SaveFilteredCells()
+            GridCalculator.FilterTableFileIO(iMode, Cur_Max_Rcnt, saCrt_Data, Nothing)
+            GridCalculator.FilterTableUpdate()
             frm = New MainForm4
             frm.ShowDialog()
             sw_Report_Shown = True
@@ -260,7 +297,7 @@ Friend Class MainForm6
         sw_LeaveCell = True
         Collect_Rows()
         iMode = 1
-        AppSettings.ReadWriteCells(iMode, Cur_Max_Rcnt, saCrt_Data, Nothing)
+        GridCalculator.TableFileIO(iMode, Cur_Max_Rcnt, saCrt_Data, Nothing)
         ' Or keeps a change flagged by an earlier screen from being cleared by this one.
         AppSettings.DataChanged = AppSettings.DataChanged Or sw_DataChange
 
@@ -300,7 +337,7 @@ Friend Class MainForm6
 
         Collect_Rows()
         Dim iMode As Integer = 1
-        AppSettings.ReadWriteCells(iMode, Cur_Max_Rcnt, saCrt_Data, Nothing)
+        GridCalculator.TableFileIO(iMode, Cur_Max_Rcnt, saCrt_Data, Nothing)
         AppSettings.DataChanged = AppSettings.DataChanged Or sw_DataChange
 
         If cls_MainForm5 Is Nothing OrElse cls_MainForm5.IsDisposed Then
@@ -318,10 +355,10 @@ Friend Class MainForm6
         Dim frm2 As New PrintPreviewForm
 
         Dim iColMax As Integer = 3
-        ' ReDim Preserve can only grow the last dimension, so PrintData is laid out as (column,
+        ' ReDim Preserve can only grow the last dimension, so ItemTable is laid out as (column,
         ' row) with columns 0 to 3 fixed. This ReDim also discards anything left from an earlier
         ' print.
-        ReDim AppSettings.PrintData(iColMax, 0)
+        ReDim GridCalculator.ItemTable(iColMax, 0)
 
         Dim iRows() As Integer = Nothing
         Dim i As Integer
@@ -336,13 +373,13 @@ Friend Class MainForm6
             If Button1.Enabled Then
                 iRows = SheetView.RowFilter.GetIntersectedFilteredInRows()
                 For i = 0 To iRows.Count() - 1
-                    ReDim Preserve AppSettings.PrintData(iColMax, i)
+                    ReDim Preserve GridCalculator.ItemTable(iColMax, i)
                     For j = 0 To iColMax
-                        AppSettings.PrintData(j, i) = SheetView.Cells(iRows(i), j).Text
+                        GridCalculator.ItemTable(j, i) = SheetView.Cells(iRows(i), j).Text
                     Next
                 Next
             Else
-                ReDim Preserve AppSettings.PrintData(iColMax, 0)
+                ReDim Preserve GridCalculator.ItemTable(iColMax, 0)
             End If
 
             frm2.ShowDialog()
@@ -350,20 +387,29 @@ Friend Class MainForm6
 
         End If
 
-        ' PrintData is grown before the empty-code test, so it ends with one blank trailing row.
+        ' ItemTable is grown before the empty-code test, so it ends with one blank trailing row.
         ' With three filled rows followed by an empty one, rows 0 to 3 exist and row 3 is blank.
         ' If every row has a code, there is no blank row.
         For iRowCnt = 0 To SheetView.RowCount - 1
-            ReDim Preserve AppSettings.PrintData(iColMax, iRowCnt)
+            ReDim Preserve GridCalculator.ItemTable(iColMax, iRowCnt)
             If SheetView.Cells(iRowCnt, 0).Text = "" Then
                 Exit For
             End If
             For iColCnt = 0 To iColMax
-                AppSettings.PrintData(iColCnt, iRowCnt) = SheetView.Cells(iRowCnt, iColCnt).Text
+                GridCalculator.ItemTable(iColCnt, iRowCnt) = SheetView.Cells(iRowCnt, iColCnt).Text
             Next
         Next
 
         frm2.ShowDialog()
+
+    End Sub
+
+    ''' <summary>
+    ''' The File menu's Print does what Button3 does.
+    ''' </summary>
+    Private Sub PrintToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        Button3_Click(sender, e)
 
     End Sub
 
@@ -725,7 +771,7 @@ Friend Class MainForm6
 
             Next
 
-            AppSettings.EvaluateCell(iResult, saCrt_Data(Cur_Max_Rcnt).Value, saCrt_Data(Cur_Max_Rcnt).Value2, Trim(saCrt_Data(Cur_Max_Rcnt).Name), saToName, Cur_by_Width, Pre_by_Width, sUnitPrice, Cur_Width, Pre_Width, Cur_Col, sAutoDate, sUnitPrice2, sUnitType, iVat_Rate, iProfit_Rate)
+            GridCalculator.CalculateCable(iResult, saCrt_Data(Cur_Max_Rcnt).Value, saCrt_Data(Cur_Max_Rcnt).Value2, Trim(saCrt_Data(Cur_Max_Rcnt).Name), saToName, Cur_by_Width, Pre_by_Width, sUnitPrice, Cur_Width, Pre_Width, Cur_Col, sAutoDate, sUnitPrice2, sUnitType, iVat_Rate, iProfit_Rate)
             saCrt_Data(Cur_Max_Rcnt).Status = CShort(iResult)
 
         Next
@@ -805,7 +851,7 @@ Friend Class MainForm6
             Dim sValue2 As Single = 0
 
             ' Value2 is passed as 0 for a value just typed in.
-            AppSettings.EvaluateCell(iResult, sValue, sValue2, Trim(SheetView.Cells(SheetView.ActiveRowIndex, 1).Text), saToName, Cur_by_Width, Pre_by_Width, sUnitPrice, Cur_Width, Pre_Width, Cur_Col, sAutoDate, sUnitPrice2, sUnitType, iVat_Rate, iProfit_Rate)
+            GridCalculator.CalculateCable(iResult, sValue, sValue2, Trim(SheetView.Cells(SheetView.ActiveRowIndex, 1).Text), saToName, Cur_by_Width, Pre_by_Width, sUnitPrice, Cur_Width, Pre_Width, Cur_Col, sAutoDate, sUnitPrice2, sUnitType, iVat_Rate, iProfit_Rate)
 
             Dim iColCnt As Integer
             ' Unlike the load loops, result 0 reaches the Select here and clears an earlier red or
@@ -873,7 +919,7 @@ Friend Class MainForm6
 
                 Next
 
-                AppSettings.EvaluateCell(iResult, saCrt_Data(Cur_Max_Rcnt).Value, saCrt_Data(Cur_Max_Rcnt).Value2, Trim(saCrt_Data(Cur_Max_Rcnt).Name), saToName, Cur_by_Width, Pre_by_Width, sUnitPrice, Cur_Width, Pre_Width, Cur_Col, sAutoDate, sUnitPrice2, sUnitType, iVat_Rate, iProfit_Rate)
+                GridCalculator.CalculateCable(iResult, saCrt_Data(Cur_Max_Rcnt).Value, saCrt_Data(Cur_Max_Rcnt).Value2, Trim(saCrt_Data(Cur_Max_Rcnt).Name), saToName, Cur_by_Width, Pre_by_Width, sUnitPrice, Cur_Width, Pre_Width, Cur_Col, sAutoDate, sUnitPrice2, sUnitType, iVat_Rate, iProfit_Rate)
                 saCrt_Data(Cur_Max_Rcnt).Status = CShort(iResult)
 
             Next

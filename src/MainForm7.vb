@@ -42,20 +42,178 @@ Partial Friend Class MainForm7
 
     End Sub
 
+    Private Sub MainForm7_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+        AppSettings.RestoreForm(Me, StringTable.ReadText5474Length22(), StringTable.ReadText5208Length16())
+        ' The two limit columns (rates 0 and 1) offer the values already in them and take any
+        ' other typed in.
+        comb.Editable = True
+        combIP.Editable = True
+        SheetView.Columns(1).CellType = comb
+        SheetView.Columns(2).CellType = combIP
+        ' The right-click menu runs the Edit menu's commands.
+        GridContextMenu = ContextMenuStrip1
+        GridContextMenu.Items.Add(CutMenuItem.Text, Nothing, AddressOf CutMenuItem_Click)
+        GridContextMenu.Items.Add(CopyMenuItem.Text, Nothing, AddressOf CopyMenuItem_Click)
+        GridContextMenu.Items.Add(PasteMenuItem.Text, Nothing, AddressOf PasteMenuItem_Click)
+        GridContextMenu.Items.Add(InsertMenuItem.Text, Nothing, AddressOf InsertMenuItem_Click)
+        GridContextMenu.Items.Add(DeleteMenuItem.Text, Nothing, AddressOf DeleteMenuItem_Click)
+    End Sub
+
+    Private Sub MainForm7_Shown(ByVal sender As Object, ByVal e As System.EventArgs)
+        Me.Cursor = Cursors.WaitCursor
+        SpreadView.SuspendLayout()
+        iMaxYCnt = GridCalculator.ReadMasterList(Arr_Item, ARR_RATE)
+        ListToTable(iMaxYCnt - 1)
+        ShowTable()
+        ' Reset after filling so the load itself does not count as an edit.
+        MovePastex = False
+        SpreadView.ResumeLayout(True)
+        Me.Cursor = Cursors.Default
+        Cursor.Current = Cursors.Default
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Takes every grid row with a name into Arr_Item(1 to iMaxYCnt) and its other columns into
+    ''' ARR_RATE(0 to ColumnCount - 2, entry).
+    ''' </summary>
+    Private Sub TakeList()
+        Dim ii As Integer
+        Dim jj As Integer
+        ReDim Arr_Item(0)
+        ReDim ARR_RATE(SheetView.ColumnCount - 2, 0)
+        iMaxYCnt = 0
+        For ii = 0 To SheetView.RowCount - 1
+            If Trim(SheetView.Cells(ii, 0).Text) <> "" Then
+                iMaxYCnt = iMaxYCnt + 1
+                ReDim Preserve Arr_Item(iMaxYCnt)
+                ReDim Preserve ARR_RATE(SheetView.ColumnCount - 2, iMaxYCnt)
+                Arr_Item(iMaxYCnt) = Trim(SheetView.Cells(ii, 0).Text)
+                For jj = 1 To SheetView.ColumnCount - 1
+                    ARR_RATE(jj - 1, iMaxYCnt) = Trim(SheetView.Cells(ii, jj).Text)
+                Next
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Lays the list out in fpspd(column, row) from row 0, column 0 the name and the rates after
+    ''' it, up to lastRow; rows past the list stay empty.
+    ''' </summary>
+    Private Sub ListToTable(ByVal lastRow As Integer)
+        Dim ii As Integer
+        Dim jj As Integer
+        ReDim fpspd(SheetView.ColumnCount - 1, lastRow)
+        For ii = 1 To iMaxYCnt
+            fpspd(0, ii - 1) = Arr_Item(ii)
+            For jj = 1 To Math.Min(SheetView.ColumnCount - 1, UBound(ARR_RATE, 1) + 1)
+                fpspd(jj, ii - 1) = ARR_RATE(jj - 1, ii)
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Shows fpspd in the grid and clears the rows below it; the limit combos then offer its values.
+    ''' </summary>
+    Private Sub ShowTable()
+        Dim ii As Integer
+        Dim jj As Integer
+        For ii = 0 To SheetView.RowCount - 1
+            For jj = 0 To SheetView.ColumnCount - 1
+                If ii <= UBound(fpspd, 2) Then
+                    SheetView.Cells(ii, jj).Text = fpspd(jj, ii)
+                Else
+                    SheetView.Cells(ii, jj).Text = ""
+                End If
+            Next
+        Next
+        comb.Items = TableValues(1)
+        combIP.Items = TableValues(2)
+    End Sub
+
+    ''' <summary>
+    ''' The values in column col of fpspd, each once: the choices of that column's combo.
+    ''' </summary>
+    Private Function TableValues(ByVal col As Integer) As String()
+        Dim values As New List(Of String)
+        For ii As Integer = 0 To UBound(fpspd, 2)
+            If fpspd(col, ii) <> "" AndAlso Not values.Contains(fpspd(col, ii)) Then values.Add(fpspd(col, ii))
+        Next
+        Return values.ToArray()
+    End Function
+
+    ''' <summary>
+    ''' Saves the grid as the master list.
+    ''' </summary>
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        TakeList()
+        GridCalculator.WriteMasterList(Arr_Item, ARR_RATE, iMaxYCnt)
+        MovePastex = False
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Every way of closing asks first while there are unsaved edits; Yes saves them.
+    ''' </summary>
+    Private Sub MainForm7_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        If MovePastex Then
+            If MessageBox.Show(CStr(StringTable.DecodeTextAt16522Len40()), CStr(StringTable.DecodeTextAt14092Len32()), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
+                Button1.PerformClick()
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Reads a list file written by SaveMenuItem into the grid; it counts as an edit.
+    ''' </summary>
+    Private Sub ReadMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        If OpenFileDialog1.ShowDialog(Me) = DialogResult.OK Then
+            ListFileIO(0, fpspd, OpenFileDialog1.FileName, SheetView.ColumnCount - 1)
+            ShowTable()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Writes the list to a file the user picks, one line an entry (ListFile's format).
+    ''' </summary>
+    Private Sub SaveMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        If SaveFileDialog1.ShowDialog(Me) = DialogResult.OK Then
+            TakeList()
+            ListToTable(iMaxYCnt - 1)
+            ListFileIO(1, fpspd, SaveFileDialog1.FileName, SheetView.ColumnCount - 1)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Prints the list on the five-column list (paper code 5), one column a grid column. The
+    ''' table ends with one blank row, where the report stops.
+    ''' </summary>
+    Private Sub PrintMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        PrintPreviewForm._paperCode = 5
+        Dim frm As New PrintPreviewForm
+        TakeList()
+        ListToTable(iMaxYCnt)
+        GridCalculator.ItemTable = fpspd
+        frm.ShowDialog()
+    End Sub
+
 
     'ESC KEY 기능 **************************************************************************
     Private Sub MainForm7_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
-        AppSettings.SaveFormSetting(Me.Name, StringTable.ReadText5474Length22(), Me.WindowState.ToString())
+        AppSettings.SaveSetting(Me.Name, StringTable.ReadText5474Length22(), Me.WindowState.ToString())
         ' The position is saved only in the Normal state, so a maximized or minimized window does
         ' not overwrite the stored restore bounds.
-        If Me.WindowState = FormWindowState.Normal Then AppSettings.SaveFormSetting(Me.Name, StringTable.ReadText5208Length16(), AppSettings.GetFormPosition(Me))
+        If Me.WindowState = FormWindowState.Normal Then AppSettings.SaveSetting(Me.Name, StringTable.ReadText5208Length16(), AppSettings.GetFormBounds(Me))
     End Sub
 
 
     Private Sub Form_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Dim KeyCode As Short = eventArgs.KeyCode
         If KeyCode = System.Windows.Forms.Keys.F1 Then
-            Call HELP_display()
+            Call AppSettings.ShowHelp()
         ElseIf KeyCode = System.Windows.Forms.Keys.Escape Then
             Me.Close()
         End If
@@ -81,6 +239,74 @@ Partial Friend Class MainForm7
         ' Adds as many blank rows at index 1000 as were removed, so the sheet keeps its row count.
         sheet.AddUnboundRows(1000, ttrow2)
         ' Counts as an edit, the same as a paste or cell change.
+        MovePastex = True
+    End Sub
+
+    ''' <summary>
+    ''' Inserts as many blank rows at the selection as are selected and drops as many from the
+    ''' bottom, so the sheet keeps its 1000 rows.
+    ''' </summary>
+    Private Sub InsertSelectedRows(ByVal sheet As FarPoint.Win.Spread.SheetView)
+        Dim ttrow1 As Integer = Math.Min(sheet.Models.Selection.AnchorRow, sheet.Models.Selection.LeadRow)
+        Dim ttrow2 As Integer = Math.Abs(sheet.Models.Selection.AnchorRow - sheet.Models.Selection.LeadRow) + 1
+        sheet.AddUnboundRows(ttrow1, ttrow2)
+        sheet.RemoveRows(1000, ttrow2)
+        MovePastex = True
+    End Sub
+
+    Private Sub CutMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        SpreadView.ActiveSheet.ClipboardCut()
+    End Sub
+
+    Private Sub CopyMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        SpreadView.ActiveSheet.ClipboardCopy()
+    End Sub
+
+    Private Sub PasteMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        SpreadView.ActiveSheet.ClipboardPaste()
+    End Sub
+
+    Private Sub InsertMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        InsertSelectedRows(SheetView)
+    End Sub
+
+    Private Sub DeleteMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        ReplaceSelectedRows(SheetView)
+    End Sub
+
+    Private Sub SpreadView_CellClick(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.CellClickEventArgs)
+        If e.Button = MouseButtons.Right Then
+            GridContextMenu.Show(SpreadView, e.X, e.Y)
+        End If
+    End Sub
+
+    Private Sub SpreadView_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
+        Select Case e.KeyCode
+            ' F2 edits keeping the cell's text; typing into a cell not being edited replaces it.
+            Case Keys.F2
+                SpreadView.EditModeReplace = False
+                SpreadView.StartCellEditing(e, False)
+                SpreadView.EditModeReplace = True
+            Case Keys.Escape
+                If SpreadView.EditMode = True Then SpreadView.CancelCellEditing()
+        End Select
+    End Sub
+
+    Private Sub SpreadView_EditModeOn(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' Lets F2 and Escape reach SpreadView_KeyDown while the editing control has focus.
+        AddHandler SpreadView.EditingControl.KeyDown, AddressOf SpreadView_KeyDown
+    End Sub
+
+    Private Sub SpreadView_EditModeOff(ByVal sender As Object, ByVal e As System.EventArgs)
+        RemoveHandler SpreadView.EditingControl.KeyDown, AddressOf SpreadView_KeyDown
+    End Sub
+
+    Private Sub SpreadView_ClipboardPasting(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.ClipboardPastingEventArgs)
+        ' While a cell is being edited, the paste goes to the editor and not to the sheet.
+        e.Handled = SpreadView.EditMode
+    End Sub
+
+    Private Sub SpreadView_ComboSelChange(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs)
         MovePastex = True
     End Sub
 

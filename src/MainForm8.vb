@@ -70,7 +70,7 @@ Partial Public Class MainForm8
     Private Sub Closing_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             Case Keys.F1
-                Call AppSettings.ファンクションキー一覧()
+                Call AppSettings.ShowHelp()
             Case Keys.Escape
                 ' Escape still goes through FormClosing and its Tag check.
                 Me.Close()
@@ -79,5 +79,49 @@ Partial Public Class MainForm8
 
     Private Sub Button3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button3.Click
         Me.Close()
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
+        If OpenFileDialog1.ShowDialog(Me) = DialogResult.OK Then
+            TextBox1.Text = OpenFileDialog1.FileName
+        End If
+    End Sub
+
+    ' Reads the file in TextBox1 into the grid, one line a row and one field a column. Tag stays
+    ' set while it reads, so the form cannot be closed in between.
+    Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
+        Dim sheet As SheetView = FpSpread1.ActiveSheet
+        Dim lines() As String
+        Dim setstring As String
+        Dim set_list() As String
+        Dim rtncnt As Integer
+        Dim i As Integer
+        Dim j As Integer
+
+        Me.Tag = CStr(StringTable.ReadText8788Length8())
+        Try
+            lines = System.IO.File.ReadAllLines(TextBox1.Text)
+            sheet.RowCount = 0
+            sheet.RowCount = lines.Length
+            ProgressBar1.Minimum = 0
+            ProgressBar1.Maximum = lines.Length
+            ProgressBar1.Value = 0
+            For i = 0 To lines.Length - 1
+                setstring = lines(i)
+                ' A line of n characters holds at most n + 1 fields.
+                ReDim set_list(Len(setstring) + 1)
+                getList(setstring, set_list, rtncnt)
+                If rtncnt > sheet.ColumnCount Then sheet.ColumnCount = rtncnt
+                For j = 1 To rtncnt
+                    sheet.Cells(i, j - 1).Text = set_list(j)
+                Next j
+                ProgressBar1.Value = i + 1
+                TextBox2.Text = CStr(i + 1)
+                ' Lets the grid and the bar repaint; a close asked for meanwhile is refused.
+                Application.DoEvents()
+            Next i
+        Finally
+            Me.Tag = ""
+        End Try
     End Sub
 End Class

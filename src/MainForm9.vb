@@ -19,13 +19,24 @@ Public Class MainForm9
         AddHandler Load, AddressOf MainForm9_Load
     End Sub
 
+    ''' <summary>
+    ''' Restores the size saved on close and builds CellMenu, the grid's right-click menu, whose
+    ''' one item copies like the Edit menu's.
+    ''' </summary>
+    Private Sub MainForm9_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+        AppSettings.RestoreForm(Me, "WindowState", "FormSize")
+        CellMenu = GridContextMenu
+        CellMenu.Items.Add(CopyMenuItem.Text, Nothing, AddressOf CopyCells_Click)
+        Spread.ContextMenuStrip = CellMenu
+    End Sub
+
     Private Sub MainForm9_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         '閉じた時にサイズ保存
-        SaveSeibi(Me.Name, "WindowState", Me.WindowState.ToString)
+        AppSettings.SaveSetting(Me.Name, "WindowState", Me.WindowState.ToString)
         ' Bounds are saved only in the normal state, so a maximized size is not stored as the
         ' restorable size.
         If Me.WindowState = FormWindowState.Normal Then
-            SaveSeibi(Me.Name, "FormSize", GetFormBounds(Me))
+            AppSettings.SaveSetting(Me.Name, "FormSize", GetFormBounds(Me))
         End If
 
     End Sub
@@ -124,7 +135,7 @@ Public Class MainForm9
                     ' was sized by MaxLinSu, so topCount must not exceed it.
                     topCount = pf.OTop(0, 0)
                     For jC = 1 To topCount
-                        ws(fg, jC) = pf.OTop(0, jC)
+                        ws(p, jC) = pf.OTop(0, jC)
                     Next
                 ElseIf Dir(kMsg, FileAttribute.Normal) <> "" Then
                     fg = fg + 1
@@ -163,7 +174,7 @@ Public Class MainForm9
                     bin.Close()
                     topCount = pf.OTop(0, 0)
                     For jC = 1 To topCount
-                        ws(fg, jC) = pf.OTop(0, jC)
+                        ws(p, jC) = pf.OTop(0, jC)
                     Next
 
                 End If
@@ -226,7 +237,7 @@ Public Class MainForm9
     Private Sub MainForm9_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Select Case e.KeyCode
             Case System.Windows.Forms.Keys.F1
-                CALL_INDEX()
+                AppSettings.ShowHelp()
             Case System.Windows.Forms.Keys.Escape
                 CloseButton.PerformClick()
         End Select
@@ -249,7 +260,7 @@ Public Class MainForm9
         '項目数
         PrintPreviewForm._paperCode = 6
 
-        ReDim BuhinListData(MaxCol, 0)
+        ReDim GridCalculator.ItemTable(MaxCol, 0)
         Dim jC As Integer
 
         '一時部品表をセット
@@ -257,12 +268,12 @@ Public Class MainForm9
         For i = 0 To Sheet.RowCount - 1
             ' The array grows before the empty check, so it always ends with one blank row. For
             ' example, 3 filled rows give upper bound 3, and row 3 is blank.
-            ReDim Preserve BuhinListData(MaxCol, i)
+            ReDim Preserve GridCalculator.ItemTable(MaxCol, i)
             ' The list ends at the first row with an empty part code.
             If Sheet.Cells(i, 0).Text = "" Then Exit For
 
             For jC = 0 To MaxCol
-                BuhinListData(jC, i) = Sheet.Cells(i, jC).Text   '部品情報設定
+                GridCalculator.ItemTable(jC, i) = Sheet.Cells(i, jC).Text   '部品情報設定
             Next jC
 
         Next

@@ -94,8 +94,105 @@ Public Class PrintPreviewForm
         AddHandler PrintCommand.Click, AddressOf PrintCommand_Click
     End Sub
 
+    ''' <summary>
+    ''' Takes this form's document, print dialog and preview as the shared hosts (printing disposes
+    ''' the ones before), offers the printer's paper sizes and the orientation, builds the report
+    ''' that _paperCode asks for and shows it in the preview beside this form.
+    ''' </summary>
+    Private Sub PrintPreviewForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        ' Closing the preview disposes it, and a default instance opens again after that.
+        If PreviewDialog.IsDisposed Then
+            PreviewDialog = New PrintPreviewDialog()
+            PreviewDialog.Document = DocumentSource
+        End If
+        _documentHost = DocumentSource
+        _dialogHost = PrintDialogBox
+        _previewHost = PreviewDialog
+        GridCalculator.ActiveDocument = _documentHost
+        ' The preview records every page end, which the print dialog's page range starts from.
+        GridCalculator.SplitMode = 0
+        DetachPageHandlers()
+        AddHandler _documentHost.QueryPageSettings, AddressOf Document_QueryPageSettings
+        AddHandler _documentHost.PrintPage, AddressOf Document_PrintPage
+        AddHandler _previewHost.PrintPreviewControl.MouseWheel, AddressOf PreviewControl_MouseWheel
+        AddHandler _previewHost.PrintPreviewControl.PreviewKeyDown, AddressOf PreviewControl_PreviewKeyDown
+        PaperSizeSelector.Items.Clear()
+        For Each paper As PaperSize In _documentHost.PrinterSettings.PaperSizes
+            PaperSizeSelector.Items.Add(paper.PaperName)
+        Next
+        PaperSizeSelector.SelectedItem = _documentHost.DefaultPageSettings.PaperSize.PaperName
+        LandscapeOption.Checked = _documentHost.DefaultPageSettings.Landscape
+        BuildReport()
+        _previewHost.Show(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Builds the command list of the report that _paperCode asks for on the document's paper and
+    ''' orientation, ends it with the end-of-job flag and has the preview draw it again.
+    ''' </summary>
+    Private Sub BuildReport()
+        Dim paperName As String = _documentHost.DefaultPageSettings.PaperSize.PaperName
+        Dim orientation As Integer = CInt(_documentHost.DefaultPageSettings.Landscape)
+        ' The page in the reports' unit, the millimetre (the paper size is in hundredths of an
+        ' inch), turned for landscape. A list's page label ends 20 from the right edge and its rows
+        ' 17 above the foot, which on A4 portrait is the fY 280 the lists count with.
+        Dim pageWidth As Single = _documentHost.DefaultPageSettings.PaperSize.Width * 0.254!
+        Dim pageHeight As Single = _documentHost.DefaultPageSettings.PaperSize.Height * 0.254!
+        If orientation <> 0 Then
+            GridCalculator.Swap(pageWidth, pageHeight)
+        End If
+        ReportPrinter.BeginDocument(paperName, orientation)
+        ReportPrinter.ResetPageMarks()
+        _pageNumber = 1
+        _pageCounter = 1
+        Select Case _paperCode
+            Case 2
+                reportB4(pageWidth - 20, pageHeight - 17)
+            Case 4
+                report_8(pageWidth - 20, pageHeight - 17)
+            Case 5
+                report_9(pageWidth - 20, pageHeight - 17)
+            Case 6
+                reportA4(pageWidth - 20, pageHeight - 17)
+            Case 9, 10
+                reportC4(pageWidth, pageHeight)
+        End Select
+        ReportPrinter.AppendFlagCommand(False, paperName, orientation)
+        _previewHost.PrintPreviewControl.InvalidatePreview()
+    End Sub
+
+    ''' <summary>
+    ''' printing_set_printers attaches the page handlers itself, so they are taken off first
+    ''' wherever they may already be attached.
+    ''' </summary>
+    Private Sub DetachPageHandlers()
+        RemoveHandler _documentHost.QueryPageSettings, AddressOf Document_QueryPageSettings
+        RemoveHandler _documentHost.PrintPage, AddressOf Document_PrintPage
+    End Sub
+
     Private Sub CloseCommand_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles CloseCommand.MouseClick
         Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' MouseClick is not raised by the keyboard, so Enter, Space and Escape on the close button
+    ''' close the form here; F1 shows help.
+    ''' </summary>
+    Private Sub CloseCommand_PreviewKeyDown(ByVal sender As Object, ByVal e As PreviewKeyDownEventArgs)
+        Select Case e.KeyCode
+            Case Keys.F1
+                AppSettings.ShowHelp()
+            Case Keys.Enter, Keys.Space, Keys.Escape
+                Me.Close()
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' The orientation is baked into every page flag, so the pages are built again.
+    ''' </summary>
+    Private Sub PortraitOption_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+        _documentHost.DefaultPageSettings.Landscape = LandscapeOption.Checked
+        BuildReport()
     End Sub
 
     ''' <summary>
@@ -104,7 +201,7 @@ Public Class PrintPreviewForm
     Private Sub PreviewControl_PreviewKeyDown(ByVal sender As Object, ByVal e As PreviewKeyDownEventArgs)
         Select Case e.KeyCode
             Case Keys.F1
-                GridCalculator.ShowHelp()
+                AppSettings.ShowHelp()
             Case Keys.Escape
                 _previewHost.Close()
         End Select
@@ -154,6 +251,11 @@ Public Class PrintPreviewForm
     ''' </summary>
     Private Sub Document_QueryPageSettings(ByVal sender As Object, ByVal e As QueryPageSettingsEventArgs)
         ReportPrinter.ApplyPageOrientation(e, _documentHost)
+    End Sub
+
+    Private Sub PrintCommand_Click(ByVal sender As Object, ByVal e As EventArgs)
+        DetachPageHandlers()
+        printing_set_printers(sender, e)
     End Sub
 
     ''' <summary>
@@ -233,6 +335,15 @@ Public Class PrintPreviewForm
     'プリントダイアログで用紙選択用メソッド
     Private Sub PaperSizeSelector_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PaperSizeSelector.SelectedIndexChanged
         ApplySelectedPaperSize()
+    End Sub
+
+    ''' <summary>
+    ''' The selector lists the printer's paper sizes in their order; the chosen one becomes the
+    ''' document's paper and the pages are built again on it.
+    ''' </summary>
+    Private Sub ApplySelectedPaperSize()
+        _documentHost.DefaultPageSettings.PaperSize = _documentHost.PrinterSettings.PaperSizes(PaperSizeSelector.SelectedIndex)
+        BuildReport()
     End Sub
 
     ''' <summary>
@@ -902,7 +1013,7 @@ Public Class PrintPreviewForm
 
         ' mf_detail_count and m_detail are read after this call as the row count and a 1-based row
         ' array.
-        GridCalculator.LoadRows(row_start, mf_detail_count, m_detail, Nothing)
+        GridCalculator.TableFileIO(row_start, mf_detail_count, m_detail, Nothing)
         _pageNumber = _pageNumber + 1
         If _skipPageCount = False Then
             _pageCounter = _pageCounter + 1
@@ -974,9 +1085,9 @@ Public Class PrintPreviewForm
                 Else
                     ReportPrinter.AppendLabelCommand(110, 45 + mi_count1, 20, StringTable.TextAt878Len2(), 1, head_color, 0)
                 End If
-                ReportPrinter.AppendLabelCommand(139, 45 + mi_count1, 20, CStr(m_detail(i).Amount), 2, head_color, 0)
-                ReportPrinter.AppendLabelCommand(164, 45 + mi_count1, 20, CStr(m_detail(i).Balance), 2, head_color, 0)
-                ReportPrinter.AppendLabelCommand(184, 45 + mi_count1, 20, CStr(m_detail(i).State), 2, head_color, 0)
+                ReportPrinter.AppendLabelCommand(139, 45 + mi_count1, 20, CStr(m_detail(i).Value), 2, head_color, 0)
+                ReportPrinter.AppendLabelCommand(164, 45 + mi_count1, 20, CStr(m_detail(i).Value2), 2, head_color, 0)
+                ReportPrinter.AppendLabelCommand(184, 45 + mi_count1, 20, CStr(m_detail(i).Count), 2, head_color, 0)
 
                 mi_count1 = mi_count1 + 5
                 ReportPrinter.AppendRectangleCommand(25, 35, 25, 45 + mi_count2, 1.0!, 0, StringTable.TextAt614Len2())
@@ -1045,7 +1156,7 @@ Public Class PrintPreviewForm
     Private Sub SCROLL_SYOHI(ByVal fX As Single, ByVal fY As Single)
 
         Dim row_start As Integer = 0
-        GridCalculator.LoadRows(row_start, mf_detail_count, m_detail, Nothing)
+        GridCalculator.TableFileIO(row_start, mf_detail_count, m_detail, Nothing)
         Dim mi_count1 As Integer = 0   '項目間カウント数
         Dim mi_count2 As Integer = 0   '項目間カウント数
         _pageNumber = _pageNumber + 1
@@ -1094,8 +1205,8 @@ Public Class PrintPreviewForm
                 ReportPrinter.AppendLabelCommand(42, 40 + mi_count1, 10, CStr(i), 2, head_color, 0)
                 ReportPrinter.AppendLabelCommand(44, 40 + mi_count1, 50, Trim(m_detail(i).Name), 0, head_color, 0)
                 ReportPrinter.AppendLabelCommand(125, 40 + mi_count1, 30, m_detail(i).Code, 1, head_color, 0)
-                ReportPrinter.AppendLabelCommand(162, 40 + mi_count1, 30, CStr(m_detail(i).Amount), 2, head_color, 0)
-                ReportPrinter.AppendLabelCommand(182, 40 + mi_count1, 30, CStr(m_detail(i).State), 2, head_color, 0)
+                ReportPrinter.AppendLabelCommand(162, 40 + mi_count1, 30, CStr(m_detail(i).Value), 2, head_color, 0)
+                ReportPrinter.AppendLabelCommand(182, 40 + mi_count1, 30, CStr(m_detail(i).Count), 2, head_color, 0)
                 mi_count1 = mi_count1 + 5
                 ReportPrinter.AppendRectangleCommand(28, 35, 28, 40 + mi_count2, 1.0!, 0, StringTable.TextAt614Len2())
                 ReportPrinter.AppendRectangleCommand(43, 35, 43, 40 + mi_count2, draw_thickness, 0, StringTable.TextAt614Len2())
@@ -1136,13 +1247,13 @@ Public Class PrintPreviewForm
     End Sub
 
     ''' <summary>
-    ''' Works like SCROLL_ZAIKO but passes a fourth argument to LoadRows and prints another column
+    ''' Works like SCROLL_ZAIKO but passes a fourth argument to TableFileIO and prints another column
     ''' set.
     ''' </summary>
     Private Sub SCROLL_SEIDO(ByVal fX As Single, ByVal fY As Single)
 
         Dim row_start As Integer = 0
-        GridCalculator.LoadRows(row_start, mf_detail_count, m_detail, StringTable.TextAt13354Len8())
+        GridCalculator.TableFileIO(row_start, mf_detail_count, m_detail, StringTable.TextAt13354Len8())
         Dim mi_count1 As Integer = 0   '項目間カウント数
         Dim mi_count2 As Integer = 0   '項目間カウント数
         _pageNumber = _pageNumber + 1
@@ -1199,9 +1310,9 @@ Public Class PrintPreviewForm
                 ReportPrinter.AppendLabelCommand(34, 45 + mi_count1, 10, CStr(i), 2, head_color, 0)
                 ReportPrinter.AppendLabelCommand(36, 45 + mi_count1, 59, Trim(m_detail(i).Name), 0, head_color, 0)
                 ReportPrinter.AppendLabelCommand(107, 45 + mi_count1, 29, m_detail(i).Code, 1, head_color, 0)
-                ReportPrinter.AppendLabelCommand(146.5, 45 + mi_count1, 24, CStr(m_detail(i).Amount), 2, head_color, 0)
-                ReportPrinter.AppendLabelCommand(169, 45 + mi_count1, 24, CStr(m_detail(i).Balance), 2, head_color, 0)
-                ReportPrinter.AppendLabelCommand(184, 45 + mi_count1, 20, CStr(m_detail(i).State), 2, head_color, 0)
+                ReportPrinter.AppendLabelCommand(146.5, 45 + mi_count1, 24, CStr(m_detail(i).Value), 2, head_color, 0)
+                ReportPrinter.AppendLabelCommand(169, 45 + mi_count1, 24, CStr(m_detail(i).Value2), 2, head_color, 0)
+                ReportPrinter.AppendLabelCommand(184, 45 + mi_count1, 20, CStr(m_detail(i).Count), 2, head_color, 0)
                 mi_count1 = mi_count1 + 5
                 ReportPrinter.AppendRectangleCommand(25, 35, 25, 45 + mi_count2, 1.0!, 0, StringTable.TextAt614Len2())
                 ReportPrinter.AppendRectangleCommand(35, 35, 35, 45 + mi_count2, draw_thickness, 0, StringTable.TextAt614Len2())
@@ -1290,12 +1401,12 @@ Public Class PrintPreviewForm
                 step_y = 1
             End If
             part_index = part_ids(part_no)
-            ' An id whose magnitude exceeds GridCalculator.LayerOffset marks a layered part. The
-            ' offset is removed and the sign kept, so -(LayerOffset + 3) becomes -3. The part then
+            ' An id whose magnitude exceeds GridCalculator.bef_Next marks a layered part. The
+            ' offset is removed and the sign kept, so -(bef_Next + 3) becomes -3. The part then
             ' starts from alt_x/alt_y instead of the running next_x/next_y.
-            If Math.Abs(part_index) > GridCalculator.LayerOffset Then
+            If Math.Abs(part_index) > GridCalculator.bef_Next Then
                 layer_flag = 1
-                part_index = Math.Sign(part_index) * (Math.Abs(part_index) - GridCalculator.LayerOffset)
+                part_index = Math.Sign(part_index) * (Math.Abs(part_index) - GridCalculator.bef_Next)
                 base_x = alt_x
                 base_y = alt_y
             Else

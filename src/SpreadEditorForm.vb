@@ -13,7 +13,7 @@ Friend Class SpreadEditorForm
 
     ''' <summary>
     ''' COL is the last column index, so loops from 0 To COL cover three columns. This matches the
-    ''' first dimension (0 to 2) of GridData.
+    ''' first dimension (0 to 2) of GridCalculator.ItemTable.
     ''' </summary>
     Const COL As Integer = 2
     Private measureData(,) As String = New String(-1, -1) {}
@@ -32,6 +32,20 @@ Friend Class SpreadEditorForm
 
     End Sub
 
+    ''' <summary>
+    ''' Builds ContextMenuStrip1, the right-click menu T_Cell_Click shows, with the Edit menu's
+    ''' commands, and restores the placement saved on close.
+    ''' </summary>
+    Private Sub SpreadEditorForm_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+        ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip()
+        ContextMenuStrip1.Items.Add(CutMenuItem.Text, Nothing, AddressOf Contetx_Cut)
+        ContextMenuStrip1.Items.Add(CopyMenuItem.Text, Nothing, AddressOf Contetx_Copy)
+        ContextMenuStrip1.Items.Add(PasteMenuItem.Text, Nothing, AddressOf Contetx_Paste)
+        ContextMenuStrip1.Items.Add(InsertMenuItem.Text, Nothing, AddressOf Contetx_Insert)
+        ContextMenuStrip1.Items.Add(DeleteMenuItem.Text, Nothing, AddressOf Contetx_Delete)
+        AppSettings.RestoreForm(Me, CStr(StringTable.ReadText5474Length22()), CStr(StringTable.ReadText5208Length16()))
+    End Sub
+
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     '''''''''''''''''''''''''''''''''''''''''''''''''''''''' EXIT
     Private Sub SpreadEditorForm_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed   ' Exit를 할 경우 변화된 양식으로 DB에서 수정
@@ -43,12 +57,12 @@ Friend Class SpreadEditorForm
                 Button1.PerformClick()
             End If
         End If
-        TextBox4_SaveSetting(Me.Name, CStr(StringTable.ReadText5474Length22()), Me.WindowState.ToString())
+        AppSettings.SaveSetting(Me.Name, CStr(StringTable.ReadText5474Length22()), Me.WindowState.ToString())
 
         ' Bounds are stored only for a normal window, so a maximized or minimized size never
         ' overwrites the restored size.
         If Me.WindowState = FormWindowState.Normal Then
-            TextBox4_SaveSetting(Me.Name, CStr(StringTable.ReadText5208Length16()), GetFormBounds(Me))
+            AppSettings.SaveSetting(Me.Name, CStr(StringTable.ReadText5208Length16()), GetFormBounds(Me))
         End If
 
 
@@ -58,7 +72,7 @@ Friend Class SpreadEditorForm
         Dim key As Keys = e.KeyCode
         Select Case key
             Case Keys.F1
-                help()
+                AppSettings.ShowHelp()
             Case Keys.Escape
                 Me.Close()
 
@@ -72,13 +86,13 @@ Friend Class SpreadEditorForm
         ' Loads only when Tag carries the marker, then clears Tag, so showing the form again does
         ' not reload over edits.
         If Me.Tag.ToString() = CStr(StringTable.ReadText8788Length8()) Then
-            Call DbSelect(0, GridData, Nothing)
+            Call DbSelect(0, GridCalculator.ItemTable, Nothing)
 
-            ' GridData is laid out as (column, row) because ReDim Preserve can only grow the last
+            ' GridCalculator.ItemTable is laid out as (column, row) because ReDim Preserve can only grow the last
             ' dimension.
-            For jj As Integer = 0 To UBound(GridData, 2)
+            For jj As Integer = 0 To UBound(GridCalculator.ItemTable, 2)
                 For ii As Integer = 0 To COL
-                    SheetView1.Cells(jj, ii).Text = GridData(ii, jj)
+                    SheetView1.Cells(jj, ii).Text = GridCalculator.ItemTable(ii, jj)
                 Next
             Next
             ' Reset after filling so the load itself does not count as an edit.
@@ -98,21 +112,21 @@ Friend Class SpreadEditorForm
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If CheckInput() = True Then
             ' Collection stops at the first row whose column 0 is blank, so later rows are not
-            ' saved. With a blank first row, GridData stays one row of Nothing values.
-            ReDim GridData(2, 0)
+            ' saved. With a blank first row, GridCalculator.ItemTable stays one row of Nothing values.
+            ReDim GridCalculator.ItemTable(2, 0)
             For ii As Integer = 0 To SheetView1.Rows.Count - 1
                 For jj As Integer = 0 To COL
                     If jj = 0 Then
                         If Trim(SheetView1.Cells(ii, jj).Text) = "" Then GoTo ReadDone
-                        ReDim Preserve GridData(2, ii)
+                        ReDim Preserve GridCalculator.ItemTable(2, ii)
                     End If
-                    GridData(jj, ii) = Trim(SheetView1.Cells(ii, jj).Text)
+                    GridCalculator.ItemTable(jj, ii) = Trim(SheetView1.Cells(ii, jj).Text)
                 Next
             Next
 ReadDone:
             W_Modify = False
 
-            DbSelect(1, GridData, Nothing)
+            DbSelect(1, GridCalculator.ItemTable, Nothing)
             Me.Close()
         End If
 
@@ -303,14 +317,14 @@ ReadDone:
             '''''''' 자료 읽기
             W_Modify = True
             fileName = Trim(Dlg.FileName)
-            Call DbSelect(0, GridData, fileName)
+            Call DbSelect(0, GridCalculator.ItemTable, fileName)
 
             ' Every sheet row is rewritten, and rows past the file's data are cleared. File rows
             ' beyond the sheet's row count are ignored.
             For ii As Integer = 0 To SheetView1.Rows.Count - 1
-                If ii <= UBound(GridData, 2) Then
+                If ii <= UBound(GridCalculator.ItemTable, 2) Then
                     For jj As Integer = 0 To COL
-                        SheetView1.Cells(ii, jj).Text = GridData(jj, ii)
+                        SheetView1.Cells(ii, jj).Text = GridCalculator.ItemTable(jj, ii)
                     Next
                 Else
                     For jj As Integer = 0 To COL
@@ -346,16 +360,16 @@ ReadDone:
         If Dlg.ShowDialog() = DialogResult.OK Then
             ' Validation runs only after a file is chosen, so cancelling shows no warnings.
             If CheckInput() = True Then
-                ReDim GridData(2, 0)
+                ReDim GridCalculator.ItemTable(2, 0)
                 For ii As Integer = 0 To SheetView1.Rows.Count - 1
                     For jj As Integer = 0 To COL
                         If jj = 0 Then
                             ' Unlike Button1, text is not trimmed here, so a column-0 cell holding
                             ' only spaces does not end the collection.
                             If SheetView1.Cells(ii, jj).Text = "" Then GoTo ReadDone
-                            ReDim Preserve GridData(2, ii)
+                            ReDim Preserve GridCalculator.ItemTable(2, ii)
                         End If
-                        GridData(jj, ii) = SheetView1.Cells(ii, jj).Text
+                        GridCalculator.ItemTable(jj, ii) = SheetView1.Cells(ii, jj).Text
                     Next
                 Next
 ReadDone:
@@ -368,11 +382,11 @@ ReadDone:
 
                 ' Each line holds the three values, each followed by memoMark, so every line ends
                 ' with memoMark. Export leaves W_Modify as it is.
-                For rr As Integer = 0 To UBound(GridData, 2)
+                For rr As Integer = 0 To UBound(GridCalculator.ItemTable, 2)
                     ee = Nothing
                     Dim memoMark As String = CStr(StringTable.ReadText160Length2())
                     For y As Integer = 0 To COL
-                        ee = ee & GridData(y, rr) & memoMark
+                        ee = ee & GridCalculator.ItemTable(y, rr) & memoMark
                     Next
                     PrintLine(version, ee)
                 Next
@@ -428,14 +442,14 @@ CheckDone:
         Dim PrintF As New PrintPreviewForm()
         PrintPreviewForm._paperCode = 2
         ' ReDim Preserve runs before the blank check, so the first blank row is included with
-        ' Nothing values. Two filled rows give GridData(2, 2).
-        ReDim GridData(2, 0)
+        ' Nothing values. Two filled rows give GridCalculator.ItemTable(2, 2).
+        ReDim GridCalculator.ItemTable(2, 0)
         '////반복문을 통해 루프를 돌며 스프레드의 컨텐츠 값을 변수에 넣는다.
         For ii As Integer = 0 To SheetView1.RowCount - 1
-            ReDim Preserve GridData(2, ii)
+            ReDim Preserve GridCalculator.ItemTable(2, ii)
             If SheetView1.Cells(ii, 0).Text = "" Then Exit For  '빈 로우가 있으면 종료한다
             For jj As Integer = 0 To COL   '값을 넣어준다
-                GridData(jj, ii) = SheetView1.Cells(ii, jj).Text
+                GridCalculator.ItemTable(jj, ii) = SheetView1.Cells(ii, jj).Text
             Next
         Next
         PrintF.ShowDialog()

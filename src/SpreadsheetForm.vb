@@ -22,7 +22,7 @@ Friend Class SpreadsheetForm
     Dim AllIDs(-1, -1) As String
     Dim AllRas(-1, -1) As String
     ''' <summary>
-    ''' Set by any insert, delete, sort or cell change, and merged into GridCalculator.ek when the
+    ''' Set by any insert, delete, sort or cell change, and merged into AppSettings.DataChanged when the
     ''' rows are handed on.
     ''' </summary>
     Dim New_Row As Boolean
@@ -75,13 +75,30 @@ Friend Class SpreadsheetForm
     End Sub
 
     ''' <summary>
+    ''' Fills Aasdfr(1..Fa2) from the master list, offers its names in column 1 and restores the
+    ''' window.
+    ''' </summary>
+    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+        Fa2 = GridCalculator.ReadMasterList(Aasdfr, AllRas)
+        ' The combo takes the names without the empty slot 0; other text may still be typed.
+        Dim Names(Fa2 - 1) As String
+        If Fa2 > 0 Then
+            Array.Copy(Aasdfr, 1, Names, 0, Fa2)
+        End If
+        NNN.Items = Names
+        NNN.Editable = True
+        SheetView.Columns(1).CellType = NNN
+        AppSettings.RestoreForm(Me, StringTable.ReadText5474Length22(), StringTable.ReadText5208Length16())
+    End Sub
+
+    ''' <summary>
     ''' The window state is always saved. The second value is saved only in Normal state, so a
     ''' maximised or minimised window does not overwrite it.
     ''' </summary>
     Private Sub SpreadsheetForm_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        GridCalculator.cdd(Me.Name, StringTable.ReadText5474Length22(), Me.WindowState.ToString())
+        AppSettings.SaveSetting(Me.Name, StringTable.ReadText5474Length22(), Me.WindowState.ToString())
         If Me.WindowState = FormWindowState.Normal Then
-            GridCalculator.cdd(Me.Name, StringTable.ReadText5208Length16(), GridCalculator.eq(Me))
+            AppSettings.SaveSetting(Me.Name, StringTable.ReadText5208Length16(), AppSettings.GetFormBounds(Me))
         End If
     End Sub
 
@@ -90,7 +107,7 @@ Friend Class SpreadsheetForm
     ''' debug mode (isClick2). In debug mode it is MainForm3 or MainForm, depending on NG. Otherwise
     ''' it is MainForm5, reusing the existing instance unless it has been disposed.
     ''' </summary>
-    Private Sub SpreadsheetForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing, Me.KeyDown
+    Private Sub SpreadsheetForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         If isClick = True Then
             If frm2 Is Nothing Then
@@ -136,8 +153,8 @@ Friend Class SpreadsheetForm
             ComboChanged = False
             Dim iRow As Integer
             Dim i As Integer
-            GridCalculator.eq(0, Fa1, APODBOR, StringTable.TextAt13354Len8())
-            If GridCalculator.dt Then
+            GridCalculator.TableFileIO(0, Fa1, APODBOR, StringTable.TextAt13354Len8())
+            If GridCalculator.FileErrorFlg Then
                 ComboChanged = True
                 New_Row = False
                 Me.Tag = ""
@@ -149,18 +166,18 @@ Friend Class SpreadsheetForm
                     Select Case iCol
                         Case 0
                             ' Record iRow of APODBOR goes to sheet row iRow - 1.
-                            SheetView.Cells(iRow - 1, iCol).Text = Trim(APODBOR(iRow).ew)
+                            SheetView.Cells(iRow - 1, iCol).Text = Trim(APODBOR(iRow).Code)
                         Case 1
-                            SheetView.Cells(iRow - 1, iCol).Text = APODBOR(iRow).ex
+                            SheetView.Cells(iRow - 1, iCol).Text = APODBOR(iRow).Name
                         Case 2
-                            SheetView.Cells(iRow - 1, iCol).Text = CStr(APODBOR(iRow).ez)
+                            SheetView.Cells(iRow - 1, iCol).Text = CStr(APODBOR(iRow).Value)
                         Case 3
-                            SheetView.Cells(iRow - 1, iCol).Text = CStr(APODBOR(iRow).fa)
+                            SheetView.Cells(iRow - 1, iCol).Text = CStr(APODBOR(iRow).Value2)
                         Case 4
-                            SheetView.Cells(iRow - 1, iCol).Text = CStr(CInt(APODBOR(iRow).fb))
+                            SheetView.Cells(iRow - 1, iCol).Text = CStr(CInt(APODBOR(iRow).Count))
                     End Select
                 Next
-                GridCalculator.eq(nColor, APODBOR(iRow).ez, APODBOR(iRow).fa, Trim(APODBOR(iRow).ex), AisRodFind, K05, K0495,
+                GridCalculator.CalculateCable(nColor, APODBOR(iRow).Value, APODBOR(iRow).Value2, Trim(APODBOR(iRow).Name), AisRodFind, K05, K0495,
                                   ARazvertkaText, K15, K30, KG, criticalSolderBack, ARazm1, ARazmVText, ARazm2, Aag_angleVaried)
                 ' Because of this guard, a code of 0 leaves the row's colour unchanged here. Code
                 ' 1 also leaves it, -1 paints the row red and 2 paints it green.
@@ -201,12 +218,12 @@ Friend Class SpreadsheetForm
         If MainForm._debugMode = True Then
             CollectFilteredRows()
             Dim Cc As Integer = 1
-            GridCalculator.er(Cc, Fa1, APODBOR, StringTable.TextAt13354Len8())
+            GridCalculator.FilterTableFileIO(Cc, Fa1, APODBOR, StringTable.TextAt13354Len8())
             radky = GridCalculator.cdc()
             If radky = -1 Then
                 Exit Sub
             End If
-            GridCalculator.er()
+            GridCalculator.FilterTableUpdate()
             frmLineup = New MainForm4
             frmLineup.ShowDialog()
             NG = True
@@ -217,13 +234,13 @@ Friend Class SpreadsheetForm
                 ErrorCheck()
 
                 Dim Cc As Integer = 1
-                GridCalculator.eq(Cc, Fa1, APODBOR, StringTable.TextAt13354Len8())
+                GridCalculator.TableFileIO(Cc, Fa1, APODBOR, StringTable.TextAt13354Len8())
                 radky = GridCalculator.cdc()
                 If radky = -1 Then
                     Exit Sub
                 End If
-                ' ek is never cleared here; it can only gain New_Row.
-                GridCalculator.ek = GridCalculator.ek Or New_Row
+                ' DataChanged is never cleared here; it can only gain New_Row.
+                AppSettings.DataChanged = AppSettings.DataChanged Or New_Row
 
                 If frmCleanup Is Nothing Then
                     frmCleanup = New CleanupForm
@@ -263,8 +280,8 @@ Friend Class SpreadsheetForm
             Else
                 ErrorCheck()
                 Dim Cc As Integer = 1
-                GridCalculator.eq(Cc, Fa1, APODBOR, StringTable.TextAt13354Len8())
-                GridCalculator.ek = GridCalculator.ek Or New_Row
+                GridCalculator.TableFileIO(Cc, Fa1, APODBOR, StringTable.TextAt13354Len8())
+                AppSettings.DataChanged = AppSettings.DataChanged Or New_Row
 
                 ' isClick makes FormClosing show MainForm5.
                 isClick = True
@@ -285,9 +302,9 @@ Friend Class SpreadsheetForm
         Dim Fr As MainForm6
 
         Dim Cc As Integer = 1
-        Call GridCalculator.eq(Cc, Fa1, APODBOR, StringTable.TextAt13354Len8())
+        Call GridCalculator.TableFileIO(Cc, Fa1, APODBOR, StringTable.TextAt13354Len8())
         radky = GridCalculator.cdc()
-        GridCalculator.ek = GridCalculator.ek Or New_Row
+        AppSettings.DataChanged = AppSettings.DataChanged Or New_Row
         If radky = -1 Then
             System.Windows.Forms.Cursor.Current = Cursors.Default
             Exit Sub
@@ -305,7 +322,7 @@ Friend Class SpreadsheetForm
     End Sub
 
     ''' <summary>
-    ''' GridCalculator.eg holds columns in the first dimension and rows in the second, because ReDim
+    ''' GridCalculator.ItemTable holds columns in the first dimension and rows in the second, because ReDim
     ''' Preserve can resize only the last dimension.
     ''' </summary>
     Private Sub FourthButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FourthButton.Click
@@ -313,7 +330,7 @@ Friend Class SpreadsheetForm
         Dim CRPrintForCRDesigner() As Integer = Nothing
         Dim CRPrint As PrintPreviewForm
         CRPrint = New PrintPreviewForm
-        ReDim GridCalculator.eg(4, 0)
+        ReDim GridCalculator.ItemTable(4, 0)
         ' Only F4_AutoFilteredColumn updates _hasFilter, and only in debug mode. Otherwise it
         ' keeps its earlier value.
         If _hasFilter Then
@@ -322,13 +339,13 @@ Friend Class SpreadsheetForm
                 ' without stopping at an empty column 0.
                 CRPrintForCRDesigner = SheetView.RowFilter.GetIntersectedFilteredInRows()
                 For i = 0 To CRPrintForCRDesigner.Count - 1
-                    ReDim Preserve GridCalculator.eg(4, i)
+                    ReDim Preserve GridCalculator.ItemTable(4, i)
                     For j = 0 To 4
-                        GridCalculator.eg(j, i) = SheetView.Cells(CRPrintForCRDesigner(i), j).Text
+                        GridCalculator.ItemTable(j, i) = SheetView.Cells(CRPrintForCRDesigner(i), j).Text
                     Next
                 Next
             Else
-                ReDim Preserve GridCalculator.eg(4, 0)
+                ReDim Preserve GridCalculator.ItemTable(4, 0)
             End If
             CRPrint.ShowDialog()
         Else 'UnFiltered
@@ -336,17 +353,21 @@ Friend Class SpreadsheetForm
             ' empty column 0 is met. For example, 3 filled rows followed by a blank row give eg(4,
             ' 3). If every row is filled, no blank row is added.
             For i = 0 To SheetView.RowCount - 1
-                ReDim Preserve GridCalculator.eg(4, i)
+                ReDim Preserve GridCalculator.ItemTable(4, i)
                 If SheetView.Cells(i, 0).Text = "" Then
                     Exit For
                 Else
                     For j = 0 To 4
-                        GridCalculator.eg(j, i) = SheetView.Cells(i, j).Text
+                        GridCalculator.ItemTable(j, i) = SheetView.Cells(i, j).Text
                     Next
                 End If
             Next
             My.Forms.PrintPreviewForm.ShowDialog()
         End If
+    End Sub
+
+    Private Sub PrintMenuItem_Click(sender As System.Object, e As System.EventArgs)
+        FourthButton_Click(sender, e)
     End Sub
 
     Private Sub CutToolStripButton_Click(sender As System.Object, e As System.EventArgs)
@@ -441,15 +462,15 @@ Friend Class SpreadsheetForm
                 Exit For
             End If
         Next
-        ' Keys in order: the value eq returns for column 1, then the value er returns for column
+        ' Keys in order: the value MajorNumber returns for column 1, then the value MinorNumber returns for column
         ' 1, then column 0 when the column 1 texts are identical.
         For SortRows = 0 To StartSort
             For jRow2 = SortRows + 1 To StartSort - 1
-                VarGoal = CStr(Val(GridCalculator.eq(SheetView.Cells(SortRows, 1).Text)))
-                VarProverca = CStr(Val(GridCalculator.eq(SheetView.Cells(jRow2, 1).Text)))
+                VarGoal = CStr(Val(AppSettings.MajorNumber(SheetView.Cells(SortRows, 1).Text)))
+                VarProverca = CStr(Val(AppSettings.MajorNumber(SheetView.Cells(jRow2, 1).Text)))
 
-                VarGoalN = CStr(Val(GridCalculator.er(SheetView.Cells(SortRows, 1).Text)))
-                VarProvercaN = CStr(Val(GridCalculator.er(SheetView.Cells(jRow2, 1).Text)))
+                VarGoalN = CStr(Val(AppSettings.MinorNumber(SheetView.Cells(SortRows, 1).Text)))
+                VarProvercaN = CStr(Val(AppSettings.MinorNumber(SheetView.Cells(jRow2, 1).Text)))
                 ' And binds tighter than Or, so this reads as: first key greater, or first keys
                 ' equal and second key greater.
                 If VarGoal > VarProverca Or VarGoal = VarProverca And VarGoalN > VarProvercaN Then
@@ -601,33 +622,33 @@ Friend Class SpreadsheetForm
                     End If
                     Fa1 = Fa1 + 1
                     ReDim Preserve APODBOR(Fa1)
-                    ' fd keeps the sheet row index of the record.
-                    APODBOR(Fa1).fd = CShort(iRow)
-                    APODBOR(Fa1).ey = 0
+                    ' RowNo keeps the sheet row index of the record.
+                    APODBOR(Fa1).RowNo = CShort(iRow)
+                    APODBOR(Fa1).Flag = 0
                 End If
                 Select Case iCol
                     Case 0
                         ' LSet pads or cuts the text to exactly 32 characters. The value is
                         ' trimmed again before the colour is computed.
-                        APODBOR(Fa1).ew = LSet(SheetView.Cells(iRow, iCol).Text, 32)
+                        APODBOR(Fa1).Code = LSet(SheetView.Cells(iRow, iCol).Text, 32)
                     Case 1
-                        APODBOR(Fa1).ex = LSet(SheetView.Cells(iRow, iCol).Text, 32)
+                        APODBOR(Fa1).Name = LSet(SheetView.Cells(iRow, iCol).Text, 32)
                     Case 2
                         ' Val reads only the leading number, so "12.5x" gives 12.5 and text with
                         ' no leading number gives 0.
-                        APODBOR(Fa1).ez = CSng(Val(SheetView.Cells(iRow, iCol).Text))
+                        APODBOR(Fa1).Value = CSng(Val(SheetView.Cells(iRow, iCol).Text))
                     Case 3
-                        APODBOR(Fa1).fa = CSng(Val(SheetView.Cells(iRow, iCol).Text))
+                        APODBOR(Fa1).Value2 = CSng(Val(SheetView.Cells(iRow, iCol).Text))
                     Case 4
                         ' CInt rounds half to even, so 2.5 becomes 2. CShort throws
                         ' OverflowException above 32767.
-                        APODBOR(Fa1).fb = CShort(CInt(Val(SheetView.Cells(iRow, iCol).Text)))
+                        APODBOR(Fa1).Count = CShort(CInt(Val(SheetView.Cells(iRow, iCol).Text)))
                 End Select
             Next
-            GridCalculator.eq(nColor, APODBOR(Fa1).ez, APODBOR(Fa1).fa, Trim(APODBOR(Fa1).ex), AisRodFind, K05, K0495,
+            GridCalculator.CalculateCable(nColor, APODBOR(Fa1).Value, APODBOR(Fa1).Value2, Trim(APODBOR(Fa1).Name), AisRodFind, K05, K0495,
                               ARazvertkaText, K15, K30, KG, criticalSolderBack, ARazm1, ARazmVText, ARazm2, Aag_angleVaried)
             ' Stores with the record the colour code computed from columns 1, 2 and 3.
-            APODBOR(Fa1).fc = CShort(nColor)
+            APODBOR(Fa1).Status = CShort(nColor)
         Next
     End Sub
 
@@ -646,7 +667,7 @@ Friend Class SpreadsheetForm
             End If
         End If
         ' Any cell change marks the table as changed, which is later merged into
-        ' GridCalculator.ek.
+        ' AppSettings.DataChanged.
         New_Row = True ' для корректного определения ошибок в любом случае
     End Sub
 
@@ -701,7 +722,7 @@ Friend Class SpreadsheetForm
                     Dim criticalSolder As Single = CSng(Val(SheetView.Cells(SheetView.ActiveRowIndex, 2).Text))
                     Dim criticalSolderFace As Single = CSng(Val(SheetView.Cells(SheetView.ActiveRowIndex, 3).Text))
                     Dim nRazrashColor As Integer
-                    GridCalculator.eq(nRazrashColor, criticalSolder, criticalSolderFace, Trim(SheetView.Cells(SheetView.ActiveRowIndex, 1).Text),
+                    GridCalculator.CalculateCable(nRazrashColor, criticalSolder, criticalSolderFace, Trim(SheetView.Cells(SheetView.ActiveRowIndex, 1).Text),
                     AisRodFind, K05, K0495, ARazvertkaText, K15, K30, KG, criticalSolderBack, ARazm1,
                     ARazmVText, ARazm2, Aag_angleVaried)
                     For i = 0 To 4
@@ -723,7 +744,7 @@ Friend Class SpreadsheetForm
 
     ''' <summary>
     ''' Builds APODBOR from the rows that pass the filter only. With no filter, APODBOR and Fa1 stay
-    ''' as they were. Here fd holds the position in the filtered list, not the sheet row.
+    ''' as they were. Here RowNo holds the position in the filtered list, not the sheet row.
     ''' </summary>
     Private Sub CollectFilteredRows()
         Dim isFiltered As Boolean
@@ -744,40 +765,40 @@ Friend Class SpreadsheetForm
                         End If
                         Fa1 = Fa1 + 1
                         ReDim Preserve APODBOR(Fa1)
-                        APODBOR(Fa1).fd = CShort(iRow)
-                        APODBOR(Fa1).ey = 0
+                        APODBOR(Fa1).RowNo = CShort(iRow)
+                        APODBOR(Fa1).Flag = 0
                     End If
                     If FilterApplied Then
                         Select Case iCol
                             Case 0
-                                APODBOR(Fa1).ew = LSet(SheetView.Cells(_filteredRows(iRow), iCol).Text, 32)
+                                APODBOR(Fa1).Code = LSet(SheetView.Cells(_filteredRows(iRow), iCol).Text, 32)
                             Case 1
-                                APODBOR(Fa1).ex = LSet(SheetView.Cells(_filteredRows(iRow), iCol).Text, 32)
+                                APODBOR(Fa1).Name = LSet(SheetView.Cells(_filteredRows(iRow), iCol).Text, 32)
                             Case 2
-                                APODBOR(Fa1).ez = CSng(Val(SheetView.Cells(_filteredRows(iRow), iCol).Text))
+                                APODBOR(Fa1).Value = CSng(Val(SheetView.Cells(_filteredRows(iRow), iCol).Text))
                             Case 3
-                                APODBOR(Fa1).fa = CSng(Val(SheetView.Cells(_filteredRows(iRow), iCol).Text))
+                                APODBOR(Fa1).Value2 = CSng(Val(SheetView.Cells(_filteredRows(iRow), iCol).Text))
                             Case 4
-                                APODBOR(Fa1).fb = CShort(CInt(Val(SheetView.Cells(_filteredRows(iRow), iCol).Text)))
+                                APODBOR(Fa1).Count = CShort(CInt(Val(SheetView.Cells(_filteredRows(iRow), iCol).Text)))
                         End Select
                     Else
                         Select Case iCol
                             Case 0
-                                APODBOR(Fa1).ew = LSet(SheetView.Cells(iRow, iCol).Text, 32)
+                                APODBOR(Fa1).Code = LSet(SheetView.Cells(iRow, iCol).Text, 32)
                             Case 1
-                                APODBOR(Fa1).ex = LSet(SheetView.Cells(iRow, iCol).Text, 32)
+                                APODBOR(Fa1).Name = LSet(SheetView.Cells(iRow, iCol).Text, 32)
                             Case 2
-                                APODBOR(Fa1).ez = CSng(Val(SheetView.Cells(iRow, iCol).Text))
+                                APODBOR(Fa1).Value = CSng(Val(SheetView.Cells(iRow, iCol).Text))
                             Case 3
-                                APODBOR(Fa1).fa = CSng(Val(SheetView.Cells(iRow, iCol).Text))
+                                APODBOR(Fa1).Value2 = CSng(Val(SheetView.Cells(iRow, iCol).Text))
                             Case 4
-                                APODBOR(Fa1).fb = CShort(CInt(Val(SheetView.Cells(iRow, iCol).Text)))
+                                APODBOR(Fa1).Count = CShort(CInt(Val(SheetView.Cells(iRow, iCol).Text)))
                         End Select
                     End If
                 Next
-                GridCalculator.eq(nColor, APODBOR(Fa1).ez, APODBOR(Fa1).fa, Trim(APODBOR(Fa1).ex), AisRodFind, K05, K0495,
+                GridCalculator.CalculateCable(nColor, APODBOR(Fa1).Value, APODBOR(Fa1).Value2, Trim(APODBOR(Fa1).Name), AisRodFind, K05, K0495,
                                   ARazvertkaText, K15, K30, KG, criticalSolderBack, ARazm1, ARazmVText, ARazm2, Aag_angleVaried)
-                APODBOR(Fa1).fc = CShort(nColor)
+                APODBOR(Fa1).Status = CShort(nColor)
             Next
         End If
     End Sub

@@ -1,0 +1,78 @@
+''' <summary>
+''' SpreadEditorForm, the three-column list: its store, import and export, and the measurement
+''' names of Button3.
+''' </summary>
+Public Class ListEditorTests
+	Private Shared ReadOnly Rows(,) As String = {{"a", "b"}, {"1", "2"}, {"x", ""}}
+
+	Private Shared Function Open() As SpreadEditorForm
+		Dim form As New SpreadEditorForm With {.Tag = StringTable.ReadText8788Length8()}
+		form.Show()
+		Application.DoEvents()
+		Return form
+	End Function
+
+	Private Shared Sub Fill(form As SpreadEditorForm)
+		For r As Integer = 0 To 1
+			For c As Integer = 0 To 2
+				form.SheetView1.Cells(r, c).Text = Rows(c, r)
+			Next
+		Next
+	End Sub
+
+	Private Shared Sub AssertRows(form As SpreadEditorForm)
+		For r As Integer = 0 To 2
+			For c As Integer = 0 To 2
+				Assert.Equal(If(r < 2, Rows(c, r), ""), form.SheetView1.Cells(r, c).Text)
+			Next
+		Next
+	End Sub
+
+	''' <summary>Closes the next file dialog with the given file chosen.</summary>
+	Private Shared Sub ChooseFile(file As String)
+		TestUi.WhenModal(Sub(dialog)
+							 Dim owner As CommonDialog = GetType(Form).Assembly.GetType("System.Windows.Forms.CommonDialog+DialogForm").GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialog)
+							 DirectCast(owner, FileDialog).FileName = file
+							 dialog.DialogResult = DialogResult.OK
+						 End Sub)
+	End Sub
+
+	<Fact>
+	Sub SavedListReopensTheSame()
+		TestUi.UseTempFolders()
+		Dim form As SpreadEditorForm = Open()
+		Fill(form)
+		form.Button1.PerformClick()
+		Assert.False(form.Visible)
+		AssertRows(Open())
+		TestUi.CloseAll()
+	End Sub
+
+	<Fact>
+	Sub ExportedFileImportsBack()
+		Dim file As String = TestUi.UseTempFolders() & "list.txt"
+		Dim form As SpreadEditorForm = Open()
+		Fill(form)
+		ChooseFile(file)
+		form.SaveMenuItem.PerformClick()
+		form.SheetView1.Cells(0, 0).Text = "changed"
+		ChooseFile(file)
+		form.ReadMenuItem.PerformClick()
+		AssertRows(form)
+		TestUi.CloseAll()
+	End Sub
+
+	<Fact>
+	Sub Button3FillsEachMeasurementNameOnce()
+		TestUi.UseTempFolders()
+		Dim rows(3) As GridCalculator.GridRow
+		rows(1).Name = "X" : rows(2).Name = "Y" : rows(3).Name = "X"
+		GridCalculator.TableFileIO(1, 3, rows, Nothing)
+		Dim form As SpreadEditorForm = Open()
+		Fill(form)
+		form.Button3.PerformClick()
+		Assert.Equal({"X", "Y", ""}, {form.SheetView1.Cells(0, 0).Text, form.SheetView1.Cells(1, 0).Text, form.SheetView1.Cells(2, 0).Text})
+		Assert.Equal("", form.SheetView1.Cells(0, 1).Text)
+		TestUi.CloseAll()
+	End Sub
+End Class
