@@ -44,14 +44,14 @@ Partial Class MainForm
     '
     Me.PathInput.Location = New System.Drawing.Point(12, 20)
     Me.PathInput.Name = "PathInput"
-    Me.PathInput.Size = New System.Drawing.Size(340, 19)
+    Me.PathInput.Size = New System.Drawing.Size(380, 19)
     Me.PathInput.TabIndex = 0
     '
     'BrowseAction
     '
-    Me.BrowseAction.Location = New System.Drawing.Point(360, 18)
+    Me.BrowseAction.Location = New System.Drawing.Point(400, 18)
     Me.BrowseAction.Name = "BrowseAction"
-    Me.BrowseAction.Size = New System.Drawing.Size(84, 23)
+    Me.BrowseAction.Size = New System.Drawing.Size(90, 23)
     Me.BrowseAction.TabIndex = 1
     Me.BrowseAction.Text = "BrowseAction"
     Me.BrowseAction.UseVisualStyleBackColor = True
@@ -71,7 +71,7 @@ Partial Class MainForm
     Me.PathPanel.Controls.Add(Me.HintCaption)
     Me.PathPanel.Location = New System.Drawing.Point(12, 12)
     Me.PathPanel.Name = "PathPanel"
-    Me.PathPanel.Size = New System.Drawing.Size(456, 70)
+    Me.PathPanel.Size = New System.Drawing.Size(502, 70)
     Me.PathPanel.TabIndex = 0
     Me.PathPanel.TabStop = False
     Me.PathPanel.Text = "PathPanel"
@@ -80,14 +80,14 @@ Partial Class MainForm
     '
     Me.FilterInput.Location = New System.Drawing.Point(12, 20)
     Me.FilterInput.Name = "FilterInput"
-    Me.FilterInput.Size = New System.Drawing.Size(300, 19)
+    Me.FilterInput.Size = New System.Drawing.Size(340, 19)
     Me.FilterInput.TabIndex = 0
     '
     'ExtensionPicker
     '
-    Me.ExtensionPicker.Location = New System.Drawing.Point(320, 20)
+    Me.ExtensionPicker.Location = New System.Drawing.Point(360, 20)
     Me.ExtensionPicker.Name = "ExtensionPicker"
-    Me.ExtensionPicker.Size = New System.Drawing.Size(124, 20)
+    Me.ExtensionPicker.Size = New System.Drawing.Size(130, 20)
     Me.ExtensionPicker.TabIndex = 1
     '
     'OptionsPanel
@@ -96,7 +96,7 @@ Partial Class MainForm
     Me.OptionsPanel.Controls.Add(Me.ExtensionPicker)
     Me.OptionsPanel.Location = New System.Drawing.Point(12, 88)
     Me.OptionsPanel.Name = "OptionsPanel"
-    Me.OptionsPanel.Size = New System.Drawing.Size(456, 52)
+    Me.OptionsPanel.Size = New System.Drawing.Size(502, 52)
     Me.OptionsPanel.TabIndex = 1
     Me.OptionsPanel.TabStop = False
     Me.OptionsPanel.Text = "OptionsPanel"
@@ -105,7 +105,7 @@ Partial Class MainForm
     '
     Me.ScanProgress.Location = New System.Drawing.Point(12, 150)
     Me.ScanProgress.Name = "ScanProgress"
-    Me.ScanProgress.Size = New System.Drawing.Size(456, 20)
+    Me.ScanProgress.Size = New System.Drawing.Size(502, 20)
     Me.ScanProgress.Step = 1
     Me.ScanProgress.TabIndex = 2
     '
@@ -113,59 +113,59 @@ Partial Class MainForm
     '
     Me.StatusText.Location = New System.Drawing.Point(12, 176)
     Me.StatusText.Name = "StatusText"
-    Me.StatusText.Size = New System.Drawing.Size(456, 20)
+    Me.StatusText.Size = New System.Drawing.Size(502, 30)
     Me.StatusText.TabIndex = 3
     '
     'ScanAction
     '
-    Me.ScanAction.Location = New System.Drawing.Point(12, 206)
+    Me.ScanAction.Location = New System.Drawing.Point(12, 212)
     Me.ScanAction.Name = "ScanAction"
-    Me.ScanAction.Size = New System.Drawing.Size(75, 28)
+    Me.ScanAction.Size = New System.Drawing.Size(82, 28)
     Me.ScanAction.TabIndex = 4
     Me.ScanAction.Text = "ScanAction"
     Me.ScanAction.UseVisualStyleBackColor = True
     '
     'ActionButton
     '
-    Me.ActionButton.Location = New System.Drawing.Point(88, 206)
+    Me.ActionButton.Location = New System.Drawing.Point(96, 212)
     Me.ActionButton.Name = "ActionButton"
-    Me.ActionButton.Size = New System.Drawing.Size(75, 28)
+    Me.ActionButton.Size = New System.Drawing.Size(82, 28)
     Me.ActionButton.TabIndex = 5
     Me.ActionButton.Text = "ActionButton"
     Me.ActionButton.UseVisualStyleBackColor = True
     '
     'DeleteAction
     '
-    Me.DeleteAction.Location = New System.Drawing.Point(164, 206)
+    Me.DeleteAction.Location = New System.Drawing.Point(180, 212)
     Me.DeleteAction.Name = "DeleteAction"
-    Me.DeleteAction.Size = New System.Drawing.Size(75, 28)
+    Me.DeleteAction.Size = New System.Drawing.Size(82, 28)
     Me.DeleteAction.TabIndex = 6
     Me.DeleteAction.Text = "DeleteAction"
     Me.DeleteAction.UseVisualStyleBackColor = True
     '
     'CancelAction
     '
-    Me.CancelAction.Location = New System.Drawing.Point(240, 206)
+    Me.CancelAction.Location = New System.Drawing.Point(264, 212)
     Me.CancelAction.Name = "CancelAction"
-    Me.CancelAction.Size = New System.Drawing.Size(75, 28)
+    Me.CancelAction.Size = New System.Drawing.Size(82, 28)
     Me.CancelAction.TabIndex = 7
     Me.CancelAction.Text = "CancelAction"
     Me.CancelAction.UseVisualStyleBackColor = True
     '
     'HelpAction
     '
-    Me.HelpAction.Location = New System.Drawing.Point(316, 206)
+    Me.HelpAction.Location = New System.Drawing.Point(348, 212)
     Me.HelpAction.Name = "HelpAction"
-    Me.HelpAction.Size = New System.Drawing.Size(75, 28)
+    Me.HelpAction.Size = New System.Drawing.Size(82, 28)
     Me.HelpAction.TabIndex = 8
     Me.HelpAction.Text = "HelpAction"
     Me.HelpAction.UseVisualStyleBackColor = True
     '
     'ExitAction
     '
-    Me.ExitAction.Location = New System.Drawing.Point(392, 206)
+    Me.ExitAction.Location = New System.Drawing.Point(432, 212)
     Me.ExitAction.Name = "ExitAction"
-    Me.ExitAction.Size = New System.Drawing.Size(75, 28)
+    Me.ExitAction.Size = New System.Drawing.Size(82, 28)
     Me.ExitAction.TabIndex = 9
     Me.ExitAction.Text = "ExitAction"
     Me.ExitAction.UseVisualStyleBackColor = True
@@ -174,7 +174,7 @@ Partial Class MainForm
     '
     Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 12.0!)
     Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-    Me.ClientSize = New System.Drawing.Size(480, 246)
+    Me.ClientSize = New System.Drawing.Size(526, 252)
     Me.Controls.Add(Me.PathPanel)
     Me.Controls.Add(Me.OptionsPanel)
     Me.Controls.Add(Me.ScanProgress)

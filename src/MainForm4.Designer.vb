@@ -96,7 +96,7 @@ Partial Class MainForm4
         Me.Label8.Location = New System.Drawing.Point(140, 80)
         Me.Label8.Name = "Label8"
         Me.Label8.Size = New System.Drawing.Size(100, 20)
-        Me.Label8.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.Label8.TextAlign = System.Drawing.ContentAlignment.TopRight
         Me.Label8.TabIndex = 7
         Me.Label8.Text = "Label8"
         '
@@ -129,7 +129,7 @@ Partial Class MainForm4
         Me.Label5.Location = New System.Drawing.Point(140, 52)
         Me.Label5.Name = "Label5"
         Me.Label5.Size = New System.Drawing.Size(100, 20)
-        Me.Label5.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.Label5.TextAlign = System.Drawing.ContentAlignment.TopRight
         Me.Label5.TabIndex = 4
         Me.Label5.Text = "Label5"
         '
@@ -154,7 +154,7 @@ Partial Class MainForm4
         Me.Label2.Location = New System.Drawing.Point(140, 24)
         Me.Label2.Name = "Label2"
         Me.Label2.Size = New System.Drawing.Size(100, 20)
-        Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.Label2.TextAlign = System.Drawing.ContentAlignment.TopRight
         Me.Label2.TabIndex = 1
         Me.Label2.Text = "Label2"
         '
@@ -181,7 +181,7 @@ Partial Class MainForm4
         Me.MinimizeBox = False
         Me.Name = "MainForm4"
         Me.ShowInTaskbar = False
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "MainForm4"
         Me.GroupBox1.ResumeLayout(False)
         Me.ResumeLayout(False)

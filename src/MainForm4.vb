@@ -79,9 +79,10 @@ Friend Class MainForm4
     ''' Runs the fit once. Each section is the largest first side by the largest second side of the
     ''' types with stock, so the first of them always fits unturned and every section places at
     ''' least one piece. Sections are filled through pnSection until no piece is left, PndOrder is
-    ''' full or MODerr asks to stop; fg_buildModify is set meanwhile.
+    ''' full or MODerr asks to stop; fg_buildModify is set meanwhile. Shown runs it too, because
+    ''' Mono raises Activated only through a window manager; IsFinished keeps it to one run.
     ''' </summary>
-    Private Sub FormLOTSplit_Activated(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub FormLOTSplit_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
         Dim X As Integer, JS As Integer, JE As Integer
         Dim RA As Single, RC As Single
         Dim Bp As String = ""

@@ -227,13 +227,14 @@ Friend Class MainForm6
     End Sub
 
     ''' <summary>
-    ''' F1 shows help and Escape closes through Button4, as the sibling forms handle them.
+    ''' F1 shows help and Escape closes through Button4, as the sibling forms handle them. While the
+    ''' grid itself has the focus, its PreviewKeyDown has already shown help for F1.
     ''' </summary>
     Private Sub MainForm6_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
 
         Select Case e.KeyCode
             Case System.Windows.Forms.Keys.F1
-                AppSettings.ShowHelp()
+                If Not Spread.Focused Then AppSettings.ShowHelp()
             Case System.Windows.Forms.Keys.Escape
                 Button4.PerformClick()
         End Select

@@ -84,6 +84,11 @@ Partial Class MainForm7
         Me.SheetView.SheetName = "Sheet1"
         Me.SheetView.ColumnCount = 5
         Me.SheetView.RowCount = 1000
+        Me.SheetView.Columns.Get(0).Width = 180.0!
+        Me.SheetView.Columns.Get(1).Width = 90.0!
+        Me.SheetView.Columns.Get(2).Width = 90.0!
+        Me.SheetView.Columns.Get(3).Width = 90.0!
+        Me.SheetView.Columns.Get(4).Width = 90.0!
         '
         'Button1
         '

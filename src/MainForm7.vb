@@ -48,6 +48,8 @@ Partial Friend Class MainForm7
         ' other typed in.
         comb.Editable = True
         combIP.Editable = True
+        comb.EditorValue = FarPoint.Win.Spread.CellType.EditorValue.Item
+        combIP.EditorValue = FarPoint.Win.Spread.CellType.EditorValue.Item
         SheetView.Columns(1).CellType = comb
         SheetView.Columns(2).CellType = combIP
         ' The right-click menu runs the Edit menu's commands.

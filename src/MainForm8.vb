@@ -52,6 +52,8 @@ Partial Public Class MainForm8
                     ' least the field count plus one.
                     set_list(rtncnt) = outbuf
                     outbuf = ""
+                Else
+                    outbuf = outbuf & delimstring
                 End If
             Else
                 outbuf = outbuf & Mid(nowval, i, 1)

@@ -73,37 +73,29 @@ Partial Class MainForm9
     ''' Reads the inspection lines and groups them by inspection file: dataNum is the highest file
     ''' number, KJLine(0, n) the line count of file n, and for its k-th line KJDataFil(k, n) is the
     ''' line's row in TenkenRows and KJLine(k, n) that row, or NoLine when the part code is blank.
-    ''' The other outputs are sized to the files; the lines hold no values for them.
+    ''' NowRow is the number of lines read; the other outputs are sized to the files, as the lines
+    ''' hold no values for them.
     ''' </summary>
     Private Sub KensaTenkenData(ByVal mode As Integer, ByRef dataNum As Integer, ByRef KJData() As String, ByRef JyutyuLast() As Single, ByRef SeizoLast(,) As Single, ByRef DansaSeizo(,) As Single, ByRef KJLine(,) As Integer, ByRef KJDataFil(,) As String, ByRef NowRow As Integer, ByRef PtnSu() As Integer)
         Dim r As Integer
         Dim n As Integer
         Dim k As Integer
-        Dim maxLine As Integer
 
         ListFileIO(mode, TenkenRows, KensaFile("tenken.dat"), 1)
         NowRow = UBound(TenkenRows, 2) + 1
         dataNum = 0
-        For r = 0 To UBound(TenkenRows, 2)
+        For r = 0 To NowRow - 1
             dataNum = Math.Max(dataNum, CInt(Val(TenkenRows(1, r))))
         Next
-        ' PtnSu(n) counts the lines of file n; the largest count sizes the line arrays.
-        ReDim PtnSu(dataNum)
-        maxLine = 0
-        For r = 0 To UBound(TenkenRows, 2)
-            n = CInt(Val(TenkenRows(1, r)))
-            If n > 0 Then
-                PtnSu(n) = PtnSu(n) + 1
-                maxLine = Math.Max(maxLine, PtnSu(n))
-            End If
-        Next
+        ' No file has more lines than were read, so NowRow bounds the line index.
         ReDim KJData(dataNum)
         ReDim JyutyuLast(dataNum)
-        ReDim SeizoLast(maxLine, dataNum)
-        ReDim DansaSeizo(maxLine, dataNum)
-        ReDim KJLine(maxLine, dataNum)
-        ReDim KJDataFil(maxLine, dataNum)
-        For r = 0 To UBound(TenkenRows, 2)
+        ReDim PtnSu(dataNum)
+        ReDim SeizoLast(NowRow, dataNum)
+        ReDim DansaSeizo(NowRow, dataNum)
+        ReDim KJLine(NowRow, dataNum)
+        ReDim KJDataFil(NowRow, dataNum)
+        For r = 0 To NowRow - 1
             n = CInt(Val(TenkenRows(1, r)))
             If n > 0 Then
                 k = KJLine(0, n) + 1

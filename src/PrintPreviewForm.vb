@@ -253,7 +253,12 @@ Public Class PrintPreviewForm
         ReportPrinter.ApplyPageOrientation(e, _documentHost)
     End Sub
 
+    ''' <summary>
+    ''' Mono's preview leaves its own print controller on the document, so the document gets the
+    ''' printer's controller back before printing_set_printers prints it.
+    ''' </summary>
     Private Sub PrintCommand_Click(ByVal sender As Object, ByVal e As EventArgs)
+        _documentHost.PrintController = New PrintControllerWithStatusDialog(New StandardPrintController())
         DetachPageHandlers()
         printing_set_printers(sender, e)
     End Sub

@@ -30,25 +30,23 @@ Private Sub DrawTextCommand(ByRef e As System.Drawing.Printing.PrintPageEventArg
       Case Else : textFormat.LineAlignment = StringAlignment.Far
    End Select
 
-   ' Mono's GDI+ places text as if the page unit were the pixel, so text is drawn in pixels,
-   ' converted from points by the device's resolution, and the page unit is set back after.
-   x = x * e.Graphics.DpiX / 72
-   width = width * e.Graphics.DpiX / 72
-   y = y * e.Graphics.DpiY / 72
-   e.Graphics.PageUnit = GraphicsUnit.Pixel
+   ' The text is filled as a path: Mono's GDI+ places DrawString text as if the page unit were
+   ' the device's own, while paths follow the Point unit like every other command.
    SplitColorCode(fontColorCode, red, green, blue)
-   Using textFont As New Font(fontFace, fontSize), textBrush As New SolidBrush(Color.FromArgb(fontColorAlpha, red, green, blue))
+   Using textFont As New Font(fontFace, fontSize), textBrush As New SolidBrush(Color.FromArgb(fontColorAlpha, red, green, blue)), textPath As New System.Drawing.Drawing2D.GraphicsPath()
       If width = 0 Then
-         e.Graphics.DrawString(parts(5), textFont, textBrush, x, y, textFormat)
+         textPath.AddString(parts(5), textFont.FontFamily, textFont.Style, fontSize, New PointF(x, y), textFormat)
       Else
          ' Near, Center and Far are 0, 1 and 2, so the box starts that many half widths (or half
          ' line heights) before the point.
-         Dim height As Single = textFont.GetHeight(e.Graphics)
+         Dim height As Single = fontSize * textFont.FontFamily.GetLineSpacing(textFont.Style) / textFont.FontFamily.GetEmHeight(textFont.Style)
          Dim box As New RectangleF(x - width * textFormat.Alignment / 2, y - height * textFormat.LineAlignment / 2, width, height)
-         e.Graphics.DrawString(parts(5), textFont, textBrush, box, textFormat)
+         textPath.AddString(parts(5), textFont.FontFamily, textFont.Style, fontSize, box, textFormat)
+         e.Graphics.SetClip(box)
       End If
+      e.Graphics.FillPath(textBrush, textPath)
+      e.Graphics.ResetClip()
    End Using
-   e.Graphics.PageUnit = GraphicsUnit.Point
 End Sub
 
 ''' <summary>

@@ -88,6 +88,11 @@ Partial Class SpreadsheetForm
         Me.SheetView.SheetName = "SheetView"
         Me.SheetView.ColumnCount = 5
         Me.SheetView.RowCount = 3000
+        Me.SheetView.Columns.Get(0).AllowAutoFilter = True
+        Me.SheetView.Columns.Get(1).AllowAutoFilter = True
+        Me.SheetView.Columns.Get(2).AllowAutoFilter = True
+        Me.SheetView.Columns.Get(3).AllowAutoFilter = True
+        Me.SheetView.Columns.Get(4).AllowAutoFilter = True
         '
         'FirstButton
         '

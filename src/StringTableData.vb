@@ -13,6 +13,10 @@ Partial Friend NotInheritable Class StringTable
 			data(i) = CByte(c And &HFF)
 			data(i + 1) = CByte(c >> 8)
 		Next
+		' The project folder is ReadText768Length8; ReadText768Length10 is that folder with the
+		' separator that Dir(folder) and the copies into it need.
+		data(776) = CByte(AscW(IO.Path.DirectorySeparatorChar))
+		data(777) = 0
 		_encodedData = data
 		_textEncoding = System.Text.Encoding.Unicode
 	End Sub

@@ -66,7 +66,18 @@ Namespace FarPoint.Win.Spread.CellType
     Public Class ComboBoxCellType
         Inherits BaseCellType
 
-        Public Property Items As String() = New String() {}
+        Private _items As String() = New String() {}
+
+        ''' <summary>The list; Nothing counts as empty.</summary>
+        Public Property Items As String()
+            Get
+                Return _items
+            End Get
+            Set(value As String())
+                _items = If(value, New String() {})
+            End Set
+        End Property
+
         ''' <summary>True lets the user type text that is not in Items.</summary>
         Public Property Editable As Boolean
         Public Property EditorValue As EditorValue = EditorValue.Index

@@ -39,8 +39,9 @@ Namespace FarPoint.Win.Spread
         Private ReadOnly _hbar As New HScrollBar()
         Private ReadOnly _textEditor As CellTextBox
         Private ReadOnly _comboEditor As CellComboBox
-        ''' <summary>The open editor, Nothing when not editing.</summary>
+        ''' <summary>The open editor, Nothing when not editing, and the cell it edits.</summary>
         Private _editor As Control
+        Private _editRow, _editCol As Integer
         Private _closing, _starting As Boolean
         ''' <summary>First shown row (index into the visible rows) and first shown column.</summary>
         Private _topRow, _leftCol As Integer
@@ -59,6 +60,9 @@ Namespace FarPoint.Win.Spread
             Controls.AddRange(New Control() {_textEditor, _comboEditor, _vbar, _hbar})
             AddHandler _vbar.ValueChanged, Sub() ScrollTo(_vbar.Value, _leftCol)
             AddHandler _hbar.ValueChanged, Sub() ScrollTo(_topRow, _hbar.Value)
+            ' Keys stay with the grid after a scroll bar is clicked.
+            AddHandler _vbar.GotFocus, Sub() Focus()
+            AddHandler _hbar.GotFocus, Sub() Focus()
         End Sub
 
         ''' <summary>The sheet shown (the first one), Nothing while there is none.</summary>
@@ -119,12 +123,12 @@ Namespace FarPoint.Win.Spread
         Public Sub StartCellEditing(e As EventArgs, selectAll As Boolean)
             Dim sheet As SheetView = ActiveSheet
             If EditMode OrElse sheet Is Nothing OrElse sheet.RowCount = 0 OrElse sheet.ColumnCount = 0 Then Return
-            Dim row As Integer = sheet.ActiveRowIndex
-            Dim col As Integer = sheet.ActiveColumnIndex
-            If sheet.IsLocked(row, col) Then Return
+            _editRow = sheet.ActiveRowIndex
+            _editCol = sheet.ActiveColumnIndex
+            If sheet.IsLocked(_editRow, _editCol) Then Return
             ShowActiveCell(VerticalPosition.Nearest, HorizontalPosition.Nearest)
-            Dim text As String = sheet.TextAt(row, col)
-            Dim combo As ComboBoxCellType = TryCast(sheet.GetCellType(row, col), ComboBoxCellType)
+            Dim text As String = sheet.TextAt(_editRow, _editCol)
+            Dim combo As ComboBoxCellType = TryCast(sheet.GetCellType(_editRow, _editCol), ComboBoxCellType)
             _starting = True
             If combo IsNot Nothing Then
                 _comboEditor.Items.Clear()
@@ -137,14 +141,12 @@ Namespace FarPoint.Win.Spread
                 _textEditor.Text = text
                 _editor = _textEditor
             End If
-            Dim bounds As Rectangle = CellBounds(sheet, row, col)
+            Dim bounds As Rectangle = CellBounds(sheet, _editRow, _editCol)
             _editor.Font = Font
             _editor.SetBounds(bounds.X + 1, bounds.Y + 1, Math.Max(bounds.Width - 1, 8), Math.Max(bounds.Height - 1, 8))
             _editor.Visible = True
             _editor.Focus()
-            If _editor Is _textEditor Then
-                If EditModeReplace OrElse selectAll Then _textEditor.SelectAll() Else _textEditor.Select(_textEditor.TextLength, 0)
-            End If
+            PlaceCaret(EditModeReplace OrElse selectAll)
             _starting = False
             RaiseEvent EditModeOn(Me, EventArgs.Empty)
         End Sub
@@ -152,10 +154,9 @@ Namespace FarPoint.Win.Spread
         ''' <summary>Closes the editor, writing its text into the cell. False when no editor was open.</summary>
         Public Function StopCellEditing() As Boolean
             If _editor Is Nothing OrElse _closing Then Return False
-            Dim sheet As SheetView = ActiveSheet
             _closing = True
             Try
-                sheet.Cells(sheet.ActiveRowIndex, sheet.ActiveColumnIndex).Text = _editor.Text
+                ActiveSheet.Cells(_editRow, _editCol).Text = _editor.Text
                 CloseEditor()
             Finally
                 _closing = False
@@ -178,7 +179,7 @@ Namespace FarPoint.Win.Spread
             RaiseEvent EditModeOff(Me, EventArgs.Empty)
             Dim editor As Control = _editor
             _editor = Nothing
-            Focus()
+            If editor.ContainsFocus Then Focus()
             editor.Visible = False
             Invalidate()
         End Sub
@@ -188,13 +189,24 @@ Namespace FarPoint.Win.Spread
             MyBase.OnKeyPress(e)
             If e.Handled OrElse EditMode OrElse Char.IsControl(e.KeyChar) Then Return
             StartCellEditing(e, False)
-            If _editor Is _textEditor Then
-                _textEditor.Text = If(EditModeReplace, "", _textEditor.Text) & e.KeyChar
-                _textEditor.Select(_textEditor.TextLength, 0)
-            ElseIf _editor Is _comboEditor Then
+            If _editor Is _comboEditor AndAlso _comboEditor.DropDownStyle = ComboBoxStyle.DropDownList Then
+                Dim index As Integer = _comboEditor.FindString(e.KeyChar)
+                If index >= 0 Then _comboEditor.SelectedIndex = index
                 _comboEditor.DroppedDown = True
+            ElseIf _editor IsNot Nothing Then
+                _editor.Text = If(EditModeReplace, "", _editor.Text) & e.KeyChar
+                PlaceCaret(False)
             End If
             e.Handled = True
+        End Sub
+
+        ''' <summary>Puts the editor's caret after its text, or selects the text.</summary>
+        Private Sub PlaceCaret(selectAll As Boolean)
+            If _editor Is _textEditor Then
+                _textEditor.Select(If(selectAll, 0, _textEditor.TextLength), If(selectAll, _textEditor.TextLength, 0))
+            ElseIf _comboEditor.DropDownStyle = ComboBoxStyle.DropDown Then
+                _comboEditor.Select(If(selectAll, 0, _comboEditor.Text.Length), If(selectAll, _comboEditor.Text.Length, 0))
+            End If
         End Sub
 
         ''' <summary>Keys the editor leaves to the grid, after the editor's KeyDown handlers.</summary>
@@ -223,8 +235,7 @@ Namespace FarPoint.Win.Spread
 
         Friend Sub EditorSelectionChanged()
             If _starting OrElse _editor IsNot _comboEditor Then Return
-            Dim sheet As SheetView = ActiveSheet
-            RaiseEvent ComboSelChange(Me, New EditorNotifyEventArgs(sheet.ActiveRowIndex, sheet.ActiveColumnIndex, _comboEditor))
+            RaiseEvent ComboSelChange(Me, New EditorNotifyEventArgs(_editRow, _editCol, _comboEditor))
         End Sub
 
 #End Region
@@ -319,7 +330,8 @@ Namespace FarPoint.Win.Spread
 
         Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
             MyBase.OnMouseDown(e)
-            Focus()
+            ' While editing, the editor keeps the focus until the click closes it.
+            If Not EditMode Then Focus()
             Dim sheet As SheetView = ActiveSheet
             Dim row, col As Integer
             Dim area As Integer = HitTest(e.Location, row, col)
@@ -528,20 +540,9 @@ Namespace FarPoint.Win.Spread
             If bar.Value <> value Then bar.Value = Math.Min(value, maximum)
         End Sub
 
-        ''' <summary>The sheet changed: keep the first row in range and repaint.</summary>
+        ''' <summary>The sheet changed: repaint (which keeps the first row and column in range).</summary>
         Friend Sub SheetChanged()
-            Dim sheet As SheetView = ActiveSheet
-            If sheet IsNot Nothing Then
-                Dim count As Integer = sheet.RowFilter.VisibleRows().Count
-                _topRow = Math.Max(0, Math.Min(_topRow, count - RowsFit()))
-                _leftCol = Math.Max(0, Math.Min(_leftCol, sheet.ColumnCount - 1))
-            End If
             Invalidate()
-        End Sub
-
-        Protected Overrides Sub OnResize(e As EventArgs)
-            MyBase.OnResize(e)
-            SheetChanged()
         End Sub
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
@@ -550,9 +551,11 @@ Namespace FarPoint.Win.Spread
             Dim sheet As SheetView = ActiveSheet
             g.Clear(SystemColors.AppWorkspace)
             If sheet Is Nothing Then Return
+            Dim visible As List(Of Integer) = sheet.RowFilter.VisibleRows()
+            _topRow = Math.Max(0, Math.Min(_topRow, visible.Count - RowsFit()))
+            _leftCol = Math.Max(0, Math.Min(_leftCol, sheet.ColumnCount - 1))
             UpdateScrollBars()
             Dim area As Rectangle = DataArea
-            Dim visible As List(Of Integer) = sheet.RowFilter.VisibleRows()
             Dim sel As DefaultSheetSelectionModel = sheet.Models.Selection
             Dim rh As Integer = RowHeight
             Dim lastCol As Integer = _leftCol - 1

@@ -28,12 +28,11 @@ Public Class ListEditorTests
 		Next
 	End Sub
 
-	''' <summary>Closes the next file dialog with the given file chosen.</summary>
+	''' <summary>Chooses the file in the next file dialog, as a user types it and accepts.</summary>
 	Private Shared Sub ChooseFile(file As String)
 		TestUi.WhenModal(Sub(dialog)
-							 Dim owner As CommonDialog = GetType(Form).Assembly.GetType("System.Windows.Forms.CommonDialog+DialogForm").GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialog)
-							 DirectCast(owner, FileDialog).FileName = file
-							 dialog.DialogResult = DialogResult.OK
+							 dialog.Controls.OfType(Of ComboBox)().Last(Function(c) c.GetType() Is GetType(ComboBox)).Text = file
+							 DirectCast(dialog.AcceptButton, Button).PerformClick()
 						 End Sub)
 	End Sub
 

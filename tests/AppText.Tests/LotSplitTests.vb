@@ -50,6 +50,7 @@ Public Class LotSplitTests
 		Assert.Equal({0, 1, 0}, CType(Field(f, "fPNCnt"), Integer()).Skip(1))
 		Assert.Equal("1", f.Label5.Text)
 		Assert.False(GridCalculator.fg_buildModify)
+		GridCalculator.MODerr = False
 		TestUi.CloseAll()
 	End Sub
 End Class

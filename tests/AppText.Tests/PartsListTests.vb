@@ -16,7 +16,7 @@ Public Class PartsListTests
 		For i As Integer = 0 To files.Length - 1 Step 2
 			Dim counts() As Short = files(i + 1)
 			Using w As New IO.BinaryWriter(IO.File.Create(IO.Path.Combine(folder, files(i))))
-				w.Write(New Byte(27) {})
+				w.Write(New Byte(31) {})
 				For k As Integer = 0 To 3000
 					w.Write(CShort(If(k = 0, counts.Length, If(k <= counts.Length, counts(k - 1), 0))))
 					w.Write(CShort(0))
