@@ -228,13 +228,13 @@ Friend Class MainForm6
 
     ''' <summary>
     ''' F1 shows help and Escape closes through Button4, as the sibling forms handle them. While the
-    ''' grid itself has the focus, its PreviewKeyDown has already shown help for F1.
+    ''' grid itself is the active control, its PreviewKeyDown has already shown help for F1.
     ''' </summary>
     Private Sub MainForm6_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
 
         Select Case e.KeyCode
             Case System.Windows.Forms.Keys.F1
-                If Not Spread.Focused Then AppSettings.ShowHelp()
+                If Me.ActiveControl IsNot Spread Then AppSettings.ShowHelp()
             Case System.Windows.Forms.Keys.Escape
                 Button4.PerformClick()
         End Select

@@ -56,11 +56,15 @@ Partial Class PrintPreviewForm
         '
         'PreviewDialog
         '
-        Me.PreviewDialog.ClientSize = New System.Drawing.Size(600, 700)
+        Me.PreviewDialog.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                        Or System.Windows.Forms.AnchorStyles.Left) _
+                        Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.PreviewDialog.Document = Me.DocumentSource
-        Me.PreviewDialog.Location = New System.Drawing.Point(336, 0)
+        Me.PreviewDialog.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+        Me.PreviewDialog.Location = New System.Drawing.Point(324, 0)
         Me.PreviewDialog.Name = "PreviewDialog"
-        Me.PreviewDialog.StartPosition = System.Windows.Forms.FormStartPosition.Manual
+        Me.PreviewDialog.Size = New System.Drawing.Size(600, 700)
+        Me.PreviewDialog.TopLevel = False
         '
         'OptionsGroupControl
         '
@@ -158,18 +162,17 @@ Partial Class PrintPreviewForm
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(324, 258)
+        Me.ClientSize = New System.Drawing.Size(924, 700)
+        Me.Controls.Add(Me.PreviewDialog)
         Me.Controls.Add(Me.OrientationGroupControl)
         Me.Controls.Add(Me.OptionsGroupControl)
         Me.Controls.Add(Me.PaperSizeSelector)
         Me.Controls.Add(Me.InfoLabelControl)
         Me.Controls.Add(Me.PrintCommand)
         Me.Controls.Add(Me.CloseCommand)
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
-        Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "PrintPreviewForm"
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Tag = ""
         Me.Text = "PrintPreviewForm"
         Me.OptionsGroupControl.ResumeLayout(False)

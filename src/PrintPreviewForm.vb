@@ -97,33 +97,33 @@ Public Class PrintPreviewForm
     ''' <summary>
     ''' Takes this form's document, print dialog and preview as the shared hosts (printing disposes
     ''' the ones before), offers the printer's paper sizes and the orientation, builds the report
-    ''' that _paperCode asks for and shows it in the preview beside this form.
+    ''' that _paperCode asks for and shows it in the preview beside the options.
     ''' </summary>
     Private Sub PrintPreviewForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        ' Closing the preview disposes it, and a default instance opens again after that.
-        If PreviewDialog.IsDisposed Then
-            PreviewDialog = New PrintPreviewDialog()
-            PreviewDialog.Document = DocumentSource
-        End If
         _documentHost = DocumentSource
         _dialogHost = PrintDialogBox
         _previewHost = PreviewDialog
         GridCalculator.ActiveDocument = _documentHost
         ' The preview records every page end, which the print dialog's page range starts from.
         GridCalculator.SplitMode = 0
-        DetachPageHandlers()
         AddHandler _documentHost.QueryPageSettings, AddressOf Document_QueryPageSettings
         AddHandler _documentHost.PrintPage, AddressOf Document_PrintPage
         AddHandler _previewHost.PrintPreviewControl.MouseWheel, AddressOf PreviewControl_MouseWheel
         AddHandler _previewHost.PrintPreviewControl.PreviewKeyDown, AddressOf PreviewControl_PreviewKeyDown
-        PaperSizeSelector.Items.Clear()
         For Each paper As PaperSize In _documentHost.PrinterSettings.PaperSizes
             PaperSizeSelector.Items.Add(paper.PaperName)
         Next
         PaperSizeSelector.SelectedItem = _documentHost.DefaultPageSettings.PaperSize.PaperName
         LandscapeOption.Checked = _documentHost.DefaultPageSettings.Landscape
         BuildReport()
-        _previewHost.Show(Me)
+        _previewHost.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Closing disposes the form and its preview, so an opener's default instance starts afresh.
+    ''' </summary>
+    Private Sub PrintPreviewForm_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
+        Me.Dispose()
     End Sub
 
     ''' <summary>
@@ -159,15 +159,6 @@ Public Class PrintPreviewForm
         End Select
         ReportPrinter.AppendFlagCommand(False, paperName, orientation)
         _previewHost.PrintPreviewControl.InvalidatePreview()
-    End Sub
-
-    ''' <summary>
-    ''' printing_set_printers attaches the page handlers itself, so they are taken off first
-    ''' wherever they may already be attached.
-    ''' </summary>
-    Private Sub DetachPageHandlers()
-        RemoveHandler _documentHost.QueryPageSettings, AddressOf Document_QueryPageSettings
-        RemoveHandler _documentHost.PrintPage, AddressOf Document_PrintPage
     End Sub
 
     Private Sub CloseCommand_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles CloseCommand.MouseClick
@@ -254,12 +245,14 @@ Public Class PrintPreviewForm
     End Sub
 
     ''' <summary>
-    ''' Mono's preview leaves its own print controller on the document, so the document gets the
-    ''' printer's controller back before printing_set_printers prints it.
+    ''' printing_set_printers attaches the page handlers itself, so the preview's are taken off
+    ''' first. Mono's preview leaves its own print controller on the document, so the document
+    ''' gets the printer's back.
     ''' </summary>
     Private Sub PrintCommand_Click(ByVal sender As Object, ByVal e As EventArgs)
+        RemoveHandler _documentHost.QueryPageSettings, AddressOf Document_QueryPageSettings
+        RemoveHandler _documentHost.PrintPage, AddressOf Document_PrintPage
         _documentHost.PrintController = New PrintControllerWithStatusDialog(New StandardPrintController())
-        DetachPageHandlers()
         printing_set_printers(sender, e)
     End Sub
 

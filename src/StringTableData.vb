@@ -17,6 +17,13 @@ Partial Friend NotInheritable Class StringTable
 		' separator that Dir(folder) and the copies into it need.
 		data(776) = CByte(AscW(IO.Path.DirectorySeparatorChar))
 		data(777) = 0
+		' A file dialog's filter is a description and a pattern joined by "|": the import and
+		' export filters end in "|*." and the dialogs' default extension, DecodeTextAt3040Len16.
+		Dim pattern() As Byte = System.Text.Encoding.Unicode.GetBytes("|*.")
+		For Each filterEnd As Integer In {15136 + 88, 16128 + 86}
+			Array.Copy(pattern, 0, data, filterEnd - 16 - pattern.Length, pattern.Length)
+			Array.Copy(data, 3040, data, filterEnd - 16, 16)
+		Next
 		_encodedData = data
 		_textEncoding = System.Text.Encoding.Unicode
 	End Sub

@@ -29,13 +29,6 @@ Public Class ListEditorTests
 	End Sub
 
 	''' <summary>Chooses the file in the next file dialog, as a user types it and accepts.</summary>
-	Private Shared Sub ChooseFile(file As String)
-		TestUi.WhenModal(Sub(dialog)
-							 dialog.Controls.OfType(Of ComboBox)().Last(Function(c) c.GetType() Is GetType(ComboBox)).Text = file
-							 DirectCast(dialog.AcceptButton, Button).PerformClick()
-						 End Sub)
-	End Sub
-
 	<Fact>
 	Sub SavedListReopensTheSame()
 		TestUi.UseTempFolders()
@@ -52,10 +45,10 @@ Public Class ListEditorTests
 		Dim file As String = TestUi.UseTempFolders() & "list.txt"
 		Dim form As SpreadEditorForm = Open()
 		Fill(form)
-		ChooseFile(file)
+		TestUi.ChooseFile(file)
 		form.SaveMenuItem.PerformClick()
 		form.SheetView1.Cells(0, 0).Text = "changed"
-		ChooseFile(file)
+		TestUi.ChooseFile(file)
 		form.ReadMenuItem.PerformClick()
 		AssertRows(form)
 		TestUi.CloseAll()

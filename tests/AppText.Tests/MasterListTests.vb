@@ -16,15 +16,6 @@ Public Class MasterListTests
 	End Sub
 
 	''' <summary>The next file dialog takes the file as if typed in and confirmed (Mono's dialog).</summary>
-	Private Shared Sub ChooseFile(file As String)
-		TestUi.WhenModal(Sub(dialog)
-							 Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-							 Dim owner As Object = dialog.GetType().GetField("owner", flags).GetValue(dialog)
-							 DirectCast(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(owner), Control).Text = file
-							 DirectCast(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(owner), Button).PerformClick()
-						 End Sub)
-	End Sub
-
 	<Fact>
 	Sub SavedRowsAreTheNamesAndLimitsOfTheTableEditor()
 		TestUi.UseTempFolders()
@@ -54,11 +45,11 @@ Public Class MasterListTests
 		Dim form As MainForm7 = Open()
 		SetRow(form.SheetView, 0, "W1", "10", "5", "", "x")
 		SetRow(form.SheetView, 1, "W2", "", "7")
-		ChooseFile(file)
+		TestUi.ChooseFile(file)
 		form.SaveMenuItem.PerformClick()
 		SetRow(form.SheetView, 0, "changed")
 		SetRow(form.SheetView, 2, "W3")
-		ChooseFile(file)
+		TestUi.ChooseFile(file)
 		form.ReadMenuItem.PerformClick()
 		For c As Integer = 0 To 4
 			Assert.Equal({"W1", "10", "5", "", "x"}(c), form.SheetView.Cells(0, c).Text)

@@ -46,6 +46,14 @@ Friend Module TestUi
 		If _pending.Count = 0 Then _timer.Stop()
 	End Sub
 
+	''' <summary>The next file dialog that opens takes this file name and is accepted.</summary>
+	Sub ChooseFile(file As String)
+		WhenModal(Sub(dialog)
+					  dialog.Controls.OfType(Of ComboBox)().Last(Function(c) c.GetType() Is GetType(ComboBox)).Text = file
+					  DirectCast(dialog.AcceptButton, Button).PerformClick()
+				  End Sub)
+	End Sub
+
 	''' <summary>The open form of that type, or Nothing.</summary>
 	Function OpenForm(Of T As Form)() As T
 		Return Application.OpenForms.OfType(Of T)().FirstOrDefault()
