@@ -135,8 +135,8 @@ Public Class MainForm
 #End Region
 
   Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PathInput.TextChanged
-    ' Edits made while Tag holds the marker value leave DataChanged unchanged. Any other edit to the path
-    ' sets DataChanged.
+    ' Edits made while Tag holds the marker value leave DataChanged unchanged. Any other edit to
+    ' the path sets DataChanged.
     If Me.Tag.ToString() <> CStr(StringTable.ReadText8788Length8()) Then
       AppSettings.DataChanged = True
     End If

@@ -120,6 +120,14 @@ Public Class PrintPreviewForm
     End Sub
 
     ''' <summary>
+    ''' The wheel and the keys go to the control with the focus, so the preview takes it once the
+    ''' form is up.
+    ''' </summary>
+    Private Sub PrintPreviewForm_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
+        _previewHost.PrintPreviewControl.Focus()
+    End Sub
+
+    ''' <summary>
     ''' Closing disposes the form and its preview, so an opener's default instance starts afresh.
     ''' </summary>
     Private Sub PrintPreviewForm_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed

@@ -420,7 +420,10 @@ Namespace FarPoint.Win.Spread
                 item.Tag = value
                 item.Checked = value = current
             Next
-            AddHandler menu.ItemClicked, Sub(s, a) ApplyFilter(col, TryCast(a.ClickedItem.Tag, String))
+            ' Each entry's Click, which Mono raises for the mouse and for Enter (ItemClicked only for the mouse).
+            For Each entry As ToolStripItem In menu.Items
+                AddHandler entry.Click, Sub() ApplyFilter(col, TryCast(entry.Tag, String))
+            Next
             AddHandler menu.Closed, Sub() BeginInvoke(New MethodInvoker(AddressOf menu.Dispose))
             Dim bounds As Rectangle = CellBounds(sheet, -1, col)
             menu.Show(Me, New Point(bounds.Left, bounds.Bottom))
