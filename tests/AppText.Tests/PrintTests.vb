@@ -4,7 +4,7 @@
 ''' </summary>
 Public Class PrintTests
 
-	''' <summary>Fills ItemTable with rows of three columns, ending with one blank row as the screens do.</summary>
+	''' <summary>Fills ItemTable with rows of three columns and one blank row, as the screens do, and opens the preview of paper code 2.</summary>
 	Private Shared Function OpenList(rows As Integer) As PrintPreviewForm
 		ReDim GridCalculator.ItemTable(2, rows)
 		For r As Integer = 0 To rows - 1
