@@ -113,9 +113,11 @@ Public Class PrintPreviewForm
         For Each paper As PaperSize In _documentHost.PrinterSettings.PaperSizes
             PaperSizeSelector.Items.Add(paper.PaperName)
         Next
-        PaperSizeSelector.SelectedItem = _documentHost.DefaultPageSettings.PaperSize.PaperName
         LandscapeOption.Checked = _documentHost.DefaultPageSettings.Landscape
-        BuildReport()
+        ' Choosing the document's paper in the selector builds the report (ApplySelectedPaperSize);
+        ' a paper the selector does not list leaves that to here.
+        PaperSizeSelector.SelectedItem = _documentHost.DefaultPageSettings.PaperSize.PaperName
+        If PaperSizeSelector.SelectedIndex = -1 Then BuildReport()
         _previewHost.Show()
     End Sub
 
