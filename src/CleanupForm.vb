@@ -55,26 +55,26 @@ Public Class CleanupForm
 
         ProjectPath = AppSettings.ProjectInfo.PathPrefix & AppSettings.ProjectInfo.Folder & StringTable.ReadText2068Length10() & AppSettings.ProjectInfo.ProjectName & StringTable.ReadText768Length8()
 
-        ' GetFiles runs before the HasProject check, so both folders must exist even with no
-        ' project open, or it throws. Each list is taken once, so files created later are not
-        ' deleted.
-        DirArray = IO.Directory.GetFiles(ProjectPath, StringTable.TextAt4472Len10())
+        ' The project folder is listed only when it exists (HasProject). Each list is taken once,
+        ' so files created later are not deleted.
         DirArrayTemp = IO.Directory.GetFiles(AppSettings.DataPath, StringTable.TextAt4472Len10())
-        DirArray2 = IO.Directory.GetFiles(ProjectPath, StringTable.TextAt4392Len10())
         DirArray2Temp = IO.Directory.GetFiles(AppSettings.DataPath, StringTable.TextAt4392Len10())
-        DirArray3 = IO.Directory.GetFiles(ProjectPath, StringTable.TextAt14236Len10())
         DirArray3Temp = IO.Directory.GetFiles(AppSettings.DataPath, StringTable.TextAt14236Len10())
 
         ' These files are deleted before any prompt, so they go even when the user later answers
         ' No or no project is open.
-        For i3 = 0 To DirArray3.Length - 1
-            File.Delete(DirArray3(i3))
-        Next i3
         For i3Temp = 0 To DirArray3Temp.Length - 1
             File.Delete(DirArray3Temp(i3Temp))
         Next i3Temp
 
         If AppSettings.HasProject Then
+            DirArray = IO.Directory.GetFiles(ProjectPath, StringTable.TextAt4472Len10())
+            DirArray2 = IO.Directory.GetFiles(ProjectPath, StringTable.TextAt4392Len10())
+            DirArray3 = IO.Directory.GetFiles(ProjectPath, StringTable.TextAt14236Len10())
+            For i3 = 0 To DirArray3.Length - 1
+                File.Delete(DirArray3(i3))
+            Next i3
+
             ' The prompt appears only if the project folder holds at least one file of the first
             ' pattern. Otherwise nothing more is deleted, but the database is still recreated.
             If DirArray.Length - 1 >= 0 Then

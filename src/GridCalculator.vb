@@ -195,41 +195,20 @@ Partial Module GridCalculator
     ''' Checks a row against the master list entry of its name. value1 is compared with the entry's
     ''' value column 0 and value2 with its column 1, as limits. result: 0 when the name is not in
     ''' the list or value1 is 0 (no value); 1 when the entry gives no limit (column 0 blank); -1
-    ''' when a value is over its limit; 2 when both are within.
-    ''' The outputs are filled from the list: the names and the value columns 0 to 3 of every
-    ''' entry (as numbers), then from the entry: its value columns as text, columns 0 to 4 as
-    ''' numbers and its name. With no entry they are 0 and "".
+    ''' when a value is over its limit; 2 when both are within. The other arguments are the
+    ''' callers' own and are left as they are.
     ''' </summary>
     Public Sub CalculateCable(ByRef result As Integer, ByVal value1 As Single, ByVal value2 As Single, ByVal name As String,
                               ByRef names() As String, ByRef column0() As Single, ByRef column1() As Single, ByRef limit1 As Single,
                               ByRef column2() As Single, ByRef column3() As Single, ByRef entryTexts() As String, ByRef limit2 As Single,
                               ByRef entryValue2 As Single, ByRef entryName As String, ByRef entryValue3 As Single, ByRef entryValue4 As Single)
         Dim entry As Integer = Array.IndexOf(masterNames, name, 1)
-        If entry < 1 OrElse name = "" Then entry = 0
 
-        names = CType(masterNames.Clone(), String())
-        column0 = MasterColumn(0)
-        column1 = MasterColumn(1)
-        column2 = MasterColumn(2)
-        column3 = MasterColumn(3)
-        ReDim entryTexts(masterRates.GetUpperBound(0))
-        For c As Integer = 0 To masterRates.GetUpperBound(0)
-            entryTexts(c) = MasterRate(c, entry)
-        Next
-        Dim limitA As Single = CSng(Val(MasterRate(0, entry)))
-        Dim limitB As Single = CSng(Val(MasterRate(1, entry)))
-        limit1 = limitA
-        limit2 = limitB
-        entryValue2 = CSng(Val(MasterRate(2, entry)))
-        entryValue3 = CSng(Val(MasterRate(3, entry)))
-        entryValue4 = CSng(Val(MasterRate(4, entry)))
-        entryName = masterNames(entry)
-
-        If entry = 0 OrElse value1 = 0 Then
+        If entry < 1 OrElse name = "" OrElse value1 = 0 Then
             result = 0
         ElseIf Trim(MasterRate(0, entry)) = "" Then
             result = 1
-        ElseIf value1 > limitA OrElse value2 > limitB Then
+        ElseIf value1 > CSng(Val(MasterRate(0, entry))) OrElse value2 > CSng(Val(MasterRate(1, entry))) Then
             result = -1
         Else
             result = 2
@@ -240,15 +219,6 @@ Partial Module GridCalculator
     Private Function MasterRate(ByVal c As Integer, ByVal i As Integer) As String
         If c > masterRates.GetUpperBound(0) Then Return ""
         Return masterRates(c, i) & ""
-    End Function
-
-    ''' <summary>Value column c of every entry as numbers, 1-based like the list.</summary>
-    Private Function MasterColumn(ByVal c As Integer) As Single()
-        Dim values(masterNames.Length - 1) As Single
-        For i As Integer = 1 To masterNames.Length - 1
-            values(i) = CSng(Val(MasterRate(c, i)))
-        Next
-        Return values
     End Function
 
 End Module

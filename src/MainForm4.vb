@@ -132,6 +132,7 @@ Friend Class MainForm4
     ''' </summary>
     Private Function PiecesLeft() As Integer
         Dim J As Integer
+        PiecesLeft = 0
         For J = 1 To UBound(fPNCnt)
             If fPNCnt(J) > 0 Then
                 PiecesLeft = PiecesLeft + fPNCnt(J)

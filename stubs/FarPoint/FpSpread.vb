@@ -213,8 +213,6 @@ Namespace FarPoint.Win.Spread
         Friend Sub EditorKeyDown(e As KeyEventArgs)
             If e.Handled OrElse Not EditMode Then Return
             Select Case e.KeyCode
-                Case Keys.Escape
-                    CancelCellEditing()
                 Case Keys.Enter
                     MoveBy(If(e.Shift, -1, 1), 0, False)
                 Case Keys.Tab
@@ -685,10 +683,17 @@ Namespace FarPoint.Win.Spread
 
         Protected Overrides Function IsInputKey(keyData As Keys) As Boolean
             Select Case keyData And Keys.KeyCode
-                Case Keys.Enter, Keys.Escape, Keys.Tab, Keys.Up, Keys.Down
+                Case Keys.Enter, Keys.Tab, Keys.Up, Keys.Down
                     Return True
             End Select
             Return MyBase.IsInputKey(keyData)
+        End Function
+
+        ''' <summary>Escape cancels the edit here, before the form's key preview can see it.</summary>
+        Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
+            If keyData <> Keys.Escape Then Return MyBase.ProcessCmdKey(msg, keyData)
+            _owner.CancelCellEditing()
+            Return True
         End Function
 
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
@@ -715,10 +720,17 @@ Namespace FarPoint.Win.Spread
 
         Protected Overrides Function IsInputKey(keyData As Keys) As Boolean
             Select Case keyData And Keys.KeyCode
-                Case Keys.Enter, Keys.Escape, Keys.Tab
+                Case Keys.Enter, Keys.Tab
                     Return True
             End Select
             Return MyBase.IsInputKey(keyData)
+        End Function
+
+        ''' <summary>Escape cancels the edit here, before the form's key preview can see it.</summary>
+        Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
+            If keyData <> Keys.Escape Then Return MyBase.ProcessCmdKey(msg, keyData)
+            _owner.CancelCellEditing()
+            Return True
         End Function
 
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)

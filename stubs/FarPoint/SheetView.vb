@@ -146,7 +146,7 @@ Namespace FarPoint.Win.Spread
                 Next
                 text.Append(vbCrLf)
             Next
-            ClipboardStore.SetText(text.ToString())
+            Clipboard.SetText(text.ToString())
         End Sub
 
         ''' <summary>
@@ -156,7 +156,7 @@ Namespace FarPoint.Win.Spread
         ''' </summary>
         Public Sub ClipboardPaste()
             If Owner IsNot Nothing AndAlso Owner.RaiseClipboardPasting() Then Return
-            Dim lines As New List(Of String)(ClipboardStore.GetText().Replace(vbCrLf, vbLf).Split(CChar(vbLf)))
+            Dim lines As New List(Of String)(Clipboard.GetText().Replace(vbCrLf, vbLf).Split(CChar(vbLf)))
             If lines.Count > 0 AndAlso lines(lines.Count - 1) = "" Then lines.RemoveAt(lines.Count - 1)
             Dim sel As DefaultSheetSelectionModel = Models.Selection
             For i As Integer = 0 To lines.Count - 1
@@ -516,29 +516,5 @@ Namespace FarPoint.Win.Spread
             _owner.SheetChanged()
         End Sub
     End Class
-
-    ''' <summary>
-    ''' The clipboard text. It goes through the system clipboard; the last copied text is also kept
-    ''' here, so copy and paste work inside the program where the system clipboard cannot be used.
-    ''' </summary>
-    Friend Module ClipboardStore
-        Private _text As String = ""
-
-        Sub SetText(text As String)
-            _text = text
-            Try
-                If text <> "" Then Clipboard.SetText(text) Else Clipboard.Clear()
-            Catch ex As Exception
-            End Try
-        End Sub
-
-        Function GetText() As String
-            Try
-                If Clipboard.ContainsText() Then Return Clipboard.GetText()
-            Catch ex As Exception
-            End Try
-            Return _text
-        End Function
-    End Module
 
 End Namespace

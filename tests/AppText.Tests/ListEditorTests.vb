@@ -1,6 +1,6 @@
 ''' <summary>
-''' SpreadEditorForm, the three-column list: its store, import and export, and the measurement
-''' names of Button3.
+''' SpreadEditorForm, the three-column list: its store, import and export, the measurement names
+''' of Button3, and typing into a filled cell.
 ''' </summary>
 Public Class ListEditorTests
 	Private Shared ReadOnly Rows(,) As String = {{"a", "b"}, {"1", "2"}, {"x", ""}}
@@ -65,6 +65,17 @@ Public Class ListEditorTests
 		form.Button3.PerformClick()
 		Assert.Equal({"X", "Y", ""}, {form.SheetView1.Cells(0, 0).Text, form.SheetView1.Cells(1, 0).Text, form.SheetView1.Cells(2, 0).Text})
 		Assert.Equal("", form.SheetView1.Cells(0, 1).Text)
+		TestUi.CloseAll()
+	End Sub
+
+	<Fact>
+	Sub TypingIntoAFilledCellReplacesItsText()
+		TestUi.UseTempFolders()
+		Dim form As SpreadEditorForm = Open()
+		form.SheetView1.Cells(0, 0).Text = "Bolt M6"
+		GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.FpSpread1, {New KeyPressEventArgs("Z"c)})
+		form.FpSpread1.StopCellEditing()
+		Assert.Equal("Z", form.SheetView1.Cells(0, 0).Text)
 		TestUi.CloseAll()
 	End Sub
 End Class

@@ -70,4 +70,20 @@ Public Class MasterListTests
 		Assert.Equal(1, GridCalculator.ReadMasterList(Nothing, Nothing))
 		TestUi.CloseAll()
 	End Sub
+
+	''' <summary>Escape goes to the editor first, as the message loop hands it on.</summary>
+	<Fact>
+	Sub EscapeWhileEditingCancelsTheEditAndLeavesTheFormOpen()
+		TestUi.UseTempFolders()
+		Dim form As MainForm7 = Open()
+		form.SpreadView.StartCellEditing(EventArgs.Empty, False)
+		Dim editor As Control = form.SpreadView.EditingControl
+		editor.Text = "zz"
+		Dim escape As Message = Message.Create(editor.Handle, &H100, New IntPtr(Keys.Escape), IntPtr.Zero)
+		Assert.True(editor.PreProcessMessage(escape))
+		Assert.False(form.SpreadView.EditMode)
+		Assert.Equal("", form.SheetView.Cells(0, 0).Text)
+		Assert.True(form.Visible)
+		TestUi.CloseAll()
+	End Sub
 End Class

@@ -71,6 +71,19 @@ Public Class MenusTests
 		menu.Show()
 		Assert.IsType(Of MainForm3)(menu)
 		Assert.Equal("Menu", menu.Name)
+	End Sub
+
+	<Fact>
+	Public Sub F1ShowsHelpModallyAndReturns()
+		Dim menu As New MainForm3
+		menu.Show()
+		Dim shown As Form = Nothing
+		TestUi.WhenModal(Sub(f)
+							 shown = f
+							 f.Close()
+						 End Sub)
+		GetType(Control).GetMethod("OnKeyDown", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance).Invoke(menu, {New KeyEventArgs(Keys.F1)})
+		Assert.IsType(Of HelpForm)(shown)
 		Assert.True(menu.Visible)
 	End Sub
 
@@ -182,6 +195,18 @@ Public Class MenusTests
 		OpenCleanup().Button1.PerformClick()
 		Assert.Equal(0, TableCount())
 		Assert.False(GridCalculator.FileErrorFlg)
+		Assert.NotNull(TestUi.OpenForm(Of MainForm3)())
+	End Sub
+
+	<Fact>
+	Public Sub CleanupButton1WithNoProjectDeletesOnlyTheFilteredTableAndOpensMenu()
+		AppSettings.ProjectInfo.PathPrefix = _data & "none" & IO.Path.DirectorySeparatorChar
+		WriteTable(_data)
+		Dim rows(1) As GridCalculator.GridRow
+		GridCalculator.FilterTableFileIO(1, 1, rows, Nothing)
+		OpenCleanup().Button1.PerformClick()
+		Assert.False(IO.File.Exists(_data & CStr(StringTable.TextAt14236Len10())))
+		Assert.Equal(1, TableCount())
 		Assert.NotNull(TestUi.OpenForm(Of MainForm3)())
 	End Sub
 

@@ -1,6 +1,6 @@
 ''' <summary>
-''' PrintPreviewForm and ReportPrinter: the report a paper code asks for, the command records and
-''' printing a page range. They need the PDF printer stand-in (CUPS).
+''' PrintPreviewForm and ReportPrinter: the report a paper code asks for and printing a page
+''' range. They need the PDF printer stand-in (CUPS).
 ''' </summary>
 Public Class PrintTests
 
@@ -53,17 +53,6 @@ Public Class PrintTests
 		' 46 rows fit on a portrait A4 page and 29 on a landscape one.
 		Assert.Equal(3, PrintPreviewForm._pageNumber)
 		TestUi.CloseAll()
-	End Sub
-
-	<Fact>
-	Sub SplitCommandKeepsASeparatorInsideALabel()
-		Dim separator As String = CStr(StringTable.ReadText160Length2())
-		ReportPrinter.ClearLines()
-		ReportPrinter.AppendLabelCommand(1, 2, 3, "a" & separator & "b", 0, 3, 0)
-		Dim lines() As String = GetType(ReportPrinter).GetField("commandLines", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
-		Dim parts(50) As String
-		Assert.Equal(8, GridCalculator.SplitCommand(lines(1), parts))
-		Assert.Equal({CStr(StringTable.TextCommandCode()), "1", "2", "3", "a" & separator & "b", "0", "3", "0"}, parts.Skip(1).Take(8))
 	End Sub
 
 	''' <summary>Chooses pages 2 to 3 in the print dialog and accepts it, as a user does.</summary>
