@@ -289,13 +289,12 @@ Partial Friend Class MainForm7
                 SpreadView.EditModeReplace = False
                 SpreadView.StartCellEditing(e, False)
                 SpreadView.EditModeReplace = True
-            Case Keys.Escape
-                If SpreadView.EditMode = True Then SpreadView.CancelCellEditing()
         End Select
     End Sub
 
     Private Sub SpreadView_EditModeOn(ByVal sender As Object, ByVal e As System.EventArgs)
-        ' Lets F2 and Escape reach SpreadView_KeyDown while the editing control has focus.
+        ' Lets F2 reach SpreadView_KeyDown while the editing control has focus; the editor itself
+        ' takes Escape and cancels the edit.
         AddHandler SpreadView.EditingControl.KeyDown, AddressOf SpreadView_KeyDown
     End Sub
 
