@@ -61,22 +61,14 @@ Public Class CleanupForm
         DirArray2Temp = IO.Directory.GetFiles(AppSettings.DataPath, StringTable.TextAt4392Len10())
         DirArray3Temp = IO.Directory.GetFiles(AppSettings.DataPath, StringTable.TextAt14236Len10())
 
-        ' These files are deleted before any prompt, so they go even when the user later answers
-        ' No or no project is open.
-        For i3Temp = 0 To DirArray3Temp.Length - 1
-            File.Delete(DirArray3Temp(i3Temp))
-        Next i3Temp
-
         If AppSettings.HasProject Then
             DirArray = IO.Directory.GetFiles(ProjectPath, StringTable.TextAt4472Len10())
             DirArray2 = IO.Directory.GetFiles(ProjectPath, StringTable.TextAt4392Len10())
             DirArray3 = IO.Directory.GetFiles(ProjectPath, StringTable.TextAt14236Len10())
-            For i3 = 0 To DirArray3.Length - 1
-                File.Delete(DirArray3(i3))
-            Next i3
 
             ' The prompt appears only if the project folder holds at least one file of the first
-            ' pattern. Otherwise nothing more is deleted, but the database is still recreated.
+            ' pattern. Otherwise only the files of the third pattern are deleted, and the database
+            ' is recreated.
             If DirArray.Length - 1 >= 0 Then
                 result = MessageBox.Show(StringTable.TextAt1410Len86(), Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
                 If result = DialogResult.No Then
@@ -101,6 +93,14 @@ Public Class CleanupForm
                     File.Delete(DirArray2Temp(i2Temp))
                 Next i2Temp
             End If
+
+            ' These files are deleted only once the prompt, if any, is answered Yes.
+            For i3 = 0 To DirArray3.Length - 1
+                File.Delete(DirArray3(i3))
+            Next i3
+            For i3Temp = 0 To DirArray3Temp.Length - 1
+                File.Delete(DirArray3Temp(i3Temp))
+            Next i3Temp
 
             AppSettings.CreateDatabase()
         End If

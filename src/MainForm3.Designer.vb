@@ -45,7 +45,7 @@ Partial Class MainForm3
         Me.Button1.UseVisualStyleBackColor = True
         Me.Button1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                         Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Button1.Location = New System.Drawing.Point(260, 142)
+        Me.Button1.Location = New System.Drawing.Point(12, 142)
         Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(247, 47)
         Me.Button1.TabIndex = 0

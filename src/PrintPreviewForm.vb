@@ -950,7 +950,7 @@ Public Class PrintPreviewForm
 
                 ReportPrinter.AppendLabelCommand(fX, 10, 0, StringTable.TextAt9462Len8() & _pageNumber & StringTable.TextAt2646Len2() & _pageCounter, 2, head_color, 0)
 
-                ReportPrinter.AppendLabelCommand(130, 30, 70, StringTable.TitleOrderPoint(), 2, 8, 0)
+                ReportPrinter.AppendLabelCommand(130, 30, 70, StringTable.TitleOrderPoint(), 2, 5, 0)
                 ReportPrinter.AppendLabelCommand(21, 40, 10, StringTable.TextAt6122Len4(), 0, head_color, 0)
                 ReportPrinter.AppendLabelCommand(45, 40, 30, StringTable.ReadText3960Length10(), 1, head_color, 0)
                 ReportPrinter.AppendLabelCommand(77, 40, 35, StringTable.ReadText3208Length6(), 1, head_color, 0)
@@ -1008,6 +1008,7 @@ Public Class PrintPreviewForm
         ReportPrinter.AppendLabelCommand((fX + 10) / 2, fY * 7 / 8, 0, vs_type, 1, 4, 0)
         '改　ページ
         ReportPrinter.AppendFlagCommand(True, _documentHost.DefaultPageSettings.PaperSize.PaperName, CInt(_documentHost.DefaultPageSettings.Landscape))
+        vf_font.Dispose()
     End Sub
 
     ''' <summary>
@@ -1549,31 +1550,32 @@ Public Class PrintPreviewForm
                     box_w = px1
                     ReportPrinter.AppendLabelCommand(px1, py1, 0, CStr(mark_no), 4, 3, 0)
                 End If
-                px1 = Int(offset_x + mid_x * scale)
-                py1 = Int(offset_y + mid_y * scale)
-                ' new_* steps along the stacking direction and alt_* steps across it, both floored
-                ' by Int. With stack_dir 1, base (0, 0) and a 40 by 30 part, new = (40, 0) and alt
-                ' = (0, 30). A layered part that follows therefore starts across from this one
-                ' rather than beside it.
-                new_x = Int(base_x + step_x * part_w)
-                alt_x = Int(base_x + step_y * part_w)
-                new_y = Int(base_y + step_y * part_h)
-                alt_y = Int(base_y + step_x * part_h)
-                ' Layered parts leave next_x/next_y untouched, so the next ordinary part continues
-                ' from where the last ordinary part ended.
-                If layer_flag <> 1 Then
-                    next_x = new_x
-                    next_y = new_y
-                    ' The first ordinary part moves the caller's origin through the ByRef
-                    ' arguments, by its height when stacking along x and by its width when
-                    ' stacking along y. The next call therefore starts one strip further on.
-                    ' Example: origin_y 0 and a first part 30 high gives origin_y 30.
-                    If part_no = 1 And stack_dir = 1 Then
-                        origin_y = origin_y + part_h
-                    End If
-                    If part_no = 1 And stack_dir = -1 Then
-                        origin_x = origin_x + part_w
-                    End If
+            End If
+            ' Every part, marked or not, moves the next position on.
+            px1 = Int(offset_x + mid_x * scale)
+            py1 = Int(offset_y + mid_y * scale)
+            ' new_* steps along the stacking direction and alt_* steps across it, both floored
+            ' by Int. With stack_dir 1, base (0, 0) and a 40 by 30 part, new = (40, 0) and alt
+            ' = (0, 30). A layered part that follows therefore starts across from this one
+            ' rather than beside it.
+            new_x = Int(base_x + step_x * part_w)
+            alt_x = Int(base_x + step_y * part_w)
+            new_y = Int(base_y + step_y * part_h)
+            alt_y = Int(base_y + step_x * part_h)
+            ' Layered parts leave next_x/next_y untouched, so the next ordinary part continues
+            ' from where the last ordinary part ended.
+            If layer_flag <> 1 Then
+                next_x = new_x
+                next_y = new_y
+                ' The first ordinary part moves the caller's origin through the ByRef
+                ' arguments, by its height when stacking along x and by its width when
+                ' stacking along y. The next call therefore starts one strip further on.
+                ' Example: origin_y 0 and a first part 30 high gives origin_y 30.
+                If part_no = 1 And stack_dir = 1 Then
+                    origin_y = origin_y + part_h
+                End If
+                If part_no = 1 And stack_dir = -1 Then
+                    origin_x = origin_x + part_w
                 End If
             End If
         Next

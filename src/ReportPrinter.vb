@@ -256,19 +256,19 @@ Friend Sub AppendLabelCommand(ByVal x As Single, ByVal y As Single, ByVal width 
    Dim line As String
    Dim items(13) As String
    items(0) = StringTable.LabelCommandPrefix()
-   items(1) = Format(x, "")
+   items(1) = Str(x)
    items(2) = StringTable.ReadText160Length2()
-   items(3) = Format(y, "")
+   items(3) = Str(y)
    items(4) = StringTable.ReadText160Length2()
-   items(5) = Format(width, "")
+   items(5) = Str(width)
    items(6) = StringTable.LabelTextStart()
    items(7) = text
    items(8) = StringTable.LabelTextEnd()
    items(9) = Format(textMode, "")
    items(10) = StringTable.ReadText160Length2()
-   items(11) = Format(valueA, "")
+   items(11) = Str(valueA)
    items(12) = StringTable.ReadText160Length2()
-   items(13) = Format(valueB, "")
+   items(13) = Str(valueB)
    line = String.Concat(items)
 
    LineCount += 1
@@ -298,17 +298,17 @@ Friend Sub AppendLabelShortCommand(ByVal x As Single, ByVal y As Single, ByVal w
    Dim line As String
    Dim items(11) As String
    items(0) = StringTable.ShortLabelCommandPrefix()
-   items(1) = Format(x, "")
+   items(1) = Str(x)
    items(2) = StringTable.ShortLabelSeparator()
-   items(3) = Format(y, "")
+   items(3) = Str(y)
    items(4) = StringTable.ShortLabelSeparator()
-   items(5) = Format(width, "")
+   items(5) = Str(width)
    items(6) = StringTable.ShortLabelTextStart()
    items(7) = text
    items(8) = StringTable.ShortLabelTextEnd()
    items(9) = Format(textMode, "")
    items(10) = StringTable.ShortLabelSeparator()
-   items(11) = Format(valueA, "")
+   items(11) = Str(valueA)
    line = String.Concat(items)
 
    LineCount += 1
@@ -341,15 +341,15 @@ Friend Sub AppendRectangleCommand(ByVal x1 As Single, ByVal y1 As Single, ByVal 
    ' x1, y1, x2, y2, width, style and mode.
    Dim items(13) As String
    items(0) = StringTable.RectangleCommandPrefix()
-   items(1) = Format(x1, "")
+   items(1) = Str(x1)
    items(2) = StringTable.ReadText160Length2()
-   items(3) = Format(y1, "")
+   items(3) = Str(y1)
    items(4) = StringTable.ReadText160Length2()
-   items(5) = Format(x2, "")
+   items(5) = Str(x2)
    items(6) = StringTable.ReadText160Length2()
-   items(7) = Format(y2, "")
+   items(7) = Str(y2)
    items(8) = StringTable.ReadText160Length2()
-   items(9) = Format(lineWidth, "")
+   items(9) = Str(lineWidth)
    items(10) = StringTable.ReadText160Length2()
    items(11) = Format(lineStyle, "")
    items(12) = StringTable.ReadText160Length2()
@@ -381,13 +381,13 @@ Friend Sub AppendLineCommand(ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As
    Dim line As String
    Dim items(7) As String
    items(0) = StringTable.LineCommandPrefix()
-   items(1) = Format(x1, "")
+   items(1) = Str(x1)
    items(2) = StringTable.ReadText160Length2()
-   items(3) = Format(y1, "")
+   items(3) = Str(y1)
    items(4) = StringTable.ReadText160Length2()
-   items(5) = Format(x2, "")
+   items(5) = Str(x2)
    items(6) = StringTable.ReadText160Length2()
-   items(7) = Format(y2, "")
+   items(7) = Str(y2)
    line = String.Concat(items)
 
    LineCount += 1
@@ -422,15 +422,15 @@ Friend Sub AppendArcCommand(ByVal centerX As Single, ByVal centerY As Single, By
    ' order.
    Dim items(15) As String
    items(0) = StringTable.ArcCommandPrefix()
-   items(1) = Format(centerX, "")
+   items(1) = Str(centerX)
    items(2) = StringTable.ReadText160Length2()
-   items(3) = Format(centerY, "")
+   items(3) = Str(centerY)
    items(4) = StringTable.ReadText160Length2()
-   items(5) = Format(radius, "")
+   items(5) = Str(radius)
    items(6) = StringTable.ReadText160Length2()
-   items(7) = Format(startAngle, "")
+   items(7) = Str(startAngle)
    items(8) = StringTable.ReadText160Length2()
-   items(9) = Format(endAngle, "")
+   items(9) = Str(endAngle)
    items(10) = StringTable.ReadText160Length2()
    items(11) = Format(penWidth, "")
    items(12) = StringTable.ReadText160Length2()
@@ -466,15 +466,15 @@ Friend Sub AppendCircleCommand(ByVal centerX As Single, ByVal centerY As Single,
    Dim line As String
    Dim items(9) As String
    items(0) = StringTable.CircleCommandPrefix()
-   items(1) = Format(centerX, "")
+   items(1) = Str(centerX)
    items(2) = StringTable.ReadText160Length2()
-   items(3) = Format(centerY, "")
+   items(3) = Str(centerY)
    items(4) = StringTable.ReadText160Length2()
-   items(5) = Format(radius, "")
+   items(5) = Str(radius)
    items(6) = StringTable.ReadText160Length2()
-   items(7) = Format(startAngle, "")
+   items(7) = Str(startAngle)
    items(8) = StringTable.ReadText160Length2()
-   items(9) = Format(endAngle, "")
+   items(9) = Str(endAngle)
    line = String.Concat(items)
 
    LineCount += 1
@@ -707,6 +707,7 @@ Private Sub DrawRectangleCommand(ByRef e As System.Drawing.Printing.PrintPageEve
          Case Else
             .DrawLine(linePen, x1, y1, x2, y2)
       End Select
+      linePen.Dispose()
 
    End With
 End Sub
@@ -726,7 +727,7 @@ Private Sub DrawArcCommand(ByRef e As System.Drawing.Printing.PrintPageEventArgs
 
    Dim mode As String
    Dim centerX, centerY, startAngle, swapAngle As Single
-   Dim endAngle As Int32
+   Dim endAngle As Single
    Dim sweepAngle As Single
    With e.Graphics
       centerX = GridCalculator.ToPageUnits(Val(parts(2)))       'Center x
@@ -735,8 +736,8 @@ Private Sub DrawArcCommand(ByRef e As System.Drawing.Printing.PrintPageEventArgs
       Dim startRadians, endRadians As Single
       Dim radius As Single = GridCalculator.ToPageUnits(Val(parts(4)))        'r
       startAngle = Val(parts(5))                                'start angle in degree
-      ' endAngle is Int32, so any fraction in the end angle is rounded away here. The start angle
-      ' keeps two decimals.
+      ' CInt rounds any fraction in the end angle away here. The start angle keeps two decimals,
+      ' also once the swap below has made it the end angle.
       endAngle = CInt(Val(parts(6)))                            'end angle in degree
       Dim lineStyle As Int32
       Dim penWidth As Int32 = CInt(Val(parts(7)))               'pen width
@@ -771,7 +772,7 @@ Private Sub DrawArcCommand(ByRef e As System.Drawing.Printing.PrintPageEventArgs
       startAngle = Int(startAngle * 100 + 0.0001) / 100
       ' The truncation just before this keeps two decimals, so 12.345 becomes 12.34. The added
       ' 0.0001 stops a value a hair under a hundredth from dropping a whole hundredth.
-      startAngle = Val(Format(startAngle, StringTable.AngleFormat()))
+      startAngle = CSng(Format(startAngle, StringTable.AngleFormat()))
 
       If endAngle < 0 Then
          Do
@@ -795,7 +796,7 @@ Private Sub DrawArcCommand(ByRef e As System.Drawing.Printing.PrintPageEventArgs
       'swap start and end angle
       swapAngle = startAngle
       startAngle = endAngle
-      endAngle = CInt(swapAngle)
+      endAngle = swapAngle
 
       Dim x1, x2, y1, y2, boxWidth, boxHeight As Single
       Select Case UCase(mode)
@@ -845,6 +846,7 @@ Private Sub DrawArcCommand(ByRef e As System.Drawing.Printing.PrintPageEventArgs
             .DrawLine(arcPen, centerX, centerY, x1, y1)
             .DrawLine(arcPen, centerX, centerY, x2, y2)
       End Select
+      arcPen.Dispose()
    End With
 End Sub
 
@@ -858,18 +860,17 @@ Private Sub FillPieCommand(ByRef e As System.Drawing.Printing.PrintPageEventArgs
    '6 = end angle
 
    Dim centerX, centerY, startAngle, swapAngle As Single
-   Dim endAngle As Int32
+   Dim endAngle As Single
    Dim sweepAngle As Single
 
    With e.Graphics
-      ' CSng and CInt throw on text that is not a number, while Val elsewhere reads such text as
-      ' 0. Every field of a pie record must therefore hold a number. CInt also rounds the end
-      ' angle to a whole degree.
-      centerX = GridCalculator.ToPageUnits(CSng(parts(2)))
-      centerY = GridCalculator.ToPageUnits(CSng(parts(3)))
-      Dim radius As Single = GridCalculator.ToPageUnits(CSng(parts(4)))
-      startAngle = CSng(parts(5))
-      endAngle = CInt(parts(6))
+      ' The fields are written with a point as the decimal sign whatever the culture, so Val
+      ' reads them as every other record does. CInt rounds the end angle to a whole degree.
+      centerX = GridCalculator.ToPageUnits(Val(parts(2)))
+      centerY = GridCalculator.ToPageUnits(Val(parts(3)))
+      Dim radius As Single = GridCalculator.ToPageUnits(Val(parts(4)))
+      startAngle = Val(parts(5))
+      endAngle = CInt(Val(parts(6)))
       If startAngle < 0 Then
          Do
             startAngle += 360
@@ -888,7 +889,7 @@ Private Sub FillPieCommand(ByRef e As System.Drawing.Printing.PrintPageEventArgs
 
       'Handle with easy 0.0x error that affect the operation of 2 float value is equal or not.
       startAngle = Int(startAngle * 100 + 0.0001) / 100
-      startAngle = Val(Format(startAngle, StringTable.AngleFormat()))
+      startAngle = CSng(Format(startAngle, StringTable.AngleFormat()))
 
       If endAngle < 0 Then
          Do
@@ -913,7 +914,7 @@ Private Sub FillPieCommand(ByRef e As System.Drawing.Printing.PrintPageEventArgs
       'swap start and end angle
       swapAngle = startAngle
       startAngle = endAngle
-      endAngle = CInt(swapAngle)
+      endAngle = swapAngle
 
       Dim fillBrush As Brush
       Dim boxLeft As Single = centerX - radius
@@ -937,6 +938,7 @@ Private Sub FillPieCommand(ByRef e As System.Drawing.Printing.PrintPageEventArgs
          'Fill the pie
          .FillPie(fillBrush, boxLeft, boxTop, boxWidth, boxHeight, startAngle, sweepAngle)
       End If
+      fillBrush.Dispose()
    End With
 End Sub
 
@@ -948,7 +950,7 @@ Private Sub FillRectangleCommand(ByRef e As System.Drawing.Printing.PrintPageEve
 
       '   Point1(x1,y1)-upper left corner
       '   Point2(x2,y2)-lower right corner
-      Dim x1 As Single = GridCalculator.ToPageUnits(CSng(parts(2)))        'x1
+      Dim x1 As Single = GridCalculator.ToPageUnits(Val(parts(2)))         'x1
       Dim x2, boxWidth As Single
       Dim y1 As Single = GridCalculator.ToPageUnits(Val(parts(3)))         'y1
       x2 = GridCalculator.ToPageUnits(Val(parts(4)))                       'x2
@@ -968,6 +970,7 @@ Private Sub FillRectangleCommand(ByRef e As System.Drawing.Printing.PrintPageEve
       fillBrush = CreateBrush(fillHatchStyle, fillBackAlpha, fillBackColorCode, fillForeAlpha, fillForeColorCode)
 
       .FillRectangle(fillBrush, x1, y1, boxWidth, boxHeight)
+      fillBrush.Dispose()
 
    End With
 End Sub

@@ -82,10 +82,13 @@ Namespace FarPoint.Win.Spread.Model
             RaiseEvent Changed(Me, New SheetDataModelEventArgs(SheetDataModelEventType.CellsUpdated, row, col))
         End Sub
 
-        ''' <summary>Inserts blank rows before row (row = RowCount appends); later rows move down.</summary>
+        ''' <summary>
+        ''' Inserts blank rows before row (row = RowCount appends); later rows move down. A row
+        ''' outside 0 to RowCount throws, as no such place exists.
+        ''' </summary>
         Friend Sub AddRows(row As Integer, count As Integer)
+            If row < 0 OrElse row > Rows.Count Then Throw New ArgumentOutOfRangeException(NameOf(row))
             If count <= 0 Then Return
-            row = Math.Max(0, Math.Min(row, Rows.Count))
             Rows.InsertRange(row, New RowData(count - 1) {})
             RaiseEvent Changed(Me, New SheetDataModelEventArgs(SheetDataModelEventType.RowsAdded, row, -1))
         End Sub

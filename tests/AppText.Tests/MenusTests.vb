@@ -71,6 +71,9 @@ Public Class MenusTests
 		menu.Show()
 		Assert.IsType(Of MainForm3)(menu)
 		Assert.Equal("Menu", menu.Name)
+		With DirectCast(menu, MainForm3)
+			Assert.True(.GroupBox1.ClientRectangle.Contains(.Button1.Bounds), "Button1 shows whole in its group")
+		End With
 	End Sub
 
 	<Fact>
@@ -187,25 +190,37 @@ Public Class MenusTests
 		Assert.False(digit.Handled)
 	End Sub
 
+	''' <summary>Writes the filtered table into the data folder and returns its path.</summary>
+	Private Function WriteFilteredTable() As String
+		Dim rows(1) As GridCalculator.GridRow
+		GridCalculator.FilterTableFileIO(1, 1, rows, Nothing)
+		Return _data & CStr(StringTable.TextAt14236Len10())
+	End Function
+
 	<Fact>
 	Public Sub CleanupButton1WithYesLeavesEmptyTablesAndOpensMenu()
 		WriteTable(MakeProject())
 		WriteTable(_data)
+		Dim filtered As String = WriteFilteredTable()
 		TestUi.Answer(DialogResult.Yes)
 		OpenCleanup().Button1.PerformClick()
 		Assert.Equal(0, TableCount())
+		Assert.False(IO.File.Exists(filtered))
 		Assert.False(GridCalculator.FileErrorFlg)
 		Assert.NotNull(TestUi.OpenForm(Of MainForm3)())
 	End Sub
 
 	<Fact>
-	Public Sub CleanupButton1WithNoProjectDeletesOnlyTheFilteredTableAndOpensMenu()
-		AppSettings.ProjectInfo.PathPrefix = _data & "none" & IO.Path.DirectorySeparatorChar
+	Public Sub CleanupButton1DeletesNothingWithNoProjectOrWhenAnsweredNo()
 		WriteTable(_data)
-		Dim rows(1) As GridCalculator.GridRow
-		GridCalculator.FilterTableFileIO(1, 1, rows, Nothing)
+		Dim filtered As String = WriteFilteredTable()
+		AppSettings.ProjectInfo.PathPrefix = _data & "none" & IO.Path.DirectorySeparatorChar
 		OpenCleanup().Button1.PerformClick()
-		Assert.False(IO.File.Exists(_data & CStr(StringTable.TextAt14236Len10())))
+		Assert.True(IO.File.Exists(filtered))
+		WriteTable(MakeProject())
+		TestUi.Answer(DialogResult.No)
+		OpenCleanup().Button1.PerformClick()
+		Assert.True(IO.File.Exists(filtered))
 		Assert.Equal(1, TableCount())
 		Assert.NotNull(TestUi.OpenForm(Of MainForm3)())
 	End Sub

@@ -29,16 +29,22 @@ Public Class PrintTests
 		Return False
 	End Function
 
+	''' <summary>Renders the first page of the command list on a white A4 page of 100 dpi.</summary>
+	Private Shared Function RenderFirstPage(form As PrintPreviewForm) As Bitmap
+		Dim page As New Bitmap(827, 1169)
+		page.SetResolution(100, 100)
+		Using g As Graphics = Graphics.FromImage(page)
+			g.Clear(Color.White)
+			ReportPrinter.CurrentIndex = 0
+			ReportPrinter.RenderPage(New System.Drawing.Printing.PrintPageEventArgs(g, New Rectangle(0, 0, 827, 1169), New Rectangle(0, 0, 827, 1169), form.DocumentSource.DefaultPageSettings))
+		End Using
+		Return page
+	End Function
+
 	<Fact>
 	Sub ThreeRowsOfCode2RenderOnTheFirstPage()
 		Dim form As PrintPreviewForm = OpenList(3)
-		Using page As New Bitmap(827, 1169)
-			page.SetResolution(100, 100)
-			Using g As Graphics = Graphics.FromImage(page)
-				g.Clear(Color.White)
-				ReportPrinter.CurrentIndex = 0
-				ReportPrinter.RenderPage(New System.Drawing.Printing.PrintPageEventArgs(g, New Rectangle(0, 0, 827, 1169), New Rectangle(0, 0, 827, 1169), form.DocumentSource.DefaultPageSettings))
-			End Using
+		Using page As Bitmap = RenderFirstPage(form)
 			' reportB4 stands row r's first column on y 45 + 5r, from x 45; the fourth row is empty.
 			For r As Integer = 0 To 3
 				Assert.Equal(r < 3, Inked(page, 46.5, 41.5 + 5 * r, 70, 44 + 5 * r))
@@ -81,6 +87,29 @@ Public Class PrintTests
 		form.PrintCommand.PerformClick()
 		Assert.Equal({marks(1), marks(2)}, pageStarts)
 		Assert.True(form.IsDisposed)
+		' A preview opened after printing builds and shows its report again.
+		Assert.True(OpenList(3).PreviewDialog.Visible)
+		Assert.Equal(1, PrintPreviewForm._pageNumber)
+		TestUi.CloseAll()
+	End Sub
+
+	''' <summary>A culture that writes a comma as the decimal sign keeps a line at y 20.9 mm there.</summary>
+	<Fact>
+	Sub FractionalPositionsStayUnderACommaCulture()
+		Dim form As PrintPreviewForm = OpenList(0)
+		Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+		Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+		Try
+			ReportPrinter.ClearLines()
+			ReportPrinter.AppendLineCommand(20, 20.9!, 60, 20.9!)
+			ReportPrinter.AppendFlagCommand(True, "A4", 0)
+			Using page As Bitmap = RenderFirstPage(form)
+				Assert.True(Inked(page, 30, 20.6, 50, 21.2))
+				Assert.False(Inked(page, 30, 19.7, 50, 20.3))
+			End Using
+		Finally
+			Threading.Thread.CurrentThread.CurrentCulture = culture
+		End Try
 		TestUi.CloseAll()
 	End Sub
 End Class
