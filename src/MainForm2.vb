@@ -144,7 +144,7 @@ Friend Class MainForm2
                 Next
 
                 GridCalculator.CalculateCable(intResult, ArrKeibuData(i).Value, ArrKeibuData(i).Value2, Trim(ArrKeibuData(i).Name), ArrTanmat, ArrTeikakuF1, ArrTeikakuF2, TeikakuA, ArrTanraku, ArrKyouyou, ArrSukeru, longHasu, TanHasu, strTanMat, Kasan, KasanA)
-                ArrKeibuData(intMaxCnt).Status = CShort(intResult)
+                ArrKeibuData(i).Status = CShort(intResult)
 
                 ' Result -1 paints columns 0 to 5 red, 2 paints them green, and 1 leaves them
                 ' unchanged. A result of 0 leaves the loaded row uncoloured.
@@ -268,14 +268,15 @@ Friend Class MainForm2
         Dim intMode As Integer
 
         If MainForm._debugMode Then
-            ' GetFilteredSpreadData changes nothing when no column is filtered, so the file is
-            ' then written from whatever ArrKeibuData already held.
+            ' With no column filtered, GetFilteredSpreadData collects every row as GetSpreadData
+            ' does.
             Call GetFilteredSpreadData()
             intMode = 1
             GridCalculator.FilterTableFileIO(intMode, intMaxCnt, ArrKeibuData, Nothing)
             GridCalculator.FilterTableUpdate()
             frmKakunin = New MainForm4
             frmKakunin.ShowDialog()
+            frmKakunin.Dispose()
             FrmMenuFlg = True
             Me.Close()
             Exit Sub
@@ -371,10 +372,11 @@ Friend Class MainForm2
         Dim i As Integer
         For i = 1 To maxRow
             ' Rows 6000 - maxRow to 5999 are the ones the insert pushes past index 5999. Text in
-            ' their column 0 raises the warning.
+            ' the column 0 of any of them raises the warning and refuses the insert.
             If Sheet.Cells(6000 - i, 0).Text <> "" Then
                 MessageBox.Show(StringTable.TextAt19794Len62(), StringTable.TextAt186Len20(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 wcheck = False
+                Exit For
             Else
                 wcheck = True
             End If
@@ -399,7 +401,7 @@ Friend Class MainForm2
             maxRow = spdSheet.Models.Selection.AnchorRow - minRow + 1
         End If
         spdSheet.RemoveRows(minRow, maxRow)
-        spdSheet.AddUnboundRows(6000, maxRow)
+        spdSheet.AddUnboundRows(spdSheet.RowCount, maxRow)
     End Sub
 
     ' 小-大に並び替え
@@ -540,8 +542,8 @@ Friend Class MainForm2
 
     Private Sub Spread_LeaveCell(ByVal sender As Object, ByVal e As LeaveCellEventArgs) Handles Spread.LeaveCell
         Dim intResult As Integer
-        ' Recalculates only for columns 3 and 4, and only when row 0 of that column has text.
-        If changeGamen AndAlso (Sheet.ActiveColumnIndex = 3 Or Sheet.ActiveColumnIndex = 4) AndAlso Trim(Sheet.Cells(0, Sheet.ActiveColumnIndex).Text) <> "" Then
+        ' Recalculates only for columns 3 and 4, and only when the cell being left has text.
+        If changeGamen AndAlso (Sheet.ActiveColumnIndex = 3 Or Sheet.ActiveColumnIndex = 4) AndAlso Trim(Sheet.Cells(Sheet.ActiveRowIndex, Sheet.ActiveColumnIndex).Text) <> "" Then
             ' changeGamen is false throughout loading, so leaving a cell then never recalculates.
             ' It is also held false until this row is coloured.
             changeGamen = False
@@ -644,7 +646,7 @@ Friend Class MainForm2
                             Exit For
                         End If
                     Next
-                    If intIdx > 2 Then
+                    If intIdx > 1 Then
                         intCol = 2
                         strMsg = StringTable.TextAt18022Len36()
                         Exit For
@@ -653,7 +655,7 @@ Friend Class MainForm2
                         Case 0
                             ' A column 2 value of 0 needs both column 3 and column 4 above zero. A
                             ' value of 1 needs only column 3, since column 4 is taken from column
-                            ' 3 when saving. Any other value skips both checks.
+                            ' 3 when saving. Any other value has failed above.
                             If Val(Sheet.Cells(intRow, 3).Text) <= 0 Or Val(Sheet.Cells(intRow, 4).Text) <= 0 Then
                                 If Val(Sheet.Cells(intRow, 3).Text) <= 0 Then
                                     intCol = 3
@@ -670,8 +672,9 @@ Friend Class MainForm2
                                 Exit For
                             End If
                     End Select
-                    ' Val treats empty or non-numeric text as 0, so such a column 5 fails too.
-                    If Val(Sheet.Cells(intRow, 5).Text) <= 0 Then
+                    ' Val treats empty or non-numeric text as 0, so such a column 5 fails too, as
+                    ' does one past 32767, which the Short count cannot hold.
+                    If Val(Sheet.Cells(intRow, 5).Text) <= 0 Or Val(Sheet.Cells(intRow, 5).Text) > Short.MaxValue Then
                         intCol = 5
                         strMsg = StringTable.DecodeTextAt15688Len50()
                         Exit For
@@ -728,8 +731,9 @@ Friend Class MainForm2
                             ArrKeibuData(intMaxCnt).Flag = 2
                         End If
                     Case 3
-                        ' Unlike Val, CSng raises an exception on empty or non-numeric text.
-                        ArrKeibuData(intMaxCnt).Value = CSng(Sheet.Cells(intRow, intCol).Text)
+                        ' Val reads the leading number, as CheckData does, so "5m" is stored as 5
+                        ' and empty or non-numeric text as 0.
+                        ArrKeibuData(intMaxCnt).Value = CSng(Val(Sheet.Cells(intRow, intCol).Text))
                     Case 4
                         ' Column 2 is read before column 4 in this loop, so Flag is
                         ' already set here. When it is 2, the column 4 text is ignored and the
@@ -742,7 +746,7 @@ Friend Class MainForm2
                         End If
                     Case 5
                         ' CInt rounds half to even before CShort narrows, so 2.5 gives 2 and 3.5
-                        ' gives 4. A value above 32767 raises an OverflowException.
+                        ' gives 4. CheckData rejects a value above 32767, which would overflow.
                         ArrKeibuData(intMaxCnt).Count = CShort(CInt(Val(Sheet.Cells(intRow, intCol).Text)))
                 End Select
             Next
@@ -785,7 +789,7 @@ Friend Class MainForm2
                                 ArrKeibuData(intMaxCnt).Flag = 2
                             End If
                         Case 3
-                            ArrKeibuData(intMaxCnt).Value = CSng(Sheet.Cells(intRows(intIdx), intCol).Text)
+                            ArrKeibuData(intMaxCnt).Value = CSng(Val(Sheet.Cells(intRows(intIdx), intCol).Text))
                         Case 4
                             If ArrKeibuData(intMaxCnt).Flag = 2 Then
                                 ArrKeibuData(intMaxCnt).Value2 = ArrKeibuData(intMaxCnt).Value
@@ -799,6 +803,8 @@ Friend Class MainForm2
                 GridCalculator.CalculateCable(intResult, ArrKeibuData(intMaxCnt).Value, ArrKeibuData(intMaxCnt).Value2, Trim(ArrKeibuData(intMaxCnt).Name), ArrTanmat, ArrTeikakuF1, ArrTeikakuF2, TeikakuA, ArrTanraku, ArrKyouyou, ArrSukeru, longHasu, TanHasu, strTanMat, Kasan, KasanA)
                 ArrKeibuData(intMaxCnt).Status = CShort(intResult)
             Next
+        Else
+            Call GetSpreadData()
         End If
     End Sub
 

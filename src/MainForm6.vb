@@ -286,6 +286,7 @@ Friend Class MainForm6
             GridCalculator.FilterTableUpdate()
             frm = New MainForm4
             frm.ShowDialog()
+            frm.Dispose()
             sw_Report_Shown = True
             Me.Close()
             Exit Sub
@@ -469,11 +470,12 @@ Friend Class MainForm6
         Dim i As Integer
         For i = 1 To iRowCount
             ' Inserting pushes the bottom rows off the sheet, so rows 6000 - iRowCount to 5999 are
-            ' checked for a code. For a 3-row insert that is rows 5997 to 5999. A message is shown
-            ' for each one that has a code.
+            ' checked for a code. For a 3-row insert that is rows 5997 to 5999. The first one that
+            ' has a code shows a message and refuses the insert.
             If SheetView.Cells(6000 - i, 0).Text <> "" Then
                 MessageBox.Show(StringTable.TextAt19794Len62(), StringTable.TextAt2520Len20(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 bInsert = False
+                Exit For
             Else
                 bInsert = True
             End If
@@ -505,9 +507,9 @@ Friend Class MainForm6
         End If
 
         sheet.RemoveRows(iStartRow, iRowCount)
-        ' Blank rows equal in number to those removed are added back at index 6000, mirroring the
-        ' trim in Spread_Cell_Insert.
-        sheet.AddUnboundRows(6000, iRowCount)
+        ' Blank rows equal in number to those removed are added back at the sheet's end, mirroring
+        ' the trim in Spread_Cell_Insert.
+        sheet.AddUnboundRows(sheet.RowCount, iRowCount)
 
         sw_DataChange = True
 
@@ -703,7 +705,7 @@ Friend Class MainForm6
                         Exit For
                     End If
 
-                    If Val(SheetView.Cells(iFocusRow, 3).Text) <= 0 Then
+                    If Val(SheetView.Cells(iFocusRow, 3).Text) <= 0 Or Val(SheetView.Cells(iFocusRow, 3).Text) > Short.MaxValue Then
                         iFocusCol = 3
                         sMsg = StringTable.DecodeTextAt15688Len50()
                         Exit For
@@ -763,9 +765,10 @@ Friend Class MainForm6
                     Case 1
                         saCrt_Data(Cur_Max_Rcnt).Name = LSet(SheetView.Cells(iRowCnt, iColCnt).Text, 32)
                     Case 2
-                        ' CSng requires the text to convert as a number. Count goes through Val,
-                        ' so non-numeric text becomes 0, and CShort overflows past 32767.
-                        saCrt_Data(Cur_Max_Rcnt).Value = CSng(SheetView.Cells(iRowCnt, iColCnt).Text)
+                        ' Value and count go through Val, as Input_Check reads them, so only a
+                        ' leading number counts and non-numeric text becomes 0. Input_Check
+                        ' rejects a count past 32767, which CShort cannot hold.
+                        saCrt_Data(Cur_Max_Rcnt).Value = CSng(Val(SheetView.Cells(iRowCnt, iColCnt).Text))
                     Case 3
                         saCrt_Data(Cur_Max_Rcnt).Count = CShort(CInt(Val(SheetView.Cells(iRowCnt, iColCnt).Text)))
                 End Select
@@ -842,9 +845,9 @@ Friend Class MainForm6
         Dim iResult As Integer
 
         ' Re-evaluates only when leaving the value column, after loading has finished, and only
-        ' when row 0 of that column is not blank. sw_ReadEvent is cleared during the call so a
+        ' when the cell being left is not blank. sw_ReadEvent is cleared during the call so a
         ' nested LeaveCell does nothing.
-        If sw_ReadEvent AndAlso SheetView.ActiveColumnIndex = 2 AndAlso Trim(SheetView.Cells(0, SheetView.ActiveColumnIndex).Text) <> "" Then
+        If sw_ReadEvent AndAlso SheetView.ActiveColumnIndex = 2 AndAlso Trim(SheetView.Cells(SheetView.ActiveRowIndex, SheetView.ActiveColumnIndex).Text) <> "" Then
 
             sw_ReadEvent = False
 
@@ -882,7 +885,8 @@ Friend Class MainForm6
 
         Check_Filter(bFiltered)
 
-        ' With no filter active, saCrt_Data and Cur_Max_Rcnt keep whatever they held before.
+        ' With no filter active, every row is visible, so all rows are collected as Collect_Rows
+        ' does.
         If bFiltered Then
 
             Dim iColCnt As Integer
@@ -913,7 +917,7 @@ Friend Class MainForm6
                         Case 1
                             saCrt_Data(Cur_Max_Rcnt).Name = LSet(SheetView.Cells(iRows(i), iColCnt).Text, 32)
                         Case 2
-                            saCrt_Data(Cur_Max_Rcnt).Value = CSng(SheetView.Cells(iRows(i), iColCnt).Text)
+                            saCrt_Data(Cur_Max_Rcnt).Value = CSng(Val(SheetView.Cells(iRows(i), iColCnt).Text))
                         Case 3
                             saCrt_Data(Cur_Max_Rcnt).Count = CShort(CInt(Val(SheetView.Cells(iRows(i), iColCnt).Text)))
                     End Select
@@ -925,6 +929,8 @@ Friend Class MainForm6
 
             Next
 
+        Else
+            Collect_Rows()
         End If
 
     End Sub

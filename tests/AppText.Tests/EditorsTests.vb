@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The table editors MainForm2 (menu 1) and MainForm6 (menu 2): save and read back, the name check,
-''' the row colours, rows inserted and deleted, the sort and the print.
+''' the row colours, rows inserted and deleted, the sort, the print and the debug confirm.
 ''' </summary>
 Public Class EditorsTests
 
@@ -28,8 +28,30 @@ Public Class EditorsTests
 		Return f
 	End Function
 
+	''' <summary>Opens MainForm6 and fills row 0.</summary>
+	Private Function OpenMainForm6(ParamArray row() As String) As MainForm6
+		Dim f As MainForm6 = Open(Of MainForm6)()
+		For c As Integer = 0 To row.Length - 1
+			f.SheetView.Cells(0, c).Text = row(c)
+		Next
+		Return f
+	End Function
+
 	Private Function Texts(sheet As FarPoint.Win.Spread.SheetView, row As Integer, columns As Integer) As String()
 		Return Enumerable.Range(0, columns).Select(Function(c) Trim(sheet.Cells(row, c).Text)).ToArray()
+	End Function
+
+	''' <summary>A key pressed on the grid as a user does, which raises LeaveCell or extends the selection.</summary>
+	Private Sub Press(spread As FarPoint.Win.Spread.FpSpread, key As Keys)
+		GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(spread, {New KeyEventArgs(key)})
+	End Sub
+
+	''' <summary>The filtered table's rows, 1-based.</summary>
+	Private Function FilteredTable() As GridCalculator.GridRow()
+		Dim count As Integer
+		Dim rows() As GridCalculator.GridRow = Nothing
+		GridCalculator.FilterTableFileIO(0, count, rows, Nothing)
+		Return rows
 	End Function
 
 	<Fact>
@@ -58,7 +80,7 @@ Public Class EditorsTests
 		Dim f As MainForm2 = OpenMainForm2("C1", "N1", "0", "20", "6", "2")
 		f.Sheet.SetActiveCell(0, 3)
 		' Tab leaves the value cell as a user does, which raises LeaveCell.
-		GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.Spread, {New KeyEventArgs(Keys.Tab)})
+		Press(f.Spread, Keys.Tab)
 		Assert.All(Enumerable.Range(0, 6), Sub(c) Assert.Equal(Color.Red, f.Sheet.Cells(0, c).BackColor))
 		TestUi.CloseAll()
 	End Sub
@@ -75,6 +97,64 @@ Public Class EditorsTests
 		menu(4).PerformClick()
 		Assert.Equal("C1", f.Sheet.Cells(0, 0).Text)
 		Assert.Equal(6000, f.Sheet.RowCount)
+		TestUi.CloseAll()
+	End Sub
+
+	<Fact>
+	Sub MainForm6InsertKeepsACodeAtTheBottomAndDeleteKeepsTheRows()
+		NewFolder()
+		Dim f As MainForm6 = OpenMainForm6("C1")
+		f.SheetView.Cells(5999, 0).Text = "Z9"
+		f.SheetView.SetActiveCell(0, 0)
+		Press(f.Spread, Keys.Shift Or Keys.Down)
+		' Two rows would push Z9 off the sheet: the warning is answered and nothing moves.
+		TestUi.Answer(DialogResult.OK)
+		f.InsertToolStripMenuItem.PerformClick()
+		Assert.Equal({"C1", "Z9"}, {f.SheetView.Cells(0, 0).Text, f.SheetView.Cells(5999, 0).Text})
+		f.DeleteToolStripMenuItem.PerformClick()
+		Assert.Equal({"", "Z9"}, {f.SheetView.Cells(0, 0).Text, f.SheetView.Cells(5997, 0).Text})
+		Assert.Equal(6000, f.SheetView.RowCount)
+		TestUi.CloseAll()
+	End Sub
+
+	<Fact>
+	Sub ValueWithTrailingTextIsSavedAsItsNumber()
+		NewFolder()
+		OpenMainForm6("C1", "N1", "5m", "2").Button2.PerformClick()
+		Assert.Equal("5", Open(Of MainForm6)().SheetView.Cells(0, 2).Text)
+		OpenMainForm2("C1", "N1", "0", "5m", "6", "2").SaveButton.PerformClick()
+		Assert.Equal("5", Open(Of MainForm2)().Sheet.Cells(0, 3).Text)
+		TestUi.CloseAll()
+	End Sub
+
+	<Fact>
+	Sub DebugConfirmWritesTheVisibleRowsAsEdited()
+		NewFolder()
+		MainForm._debugMode = True
+		Dim rows(2) As GridCalculator.GridRow
+		For i As Integer = 1 To 2
+			rows(i) = New GridCalculator.GridRow With {.RowNo = CShort(i), .Code = "C" & i, .Name = "N1", .Value = 5, .Count = 1}
+		Next
+		GridCalculator.FilterTableFileIO(1, 2, rows, Nothing)
+		' No filter: every row is written with its edit; MainForm4 is closed as it opens.
+		Dim f As MainForm6 = Open(Of MainForm6)()
+		f.SheetView.Cells(0, 2).Text = "7"
+		TestUi.Answer(DialogResult.Cancel)
+		f.Button1.PerformClick()
+		Assert.Equal({7.0F, 5.0F}, FilteredTable().Skip(1).Select(Function(r) r.Value))
+		' Filtered to C1, whose value is blank: the visible row is written with 0.
+		f = Open(Of MainForm6)()
+		f.SheetView.Cells(0, 2).Text = ""
+		GetType(FarPoint.Win.Spread.HideRowFilter).GetMethod("SetFilter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.SheetView.RowFilter, {0, "C1"})
+		TestUi.Answer(DialogResult.Cancel)
+		f.Button1.PerformClick()
+		Assert.Equal({"C1"}, FilteredTable().Skip(1).Select(Function(r) Trim(r.Code)))
+		Assert.Equal(0.0F, FilteredTable()(1).Value)
+		' MainForm2 with no filter writes what the grid holds.
+		TestUi.Answer(DialogResult.Cancel)
+		OpenMainForm2("C3", "N1", "0", "4", "6", "2").ConfirmButton.PerformClick()
+		Assert.Equal({"C3"}, FilteredTable().Skip(1).Select(Function(r) Trim(r.Code)))
+		MainForm._debugMode = False
 		TestUi.CloseAll()
 	End Sub
 
