@@ -200,6 +200,7 @@ Partial Friend Class MainForm7
         ListToTable(iMaxYCnt)
         GridCalculator.ItemTable = fpspd
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
 
@@ -238,8 +239,8 @@ Partial Friend Class MainForm7
             ttrow2 = sheet.Models.Selection.AnchorRow - ttrow1 + 1
         End If
         sheet.RemoveRows(ttrow1, ttrow2)
-        ' Adds as many blank rows at index 1000 as were removed, so the sheet keeps its row count.
-        sheet.AddUnboundRows(1000, ttrow2)
+        ' Adds as many blank rows at the sheet's end as were removed, so the sheet keeps its row count.
+        sheet.AddUnboundRows(sheet.RowCount, ttrow2)
         ' Counts as an edit, the same as a paste or cell change.
         MovePastex = True
     End Sub

@@ -48,13 +48,15 @@ Friend Class SpreadEditorForm
 
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     '''''''''''''''''''''''''''''''''''''''''''''''''''''''' EXIT
-    Private Sub SpreadEditorForm_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed   ' Exit를 할 경우 변화된 양식으로 DB에서 수정
+    Private Sub SpreadEditorForm_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing   ' Exit를 할 경우 변화된 양식으로 DB에서 수정
 
-        ' Declining here, or a failed CheckInput inside Button1, closes the form without saving.
+        ' Declining here closes the form without saving. A failed CheckInput inside Button1 leaves
+        ' W_Modify set, so the close is cancelled and the edits stay.
         If W_Modify = True Then
             Dim result As DialogResult = MessageBox.Show(CStr(StringTable.DecodeTextAt16522Len40()), CStr(StringTable.DecodeTextAt14092Len32()), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
             If result = DialogResult.Yes Then
                 Button1.PerformClick()
+                e.Cancel = W_Modify
             End If
         End If
         AppSettings.SaveSetting(Me.Name, CStr(StringTable.ReadText5474Length22()), Me.WindowState.ToString())
@@ -167,9 +169,8 @@ ReadDone:
             End If
         Next ii
 
-        ' Writes rows 0 to Rows.Count - 2, so the last row is left untouched. Values past that row
-        ' are dropped.
-        For ii = 1 To SheetView1.Rows.Count - 1
+        ' Writes every row, 0 to Rows.Count - 1. Values past the last row are dropped.
+        For ii = 1 To SheetView1.Rows.Count
             For jj = 0 To COL
                 If ii <= AA And jj = 0 Then
                     SheetView1.Cells(ii - 1, jj).Text = BB(1, ii)
@@ -245,7 +246,7 @@ ReadDone:
 
     ''' <summary>
     ''' Mirror of InsertSelectedRows: removes the selected rows, then adds count unbound rows back
-    ''' at index 1000.
+    ''' at the sheet's end, so it keeps its 1000 rows.
     ''' </summary>
     Public Sub RemoveSelectedRows(ByVal v_Sheet As FarPoint.Win.Spread.SheetView)
         Dim startRow As Integer
@@ -259,7 +260,7 @@ ReadDone:
         End If
 
         v_Sheet.RemoveRows(startRow, count)
-        v_Sheet.AddUnboundRows(1000, count)
+        v_Sheet.AddUnboundRows(v_Sheet.RowCount, count)
         W_Modify = True
     End Sub
 
@@ -453,6 +454,7 @@ CheckDone:
             Next
         Next
         PrintF.ShowDialog()
+        PrintF.Dispose()
 
     End Sub
 

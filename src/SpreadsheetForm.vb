@@ -226,11 +226,11 @@ Friend Class SpreadsheetForm
             GridCalculator.FilterTableUpdate()
             frmLineup = New MainForm4
             frmLineup.ShowDialog()
+            frmLineup.Dispose()
             NG = True
             Me.Close()
         Else
             If MyCheck(0) = True Then
-                isClick2 = True
                 ErrorCheck()
 
                 Dim Cc As Integer = 1
@@ -248,6 +248,7 @@ Friend Class SpreadsheetForm
                     frmCleanup = New CleanupForm
                 End If
                 frmCleanup.Show()
+                isClick2 = True
                 Me.Close()
             Else
                 Exit Sub
@@ -307,6 +308,7 @@ Friend Class SpreadsheetForm
         AppSettings.DataChanged = AppSettings.DataChanged Or New_Row
         If radky = -1 Then
             System.Windows.Forms.Cursor.Current = Cursors.Default
+            _isBusy = False
             Exit Sub
         End If
 
@@ -364,6 +366,7 @@ Friend Class SpreadsheetForm
             Next
             My.Forms.PrintPreviewForm.ShowDialog()
         End If
+        CRPrint.Dispose()
     End Sub
 
     Private Sub PrintMenuItem_Click(sender As System.Object, e As System.EventArgs)
@@ -390,7 +393,8 @@ Friend Class SpreadsheetForm
     ''' <summary>
     ''' Inserts as many blank rows as the selection spans and then drops the same number from the
     ''' bottom, so the sheet keeps its row count. Each of those bottom rows, just above index 3000,
-    ''' must have an empty column 0. If any of them holds text, a warning is shown.
+    ''' must have an empty column 0. If any of them holds text, a warning is shown and nothing is
+    ''' inserted.
     ''' </summary>
     Private Sub Insert_rows(ByVal c As FarPoint.Win.Spread.SheetView)
         'Вставка строки
@@ -410,6 +414,7 @@ Friend Class SpreadsheetForm
                 MessageBox.Show(StringTable.DecodeTextAt10404Len62(), StringTable.DecodeTextAt10976Len30(),
                                 MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 IsInsert = False
+                Exit For
             Else
                 IsInsert = True
             End If
@@ -438,7 +443,7 @@ Friend Class SpreadsheetForm
             EndR = (c.Models.Selection.AnchorRow - StartR) + 1
         End If
         c.RemoveRows(StartR, EndR)
-        c.AddUnboundRows(3000, EndR)
+        c.AddUnboundRows(c.RowCount, EndR)
         New_Row = True
     End Sub
 
@@ -473,7 +478,7 @@ Friend Class SpreadsheetForm
                 VarProvercaN = CStr(Val(AppSettings.MinorNumber(SheetView.Cells(jRow2, 1).Text)))
                 ' And binds tighter than Or, so this reads as: first key greater, or first keys
                 ' equal and second key greater.
-                If VarGoal > VarProverca Or VarGoal = VarProverca And VarGoalN > VarProvercaN Then
+                If Val(VarGoal) > Val(VarProverca) Or Val(VarGoal) = Val(VarProverca) And Val(VarGoalN) > Val(VarProvercaN) Then
                     For K = 0 To SheetView.ColumnCount - 1
                         Dim Tmp As String = SheetView.Cells(SortRows, K).Text
                         Dim TmpNext As String = SheetView.Cells(jRow2, K).Text
@@ -522,7 +527,8 @@ Friend Class SpreadsheetForm
     ''' Returns False at the first invalid row. Mode 0 shows the message and moves the active cell
     ''' to the faulty cell; any other mode stays silent. The checks run in this order: no row may
     ''' hold data while column 0 is empty. A row with column 0 filled needs column 1 filled and
-    ''' found in Aasdfr(1..Fa2), and positive values in columns 2, 3 and 4.
+    ''' found in Aasdfr(1..Fa2), and positive values in columns 2, 3 and 4, column 4 at most 32767
+    ''' once rounded, as the record keeps it in a Short.
     ''' </summary>
     Private Function MyCheck(Optional ByVal mode As Integer = 0) As Boolean
         Dim iCol As Integer
@@ -585,7 +591,7 @@ Friend Class SpreadsheetForm
                         Exit For
                     End If
 
-                    If Val(SheetView.Cells(r, 4).Text) <= 0 Then
+                    If Val(SheetView.Cells(r, 4).Text) <= 0 Or Math.Round(Val(SheetView.Cells(r, 4).Text)) > Short.MaxValue Then
                         iCol = 4
                         QueryErrorMessage = StringTable.DecodeTextAt15688Len50()
                         Exit For
@@ -640,9 +646,9 @@ Friend Class SpreadsheetForm
                     Case 3
                         APODBOR(Fa1).Value2 = CSng(Val(SheetView.Cells(iRow, iCol).Text))
                     Case 4
-                        ' CInt rounds half to even, so 2.5 becomes 2. CShort throws
-                        ' OverflowException above 32767.
-                        APODBOR(Fa1).Count = CShort(CInt(Val(SheetView.Cells(iRow, iCol).Text)))
+                        ' Math.Round rounds half to even, so 2.5 becomes 2. A count beyond what a
+                        ' Short holds is cut to its limit; MyCheck refuses such counts before a save.
+                        APODBOR(Fa1).Count = CShort(Math.Max(Short.MinValue, Math.Min(Short.MaxValue, Math.Round(Val(SheetView.Cells(iRow, iCol).Text)))))
                 End Select
             Next
             GridCalculator.CalculateCable(nColor, APODBOR(Fa1).Value, APODBOR(Fa1).Value2, Trim(APODBOR(Fa1).Name), AisRodFind, K05, K0495,
@@ -717,7 +723,7 @@ Friend Class SpreadsheetForm
     Private Sub MainSpread_LeaveCell(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.LeaveCellEventArgs) Handles MainSpread.LeaveCell
         If ComboChanged = True Then
             If SheetView.ActiveColumnIndex = 2 Or SheetView.ActiveColumnIndex = 3 Then
-                If Trim(SheetView.Cells(0, SheetView.ActiveColumnIndex).Text) <> "" Then
+                If Trim(SheetView.Cells(SheetView.ActiveRowIndex, SheetView.ActiveColumnIndex).Text) <> "" Then
                     ComboChanged = False
                     Dim criticalSolder As Single = CSng(Val(SheetView.Cells(SheetView.ActiveRowIndex, 2).Text))
                     Dim criticalSolderFace As Single = CSng(Val(SheetView.Cells(SheetView.ActiveRowIndex, 3).Text))
@@ -779,7 +785,7 @@ Friend Class SpreadsheetForm
                             Case 3
                                 APODBOR(Fa1).Value2 = CSng(Val(SheetView.Cells(_filteredRows(iRow), iCol).Text))
                             Case 4
-                                APODBOR(Fa1).Count = CShort(CInt(Val(SheetView.Cells(_filteredRows(iRow), iCol).Text)))
+                                APODBOR(Fa1).Count = CShort(Math.Max(Short.MinValue, Math.Min(Short.MaxValue, Math.Round(Val(SheetView.Cells(_filteredRows(iRow), iCol).Text)))))
                         End Select
                     Else
                         Select Case iCol
@@ -792,7 +798,7 @@ Friend Class SpreadsheetForm
                             Case 3
                                 APODBOR(Fa1).Value2 = CSng(Val(SheetView.Cells(iRow, iCol).Text))
                             Case 4
-                                APODBOR(Fa1).Count = CShort(CInt(Val(SheetView.Cells(iRow, iCol).Text)))
+                                APODBOR(Fa1).Count = CShort(Math.Max(Short.MinValue, Math.Min(Short.MaxValue, Math.Round(Val(SheetView.Cells(iRow, iCol).Text)))))
                         End Select
                     End If
                 Next

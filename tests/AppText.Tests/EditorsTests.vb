@@ -139,9 +139,12 @@ Public Class EditorsTests
 		' No filter: every row is written with its edit; MainForm4 is closed as it opens.
 		Dim f As MainForm6 = Open(Of MainForm6)()
 		f.SheetView.Cells(0, 2).Text = "7"
+		f.SheetView.Cells(0, 3).Text = "40000"
 		TestUi.Answer(DialogResult.Cancel)
 		f.Button1.PerformClick()
 		Assert.Equal({7.0F, 5.0F}, FilteredTable().Skip(1).Select(Function(r) r.Value))
+		' No check runs here: a count past what the record holds is cut to it.
+		Assert.Equal(Short.MaxValue, FilteredTable()(1).Count)
 		' Filtered to C1, whose value is blank: the visible row is written with 0.
 		f = Open(Of MainForm6)()
 		f.SheetView.Cells(0, 2).Text = ""

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' SpreadEditorForm, the three-column list: its store, import and export, the measurement names
-''' of Button3, and typing into a filled cell.
+''' of Button3, typing into a filled cell, deleting rows, and saving on close.
 ''' </summary>
 Public Class ListEditorTests
 	Private Shared ReadOnly Rows(,) As String = {{"a", "b"}, {"1", "2"}, {"x", ""}}
@@ -76,6 +76,36 @@ Public Class ListEditorTests
 		GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.FpSpread1, {New KeyPressEventArgs("Z"c)})
 		form.FpSpread1.StopCellEditing()
 		Assert.Equal("Z", form.SheetView1.Cells(0, 0).Text)
+		TestUi.CloseAll()
+	End Sub
+
+	<Fact>
+	Sub DeletingARowKeepsTheGridAt1000Rows()
+		TestUi.UseTempFolders()
+		Dim form As SpreadEditorForm = Open()
+		Fill(form)
+		form.DeleteMenuItem.PerformClick()
+		Assert.Equal(1000, form.SheetView1.RowCount)
+		Assert.Equal("b", form.SheetView1.Cells(0, 0).Text)
+		TestUi.CloseAll()
+	End Sub
+
+	''' <summary>Yes to the question on close saves; a row the check refuses keeps the form open with the edits.</summary>
+	<Fact>
+	Sub YesOnCloseSavesOrKeepsTheFormWhenTheCheckFails()
+		TestUi.UseTempFolders()
+		Dim form As SpreadEditorForm = Open()
+		form.SheetView1.Cells(0, 0).Text = "a"
+		TestUi.Answer(DialogResult.Yes, DialogResult.OK)
+		form.Close()
+		Assert.True(form.Visible)
+		Assert.Equal("a", form.SheetView1.Cells(0, 0).Text)
+		form.SheetView1.Cells(0, 1).Text = "1"
+		TestUi.Answer(DialogResult.Yes)
+		form.Close()
+		Assert.False(form.Visible)
+		Dim again As SpreadEditorForm = Open()
+		Assert.Equal({"a", "1"}, {again.SheetView1.Cells(0, 0).Text, again.SheetView1.Cells(0, 1).Text})
 		TestUi.CloseAll()
 	End Sub
 End Class

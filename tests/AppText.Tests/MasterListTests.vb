@@ -86,4 +86,16 @@ Public Class MasterListTests
 		Assert.True(form.Visible)
 		TestUi.CloseAll()
 	End Sub
+
+	<Fact>
+	Sub DeletingARowKeepsTheSheetAt1000Rows()
+		TestUi.UseTempFolders()
+		Dim form As MainForm7 = Open()
+		SetRow(form.SheetView, 0, "W1")
+		SetRow(form.SheetView, 1, "W2")
+		form.DeleteMenuItem.PerformClick()
+		Assert.Equal(1000, form.SheetView.RowCount)
+		Assert.Equal("W2", form.SheetView.Cells(0, 0).Text)
+		TestUi.CloseAll()
+	End Sub
 End Class
