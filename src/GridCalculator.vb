@@ -24,6 +24,15 @@ Partial Module GridCalculator
         Public Status As Short
     End Structure
 
+    ''' <summary>
+    ''' The Count a cell's text gives: its leading number (Val), rounded half to even, so 2.5 gives
+    ''' 2, and cut to what a Short holds, so 40000 gives 32767. The editors' checks refuse a count
+    ''' past that before a save; the paths that run no check store it cut.
+    ''' </summary>
+    Function CountOf(ByVal text As String) As Short
+        Return CShort(Math.Max(Short.MinValue, Math.Min(Short.MaxValue, Math.Round(Val(text)))))
+    End Function
+
     ''' <summary>Set by a table read that failed; cleared by one that succeeded.</summary>
     Public FileErrorFlg As Boolean
 

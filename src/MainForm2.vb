@@ -745,10 +745,10 @@ Friend Class MainForm2
                             ArrKeibuData(intMaxCnt).Value2 = CSng(Val(Sheet.Cells(intRow, intCol).Text))
                         End If
                     Case 5
-                        ' Math.Round rounds half to even, so 2.5 gives 2 and 3.5 gives 4. A count
-                        ' beyond what a Short holds is cut to its limit; CheckData refuses such
-                        ' counts before a save, but the debug path runs no check.
-                        ArrKeibuData(intMaxCnt).Count = CShort(Math.Max(Short.MinValue, Math.Min(Short.MaxValue, Math.Round(Val(Sheet.Cells(intRow, intCol).Text)))))
+                        ' CountOf rounds half to even, so 2.5 gives 2 and 3.5 gives 4, and cuts to
+                        ' what a Short holds; CheckData refuses a larger count before a save, but
+                        ' the debug path runs no check.
+                        ArrKeibuData(intMaxCnt).Count = GridCalculator.CountOf(Sheet.Cells(intRow, intCol).Text)
                 End Select
             Next
             GridCalculator.CalculateCable(intResult, ArrKeibuData(intMaxCnt).Value, ArrKeibuData(intMaxCnt).Value2, Trim(ArrKeibuData(intMaxCnt).Name), ArrTanmat, ArrTeikakuF1, ArrTeikakuF2, TeikakuA, ArrTanraku, ArrKyouyou, ArrSukeru, longHasu, TanHasu, strTanMat, Kasan, KasanA)
@@ -798,7 +798,7 @@ Friend Class MainForm2
                                 ArrKeibuData(intMaxCnt).Value2 = CSng(Val(Sheet.Cells(intRows(intIdx), intCol).Text))
                             End If
                         Case 5
-                            ArrKeibuData(intMaxCnt).Count = CShort(Math.Max(Short.MinValue, Math.Min(Short.MaxValue, Math.Round(Val(Sheet.Cells(intRows(intIdx), intCol).Text)))))
+                            ArrKeibuData(intMaxCnt).Count = GridCalculator.CountOf(Sheet.Cells(intRows(intIdx), intCol).Text)
                     End Select
                 Next
                 GridCalculator.CalculateCable(intResult, ArrKeibuData(intMaxCnt).Value, ArrKeibuData(intMaxCnt).Value2, Trim(ArrKeibuData(intMaxCnt).Name), ArrTanmat, ArrTeikakuF1, ArrTeikakuF2, TeikakuA, ArrTanraku, ArrKyouyou, ArrSukeru, longHasu, TanHasu, strTanMat, Kasan, KasanA)

@@ -766,12 +766,12 @@ Friend Class MainForm6
                         saCrt_Data(Cur_Max_Rcnt).Name = LSet(SheetView.Cells(iRowCnt, iColCnt).Text, 32)
                     Case 2
                         ' Value and count go through Val, as Input_Check reads them, so only a
-                        ' leading number counts and non-numeric text becomes 0. A count past
-                        ' 32767, which a Short cannot hold, is cut to it; Input_Check refuses such
-                        ' counts before a save, but the debug path runs no check.
+                        ' leading number counts and non-numeric text becomes 0. CountOf cuts a
+                        ' count to what a Short holds; Input_Check refuses a larger count before a
+                        ' save, but the debug path runs no check.
                         saCrt_Data(Cur_Max_Rcnt).Value = CSng(Val(SheetView.Cells(iRowCnt, iColCnt).Text))
                     Case 3
-                        saCrt_Data(Cur_Max_Rcnt).Count = CShort(Math.Max(Short.MinValue, Math.Min(Short.MaxValue, Math.Round(Val(SheetView.Cells(iRowCnt, iColCnt).Text)))))
+                        saCrt_Data(Cur_Max_Rcnt).Count = GridCalculator.CountOf(SheetView.Cells(iRowCnt, iColCnt).Text)
                 End Select
 
             Next
@@ -920,7 +920,7 @@ Friend Class MainForm6
                         Case 2
                             saCrt_Data(Cur_Max_Rcnt).Value = CSng(Val(SheetView.Cells(iRows(i), iColCnt).Text))
                         Case 3
-                            saCrt_Data(Cur_Max_Rcnt).Count = CShort(Math.Max(Short.MinValue, Math.Min(Short.MaxValue, Math.Round(Val(SheetView.Cells(iRows(i), iColCnt).Text)))))
+                            saCrt_Data(Cur_Max_Rcnt).Count = GridCalculator.CountOf(SheetView.Cells(iRows(i), iColCnt).Text)
                     End Select
 
                 Next

@@ -646,9 +646,9 @@ Friend Class SpreadsheetForm
                     Case 3
                         APODBOR(Fa1).Value2 = CSng(Val(SheetView.Cells(iRow, iCol).Text))
                     Case 4
-                        ' Math.Round rounds half to even, so 2.5 becomes 2. A count beyond what a
-                        ' Short holds is cut to its limit; MyCheck refuses such counts before a save.
-                        APODBOR(Fa1).Count = CShort(Math.Max(Short.MinValue, Math.Min(Short.MaxValue, Math.Round(Val(SheetView.Cells(iRow, iCol).Text)))))
+                        ' CountOf rounds half to even and cuts to what a Short holds; MyCheck
+                        ' refuses a larger count before a save.
+                        APODBOR(Fa1).Count = GridCalculator.CountOf(SheetView.Cells(iRow, iCol).Text)
                 End Select
             Next
             GridCalculator.CalculateCable(nColor, APODBOR(Fa1).Value, APODBOR(Fa1).Value2, Trim(APODBOR(Fa1).Name), AisRodFind, K05, K0495,
@@ -785,7 +785,7 @@ Friend Class SpreadsheetForm
                             Case 3
                                 APODBOR(Fa1).Value2 = CSng(Val(SheetView.Cells(_filteredRows(iRow), iCol).Text))
                             Case 4
-                                APODBOR(Fa1).Count = CShort(Math.Max(Short.MinValue, Math.Min(Short.MaxValue, Math.Round(Val(SheetView.Cells(_filteredRows(iRow), iCol).Text)))))
+                                APODBOR(Fa1).Count = GridCalculator.CountOf(SheetView.Cells(_filteredRows(iRow), iCol).Text)
                         End Select
                     Else
                         Select Case iCol
@@ -798,7 +798,7 @@ Friend Class SpreadsheetForm
                             Case 3
                                 APODBOR(Fa1).Value2 = CSng(Val(SheetView.Cells(iRow, iCol).Text))
                             Case 4
-                                APODBOR(Fa1).Count = CShort(Math.Max(Short.MinValue, Math.Min(Short.MaxValue, Math.Round(Val(SheetView.Cells(iRow, iCol).Text)))))
+                                APODBOR(Fa1).Count = GridCalculator.CountOf(SheetView.Cells(iRow, iCol).Text)
                         End Select
                     End If
                 Next

@@ -41,11 +41,6 @@ Public Class EditorsTests
 		Return Enumerable.Range(0, columns).Select(Function(c) Trim(sheet.Cells(row, c).Text)).ToArray()
 	End Function
 
-	''' <summary>A key pressed on the grid as a user does, which raises LeaveCell or extends the selection.</summary>
-	Private Sub Press(spread As FarPoint.Win.Spread.FpSpread, key As Keys)
-		GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(spread, {New KeyEventArgs(key)})
-	End Sub
-
 	''' <summary>The filtered table's rows, 1-based.</summary>
 	Private Function FilteredTable() As GridCalculator.GridRow()
 		Dim count As Integer
@@ -80,7 +75,7 @@ Public Class EditorsTests
 		Dim f As MainForm2 = OpenMainForm2("C1", "N1", "0", "20", "6", "2")
 		f.Sheet.SetActiveCell(0, 3)
 		' Tab leaves the value cell as a user does, which raises LeaveCell.
-		Press(f.Spread, Keys.Tab)
+		TestUi.Press(f.Spread, Keys.Tab)
 		Assert.All(Enumerable.Range(0, 6), Sub(c) Assert.Equal(Color.Red, f.Sheet.Cells(0, c).BackColor))
 		TestUi.CloseAll()
 	End Sub
@@ -106,7 +101,7 @@ Public Class EditorsTests
 		Dim f As MainForm6 = OpenMainForm6("C1")
 		f.SheetView.Cells(5999, 0).Text = "Z9"
 		f.SheetView.SetActiveCell(0, 0)
-		Press(f.Spread, Keys.Shift Or Keys.Down)
+		TestUi.Press(f.Spread, Keys.Shift Or Keys.Down)
 		' Two rows would push Z9 off the sheet: the warning is answered and nothing moves.
 		TestUi.Answer(DialogResult.OK)
 		f.InsertToolStripMenuItem.PerformClick()

@@ -85,7 +85,7 @@ Public Class MenusTests
 							 shown = f
 							 f.Close()
 						 End Sub)
-		GetType(Control).GetMethod("OnKeyDown", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance).Invoke(menu, {New KeyEventArgs(Keys.F1)})
+		TestUi.Press(menu, Keys.F1)
 		Assert.IsType(Of HelpForm)(shown)
 		Assert.True(menu.Visible)
 	End Sub

@@ -86,7 +86,7 @@ Public Class SpreadsheetTests
 		Assert.Equal("C2", f.SheetView.Cells(0, 0).Text)
 		' The last row holds text and the one above it does not: inserting two rows is refused.
 		f.SheetView.Cells(2999, 0).Text = "Z"
-		GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.MainSpread, {New KeyEventArgs(Keys.Down Or Keys.Shift)})
+		TestUi.Press(f.MainSpread, Keys.Down Or Keys.Shift)
 		TestUi.Answer(DialogResult.OK)
 		f.InsertMenuItem.PerformClick()
 		Assert.Equal({"C2", "Z"}, {f.SheetView.Cells(0, 0).Text, f.SheetView.Cells(2999, 0).Text})

@@ -54,6 +54,11 @@ Friend Module TestUi
 				  End Sub)
 	End Sub
 
+	''' <summary>A key pressed on the control as a user does, through its OnKeyDown.</summary>
+	Sub Press(control As Control, key As Keys)
+		GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {New KeyEventArgs(key)})
+	End Sub
+
 	''' <summary>The open form of that type, or Nothing.</summary>
 	Function OpenForm(Of T As Form)() As T
 		Return Application.OpenForms.OfType(Of T)().FirstOrDefault()
