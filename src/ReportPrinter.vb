@@ -63,10 +63,10 @@ Friend Sub BeginDocument(ByRef paperName As String, ByRef orientation As Int32)
 End Sub
 
 ''' <summary>
-''' This trims, rather than grows, the array to an upper bound of exactly LineCount. The next append
-''' grows it by 1000 again.
+''' This trims the array to an upper bound of exactly LineCount. The next append grows it by 1000
+''' again.
 ''' </summary>
-Friend Sub ExpandLines()
+Friend Sub TrimLines()
    'Description: Redim Preserve the command lines to the number of recorded lines
    ReDim Preserve commandLines(LineCount)
 End Sub
@@ -105,10 +105,8 @@ Friend Sub RenderPage(ByRef e As System.Drawing.Printing.PrintPageEventArgs)
    ' ended this page. It is advanced before the read, so slot 0 is never rendered.
    Do While CurrentIndex <= LineCount
       CurrentIndex += 1                        'go to next record
-      Dim commandLine As String                'command to make the report
-      commandLine = commandLines(CurrentIndex)
 
-      partCount = GridCalculator.SplitCommand(commandLine, parts)
+      partCount = GridCalculator.SplitCommand(commandLines(CurrentIndex), parts)
       ' The two branches differ only in what they record at an orientation command. This branch
       ' stores lastProcessedIndex, and the other appends to PageMarks. Unknown opcodes match no
       ' Case and are skipped in both branches.
@@ -238,7 +236,7 @@ Friend Sub ApplyPageOrientation(ByRef e As System.Drawing.Printing.QueryPageSett
    End Select
 End Sub
 
-Friend Sub AppendLabelCommand(ByVal x As Single, ByVal y As Single, ByVal width As Single, ByVal text As String, ByVal textMode As Integer, ByVal valueA As Single, Optional ByVal valueB As Single = 0)
+Friend Sub AppendLabelCommand(ByVal x As Single, ByVal y As Single, ByVal width As Single, ByVal text As String, ByVal textMode As Integer, ByVal textSize As Single, Optional ByVal valueB As Single = 0)
 
    'Description: Add a print record to the command lines
    'Condition: To create a textstring in a set code
@@ -266,7 +264,7 @@ Friend Sub AppendLabelCommand(ByVal x As Single, ByVal y As Single, ByVal width 
    items(8) = StringTable.LabelTextEnd()
    items(9) = Format(textMode, "")
    items(10) = StringTable.ReadText160Length2()
-   items(11) = Str(valueA)
+   items(11) = Str(textSize)
    items(12) = StringTable.ReadText160Length2()
    items(13) = Str(valueB)
    line = String.Concat(items)
@@ -281,7 +279,7 @@ Friend Sub AppendLabelCommand(ByVal x As Single, ByVal y As Single, ByVal width 
 
 End Sub
 
-Friend Sub AppendLabelShortCommand(ByVal x As Single, ByVal y As Single, ByVal width As Single, ByVal text As String, ByVal textMode As Integer, ByVal valueA As Single)
+Friend Sub AppendLabelShortCommand(ByVal x As Single, ByVal y As Single, ByVal width As Single, ByVal text As String, ByVal textMode As Integer, ByVal textSize As Single)
    'Description: Add a print record to the command lines
    'Condition: To create a textstring in a set code
    '           to using the loop to a collection of print
@@ -308,7 +306,7 @@ Friend Sub AppendLabelShortCommand(ByVal x As Single, ByVal y As Single, ByVal w
    items(8) = StringTable.ShortLabelTextEnd()
    items(9) = Format(textMode, "")
    items(10) = StringTable.ShortLabelSeparator()
-   items(11) = Str(valueA)
+   items(11) = Str(textSize)
    line = String.Concat(items)
 
    LineCount += 1
@@ -1092,8 +1090,7 @@ Private Function CreateBrush(ByVal styleIndex As Int32, ByVal backAlpha As Int32
    foreColor = Color.FromArgb(foreAlpha, red, green, blue)
    ' The Int32 style is converted to HatchStyle. With the defaults, style 0 and both colours
    ' black, the hatch looks solid black.
-   Dim hatch As New HatchBrush(styleIndex, foreColor, backColor)
-   Return hatch
+   Return New HatchBrush(styleIndex, foreColor, backColor)
 End Function
 
 Private Sub SplitColorCode(ByVal colorCode As Int64, ByRef red As Int32, ByRef green As Int32, ByRef blue As Int32)
