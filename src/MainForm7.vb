@@ -8,7 +8,7 @@ Partial Friend Class MainForm7
     Dim Arr_Item() As String
     Dim iMaxYCnt As Integer
     Dim ARR_RATE(,) As String
-    Dim MovePastex As Boolean
+    Dim Modified As Boolean
     Const SET_DEF_SPR As Integer = 5
     ''' <summary>
     ''' Empty two-dimensional array with zero elements rather than Nothing.
@@ -68,7 +68,7 @@ Partial Friend Class MainForm7
         ListToTable(iMaxYCnt - 1)
         ShowTable()
         ' Reset after filling so the load itself does not count as an edit.
-        MovePastex = False
+        Modified = False
         SpreadView.ResumeLayout(True)
         Me.Cursor = Cursors.Default
         Cursor.Current = Cursors.Default
@@ -150,7 +150,7 @@ Partial Friend Class MainForm7
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         TakeList()
         GridCalculator.WriteMasterList(Arr_Item, ARR_RATE, iMaxYCnt)
-        MovePastex = False
+        Modified = False
     End Sub
 
     Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -161,7 +161,7 @@ Partial Friend Class MainForm7
     ''' Every way of closing asks first while there are unsaved edits; Yes saves them.
     ''' </summary>
     Private Sub MainForm7_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        If MovePastex Then
+        If Modified Then
             If MessageBox.Show(CStr(StringTable.DecodeTextAt16522Len40()), CStr(StringTable.DecodeTextAt14092Len32()), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
                 Button1.PerformClick()
             End If
@@ -226,23 +226,23 @@ Partial Friend Class MainForm7
     '***********************************************************************************
 
     Public Sub ReplaceSelectedRows(ByVal sheet As FarPoint.Win.Spread.SheetView)
-        Dim ttrow1 As Integer
-        Dim ttrow2 As Integer
+        Dim startRow As Integer
+        Dim count As Integer
 
         ' Anchor and lead can be in either order, so start at the smaller one and count both ends:
         ' anchor 7, lead 3 gives start 3, count 5.
         If sheet.Models.Selection.AnchorRow < sheet.Models.Selection.LeadRow Then
-            ttrow1 = sheet.Models.Selection.AnchorRow
-            ttrow2 = sheet.Models.Selection.LeadRow - ttrow1 + 1
+            startRow = sheet.Models.Selection.AnchorRow
+            count = sheet.Models.Selection.LeadRow - startRow + 1
         Else
-            ttrow1 = sheet.Models.Selection.LeadRow
-            ttrow2 = sheet.Models.Selection.AnchorRow - ttrow1 + 1
+            startRow = sheet.Models.Selection.LeadRow
+            count = sheet.Models.Selection.AnchorRow - startRow + 1
         End If
-        sheet.RemoveRows(ttrow1, ttrow2)
+        sheet.RemoveRows(startRow, count)
         ' Adds as many blank rows at the sheet's end as were removed, so the sheet keeps its row count.
-        sheet.AddUnboundRows(sheet.RowCount, ttrow2)
+        sheet.AddUnboundRows(sheet.RowCount, count)
         ' Counts as an edit, the same as a paste or cell change.
-        MovePastex = True
+        Modified = True
     End Sub
 
     ''' <summary>
@@ -250,11 +250,11 @@ Partial Friend Class MainForm7
     ''' bottom, so the sheet keeps its 1000 rows.
     ''' </summary>
     Private Sub InsertSelectedRows(ByVal sheet As FarPoint.Win.Spread.SheetView)
-        Dim ttrow1 As Integer = Math.Min(sheet.Models.Selection.AnchorRow, sheet.Models.Selection.LeadRow)
-        Dim ttrow2 As Integer = Math.Abs(sheet.Models.Selection.AnchorRow - sheet.Models.Selection.LeadRow) + 1
-        sheet.AddUnboundRows(ttrow1, ttrow2)
-        sheet.RemoveRows(1000, ttrow2)
-        MovePastex = True
+        Dim startRow As Integer = Math.Min(sheet.Models.Selection.AnchorRow, sheet.Models.Selection.LeadRow)
+        Dim count As Integer = Math.Abs(sheet.Models.Selection.AnchorRow - sheet.Models.Selection.LeadRow) + 1
+        sheet.AddUnboundRows(startRow, count)
+        sheet.RemoveRows(1000, count)
+        Modified = True
     End Sub
 
     Private Sub CutMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -309,18 +309,18 @@ Partial Friend Class MainForm7
     End Sub
 
     Private Sub SpreadView_ComboSelChange(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs)
-        MovePastex = True
+        Modified = True
     End Sub
 
 
 
     Private Sub SpreadView_ClipboardPasted(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.ClipboardPastedEventArgs) Handles SpreadView.ClipboardPasted
-        MovePastex = True
+        Modified = True
     End Sub
 
 
     Private Sub SheetView_CellChanged(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.SheetViewEventArgs) Handles SheetView.CellChanged
-        MovePastex = True
+        Modified = True
     End Sub
 
 

@@ -23,7 +23,7 @@ Partial Public Class MainForm8
 
     Private Sub getList(ByRef setstring As String, ByRef set_list() As String, ByRef rtncnt As Integer)
         Dim nowval As String
-        Dim delimstring As String
+        Dim ch As String
         Dim ibuflen As Integer
         Dim outbuf As String
         Dim i As Integer
@@ -36,16 +36,16 @@ Partial Public Class MainForm8
         outbuf = ""
         flg = 0
         For i = 1 To ibuflen
-            delimstring = Mid(nowval, i, 1)
+            ch = Mid(nowval, i, 1)
             ' This character toggles a quoted state and is itself dropped; delimiters inside it
             ' stay in the field.
-            If delimstring = CStr(StringTable.ReadText3148Length2()) Then
+            If ch = CStr(StringTable.ReadText3148Length2()) Then
                 If flg = 0 Then
                     flg = 1
                 Else
                     flg = 0
                 End If
-            ElseIf delimstring = CStr(StringTable.ReadText160Length2()) Then
+            ElseIf ch = CStr(StringTable.ReadText160Length2()) Then
                 If flg = 0 Then
                     rtncnt = rtncnt + 1
                     ' Fields fill set_list from index 1, so the caller must size the array to at
@@ -53,7 +53,7 @@ Partial Public Class MainForm8
                     set_list(rtncnt) = outbuf
                     outbuf = ""
                 Else
-                    outbuf = outbuf & delimstring
+                    outbuf = outbuf & ch
                 End If
             Else
                 outbuf = outbuf & Mid(nowval, i, 1)
@@ -69,7 +69,7 @@ Partial Public Class MainForm8
         End If
     End Sub
 
-    Private Sub Closing_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub MainForm8_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             Case Keys.F1
                 Call AppSettings.ShowHelp()

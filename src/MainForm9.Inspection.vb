@@ -64,7 +64,7 @@ Partial Class MainForm9
     ''' Mode 0 reads the parts list into rows(column 0 to 5, row): part code, name, spec, quantity,
     ''' inspected count, stock; mode 1 writes it. No file: the parts list of the inspection folder.
     ''' </summary>
-    Private Sub KenErase(ByVal mode As Integer, ByRef rows(,) As String, ByVal file As String)
+    Private Sub PartsFileIO(ByVal mode As Integer, ByRef rows(,) As String, ByVal file As String)
         If file Is Nothing Then file = KensaFile("buhin.dat")
         ListFileIO(mode, rows, file, MaxCol)
     End Sub

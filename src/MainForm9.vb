@@ -12,7 +12,7 @@ Public Class MainForm9
     ''' This is the last column index, matching the six grid columns.
     ''' </summary>
     Const MaxCol As Integer = 5
-    Const NoLine As Integer = 32767
+    Const NoLine As Integer = Short.MaxValue
 
     Public Sub New()
         InitializeComponent()
@@ -43,15 +43,14 @@ Public Class MainForm9
 
     Private Sub MainForm9_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
 
-        Dim xk(-1, -1) As String
+        Dim partRows(-1, -1) As String
         Dim xj As Integer
-        Dim kMsg As String
+        Dim kenFile As String
         Dim pf As Ca
 
         Dim jC As Integer
         Dim f As Integer
         Dim ws(,) As Integer
-        Dim cn As String
         Dim p As Integer
         Dim q As Integer
         Dim fg As Integer
@@ -66,13 +65,13 @@ Public Class MainForm9
         Dim KJDataFil(-1, -1) As String
         Dim PtnSu() As Integer = Nothing
         Dim PR As Integer
-        Dim dM As String
+        Dim kendanFile As String
         Dim NowRow As Integer
         Spread.SuspendLayout()
 
         'ファイルから読込み
         If Tag.ToString = "CalcFlag" Then
-            KenErase(0, xk, Nothing)
+            PartsFileIO(0, partRows, Nothing)
             KensaTenkenData(0, dataNum, KJData, JyutyuLast, SeizoLast, DansaSeizo, KJLine, KJDataFil, NowRow, PtnSu)
 
             '項目行のページ数を数える
@@ -91,13 +90,13 @@ Public Class MainForm9
             fg = 0
             For p = 1 To dataNum
                 '検索するファイル名作成  
-                kMsg = SysDir.Drive & SysDir.Root & "kensa\" & SysDir.Data & "ken" & Trim(p) & ".dat"
-                dM = SysDir.Drive & SysDir.Root & "kensa\" & SysDir.Data & "kendan" & Trim(p) & ".dat"
+                kenFile = SysDir.Drive & SysDir.Root & "kensa\" & SysDir.Data & "ken" & Trim(p) & ".dat"
+                kendanFile = SysDir.Drive & SysDir.Root & "kensa\" & SysDir.Data & "kendan" & Trim(p) & ".dat"
                 'データファイルが登録、断面ともに無い場合に対応
-                If Dir(dM, FileAttribute.Normal) <> "" Then
+                If Dir(kendanFile, FileAttribute.Normal) <> "" Then
                     fg = fg + 1
                     xj = FreeFile()
-                    Dim fsKENDAN As New IO.FileStream(dM, IO.FileMode.Open, IO.FileAccess.Read)
+                    Dim fsKENDAN As New IO.FileStream(kendanFile, IO.FileMode.Open, IO.FileAccess.Read)
                     Dim binKENDAN As New IO.BinaryReader(fsKENDAN)
                     ' ReDim without Preserve resets every array, so values from the previous file
                     ' never carry over.
@@ -137,10 +136,10 @@ Public Class MainForm9
                     For jC = 1 To topCount
                         ws(p, jC) = pf.OTop(0, jC)
                     Next
-                ElseIf Dir(kMsg, FileAttribute.Normal) <> "" Then
+                ElseIf Dir(kenFile, FileAttribute.Normal) <> "" Then
                     fg = fg + 1
                     xj = FreeFile()
-                    Dim fs As New IO.FileStream(kMsg, IO.FileMode.Open, IO.FileAccess.Read)
+                    Dim fs As New IO.FileStream(kenFile, IO.FileMode.Open, IO.FileAccess.Read)
                     Dim bin As New IO.BinaryReader(fs)
 
                     ReDim pf.KAJU(1)
@@ -183,13 +182,12 @@ Public Class MainForm9
                 For jC = 0 To KJLine(0, p)
                     ' Lines holding NoLine are skipped.
                     If KJLine(jC, p) <> NoLine Then
-                        For f = 0 To UBound(xk, 2)
-                            cn = KJDataFil(jC, p)
-                            If xk(0, f) = KinKensaData(cn, "0", Nothing) Then
+                        For f = 0 To UBound(partRows, 2)
+                            If partRows(0, f) = KinKensaData(KJDataFil(jC, p), "0", Nothing) Then
                                 ' Subtracts the inspected value from the last (stock) column of
                                 ' the matching part row. Val treats empty text as 0, so an empty
                                 ' stock of "" minus 3 gives "-3", and "10" minus 3 gives "7".
-                                xk(Sheet.ColumnCount - 1, f) = CStr(Val(xk(Sheet.ColumnCount - 1, f)) - ws(p, jC))
+                                partRows(Sheet.ColumnCount - 1, f) = CStr(Val(partRows(Sheet.ColumnCount - 1, f)) - ws(p, jC))
                                 Exit For
                             End If
                         Next
@@ -198,11 +196,11 @@ Public Class MainForm9
 
 
             Next p
-            ' xk is stored as (column, row), so it is read transposed into the grid.
+            ' partRows is stored as (column, row), so it is read transposed into the grid.
             With Sheet
-                For f = 0 To UBound(xk, 2)
-                    For q = 0 To 5
-                        .Cells(f, q).Text = xk(q, f)
+                For f = 0 To UBound(partRows, 2)
+                    For q = 0 To MaxCol
+                        .Cells(f, q).Text = partRows(q, f)
                     Next
                 Next
             End With

@@ -5,7 +5,7 @@ Partial Class SpreadEditorForm
     ''' <summary>
     ''' The folder the import and export dialogs start in.
     ''' </summary>
-    Private ReadOnly Property ReportPhth() As String
+    Private ReadOnly Property ReportPath() As String
         Get
             Return AppSettings.DataPath
         End Get

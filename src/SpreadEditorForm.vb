@@ -81,7 +81,7 @@ Friend Class SpreadEditorForm
         End Select
 
     End Sub
-    Private Sub Load_wEarlyWarn(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub SpreadEditorForm_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''  read info
         FpSpread1.SuspendLayout()
@@ -115,12 +115,12 @@ Friend Class SpreadEditorForm
         If CheckInput() = True Then
             ' Collection stops at the first row whose column 0 is blank, so later rows are not
             ' saved. With a blank first row, GridCalculator.ItemTable stays one row of Nothing values.
-            ReDim GridCalculator.ItemTable(2, 0)
+            ReDim GridCalculator.ItemTable(COL, 0)
             For ii As Integer = 0 To SheetView1.Rows.Count - 1
                 For jj As Integer = 0 To COL
                     If jj = 0 Then
                         If Trim(SheetView1.Cells(ii, jj).Text) = "" Then GoTo ReadDone
-                        ReDim Preserve GridCalculator.ItemTable(2, ii)
+                        ReDim Preserve GridCalculator.ItemTable(COL, ii)
                     End If
                     GridCalculator.ItemTable(jj, ii) = Trim(SheetView1.Cells(ii, jj).Text)
                 Next
@@ -209,7 +209,7 @@ ReadDone:
     ''' </summary>
     Private Sub InsertSelectedRows(ByVal v_Sheet As FarPoint.Win.Spread.SheetView)
         Dim startRow As Integer
-        Dim tt As Boolean
+        Dim canInsert As Boolean
         Dim count As Integer
         Dim ii As Integer
 
@@ -229,13 +229,13 @@ ReadDone:
         For ii = 1 To count
             If Trim(SheetView1.Cells(1000 - ii, 0).Text) <> "" Then
                 MessageBox.Show(CStr(StringTable.DecodeTextAt16058Len62()), CStr(StringTable.DecodeTextAt6286Len16()), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                tt = False
+                canInsert = False
                 Exit For
             Else
-                tt = True
+                canInsert = True
             End If
         Next
-        If tt = True Then
+        If canInsert = True Then
             v_Sheet.AddUnboundRows(startRow, count)
             ' After the insert, the former bottom rows sit at index 1000 and above, so they are
             ' the ones removed.
@@ -295,8 +295,6 @@ ReadDone:
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     '''''''''''''''''''''''''''''''''''''''''''''''''''''''' "Open"
     Private Sub LoadFile_ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReadMenuItem.Click
-        Dim fileName As String
-
         Dim Dlg As New System.Windows.Forms.OpenFileDialog()
 
         ' 다이어로그의 루트를 지정합시다. 
@@ -307,7 +305,7 @@ ReadDone:
         Dlg.CheckFileExists = True
         Dlg.CheckPathExists = True
         Dlg.DereferenceLinks = True
-        Dlg.InitialDirectory = ReportPhth
+        Dlg.InitialDirectory = ReportPath
 
         ' Cursor reset below also runs when the dialog is cancelled.
         If Dlg.ShowDialog(Me) = DialogResult.OK Then
@@ -317,8 +315,7 @@ ReadDone:
             System.Windows.Forms.Application.DoEvents()
             '''''''' 자료 읽기
             W_Modify = True
-            fileName = Trim(Dlg.FileName)
-            Call DbSelect(0, GridCalculator.ItemTable, fileName)
+            Call DbSelect(0, GridCalculator.ItemTable, Trim(Dlg.FileName))
 
             ' Every sheet row is rewritten, and rows past the file's data are cleared. File rows
             ' beyond the sheet's row count are ignored.
@@ -342,8 +339,8 @@ ReadDone:
     End Sub
     Private Sub SaveFile_ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveMenuItem.Click
         ' [6] 파일로 저장
-        Dim ee As String
-        Dim version As Integer
+        Dim textLine As String
+        Dim fileNumber As Integer
         Dim file As String
 
         ' 파일저장용 대화상자를 생성합시다. 
@@ -355,20 +352,20 @@ ReadDone:
         Dlg.DefaultExt = CStr(StringTable.DecodeTextAt3040Len16())
         Dlg.Title = CStr(StringTable.DecodeTextAt4048Len10())
         Dlg.RestoreDirectory = True
-        Dlg.InitialDirectory = ReportPhth
+        Dlg.InitialDirectory = ReportPath
 
         ' 다이어로그에서 ok 를 클릭했다면~~~ 
         If Dlg.ShowDialog() = DialogResult.OK Then
             ' Validation runs only after a file is chosen, so cancelling shows no warnings.
             If CheckInput() = True Then
-                ReDim GridCalculator.ItemTable(2, 0)
+                ReDim GridCalculator.ItemTable(COL, 0)
                 For ii As Integer = 0 To SheetView1.Rows.Count - 1
                     For jj As Integer = 0 To COL
                         If jj = 0 Then
                             ' Unlike Button1, text is not trimmed here, so a column-0 cell holding
                             ' only spaces does not end the collection.
                             If SheetView1.Cells(ii, jj).Text = "" Then GoTo ReadDone
-                            ReDim Preserve GridCalculator.ItemTable(2, ii)
+                            ReDim Preserve GridCalculator.ItemTable(COL, ii)
                         End If
                         GridCalculator.ItemTable(jj, ii) = SheetView1.Cells(ii, jj).Text
                     Next
@@ -377,19 +374,19 @@ ReadDone:
 
                 file = Trim(Dlg.FileName)
                 ' FreeFile returns a file number not currently in use by FileOpen.
-                version = FreeFile()
+                fileNumber = FreeFile()
 
-                FileOpen(version, file, OpenMode.Output)
+                FileOpen(fileNumber, file, OpenMode.Output)
 
                 ' Each line holds the three values, each followed by memoMark, so every line ends
                 ' with memoMark. Export leaves W_Modify as it is.
-                For rr As Integer = 0 To UBound(GridCalculator.ItemTable, 2)
-                    ee = Nothing
+                For row As Integer = 0 To UBound(GridCalculator.ItemTable, 2)
+                    textLine = Nothing
                     Dim memoMark As String = CStr(StringTable.ReadText160Length2())
                     For y As Integer = 0 To COL
-                        ee = ee & GridCalculator.ItemTable(y, rr) & memoMark
+                        textLine = textLine & GridCalculator.ItemTable(y, row) & memoMark
                     Next
-                    PrintLine(version, ee)
+                    PrintLine(fileNumber, textLine)
                 Next
 
                 ' Without an argument, FileClose closes every file opened with FileOpen.
@@ -444,10 +441,10 @@ CheckDone:
         PrintPreviewForm._paperCode = 2
         ' ReDim Preserve runs before the blank check, so the first blank row is included with
         ' Nothing values. Two filled rows give GridCalculator.ItemTable(2, 2).
-        ReDim GridCalculator.ItemTable(2, 0)
+        ReDim GridCalculator.ItemTable(COL, 0)
         '////반복문을 통해 루프를 돌며 스프레드의 컨텐츠 값을 변수에 넣는다.
         For ii As Integer = 0 To SheetView1.RowCount - 1
-            ReDim Preserve GridCalculator.ItemTable(2, ii)
+            ReDim Preserve GridCalculator.ItemTable(COL, ii)
             If SheetView1.Cells(ii, 0).Text = "" Then Exit For  '빈 로우가 있으면 종료한다
             For jj As Integer = 0 To COL   '값을 넣어준다
                 GridCalculator.ItemTable(jj, ii) = SheetView1.Cells(ii, jj).Text
