@@ -108,8 +108,7 @@ Friend Class MainForm2
 
             Dim i As Integer
             Dim p As Integer
-            Dim intMode As Integer = 0
-            GridCalculator.TableFileIO(intMode, intMaxCnt, ArrKeibuData, Nothing)
+            GridCalculator.TableFileIO(0, intMaxCnt, ArrKeibuData, Nothing)
             If GridCalculator.FileErrorFlg Then
                 changeGamen = True
                 bolHozon = False
@@ -139,7 +138,7 @@ Friend Class MainForm2
                         Case 4
                             Sheet.Cells(i - 1, intCol).Text = CStr(ArrKeibuData(i).Value2)
                         Case 5
-                            Sheet.Cells(i - 1, intCol).Text = CStr(CInt(ArrKeibuData(i).Count))
+                            Sheet.Cells(i - 1, intCol).Text = CStr(ArrKeibuData(i).Count)
                     End Select
                 Next
 
@@ -232,12 +231,10 @@ Friend Class MainForm2
             Exit Sub
         End If
 
-        Dim result As DialogResult
         If Not CheckData(1) Then
             ' The default answer is No. Yes leaves for MainForm5 without saving. No reruns the
             ' check in mode 0 to show the message and select the bad cell.
-            result = MessageBox.Show(StringTable.TextAt10734Len58(), StringTable.TextAt186Len20(), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
-            If result = DialogResult.Yes Then
+            If MessageBox.Show(StringTable.TextAt10734Len58(), StringTable.TextAt186Len20(), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
                 closingGamen = True
                 If frmTyosei Is Nothing OrElse frmTyosei.IsDisposed Then
                     frmTyosei = New MainForm5
@@ -251,8 +248,7 @@ Friend Class MainForm2
         End If
 
         Call GetSpreadData()
-        Dim intMode As Integer = 1
-        GridCalculator.TableFileIO(intMode, intMaxCnt, ArrKeibuData, Nothing)
+        GridCalculator.TableFileIO(1, intMaxCnt, ArrKeibuData, Nothing)
         ' DataChanged is OR-ed, not overwritten, so an earlier change stays flagged after a save
         ' with no new edits.
         AppSettings.DataChanged = AppSettings.DataChanged Or bolHozon
@@ -348,72 +344,72 @@ Friend Class MainForm2
     End Sub
 
     Private Sub InsertCell_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Call Insert_ToolStripMenuItem2(Sheet)
+        Call InsertRows(Sheet)
     End Sub
 
     Private Sub DeleteCell_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Call delete_ToolStripMenuItem2(Sheet)
+        Call DeleteRows(Sheet)
     End Sub
 
-    Private Sub Insert_ToolStripMenuItem2(ByVal spdSheet As SheetView)
+    Private Sub InsertRows(ByVal spdSheet As SheetView)
         Dim minRow As Integer
-        Dim wcheck As Boolean
-        Dim maxRow As Integer
+        Dim canInsert As Boolean
+        Dim selectedRowCount As Integer
 
         '' 範囲選択判定
         If spdSheet.Models.Selection.AnchorRow < spdSheet.Models.Selection.LeadRow Then
             minRow = spdSheet.Models.Selection.AnchorRow
-            maxRow = spdSheet.Models.Selection.LeadRow - minRow + 1
+            selectedRowCount = spdSheet.Models.Selection.LeadRow - minRow + 1
         Else
             minRow = spdSheet.Models.Selection.LeadRow
-            maxRow = spdSheet.Models.Selection.AnchorRow - minRow + 1
+            selectedRowCount = spdSheet.Models.Selection.AnchorRow - minRow + 1
         End If
 
         Dim i As Integer
-        For i = 1 To maxRow
-            ' Rows 6000 - maxRow to 5999 are the ones the insert pushes past index 5999. Text in
-            ' the column 0 of any of them raises the warning and refuses the insert.
+        For i = 1 To selectedRowCount
+            ' Rows 6000 - selectedRowCount to 5999 are the ones the insert pushes past index 5999.
+            ' Text in the column 0 of any of them raises the warning and refuses the insert.
             If Sheet.Cells(6000 - i, 0).Text <> "" Then
                 MessageBox.Show(StringTable.TextAt19794Len62(), StringTable.TextAt186Len20(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                wcheck = False
+                canInsert = False
                 Exit For
             Else
-                wcheck = True
+                canInsert = True
             End If
         Next
-        If wcheck = True Then
-            spdSheet.AddUnboundRows(minRow, maxRow)
+        If canInsert = True Then
+            spdSheet.AddUnboundRows(minRow, selectedRowCount)
             ' This trims the rows that the insert pushed beyond index 5999.
-            spdSheet.RemoveRows(6000, maxRow)
+            spdSheet.RemoveRows(6000, selectedRowCount)
         End If
     End Sub
 
-    Private Sub delete_ToolStripMenuItem2(ByVal spdSheet As SheetView)
+    Private Sub DeleteRows(ByVal spdSheet As SheetView)
         Dim minRow As Integer
-        Dim maxRow As Integer
+        Dim selectedRowCount As Integer
 
         '' 範囲選択判定
         If spdSheet.Models.Selection.AnchorRow < spdSheet.Models.Selection.LeadRow Then
             minRow = spdSheet.Models.Selection.AnchorRow
-            maxRow = spdSheet.Models.Selection.LeadRow - minRow + 1
+            selectedRowCount = spdSheet.Models.Selection.LeadRow - minRow + 1
         Else
             minRow = spdSheet.Models.Selection.LeadRow
-            maxRow = spdSheet.Models.Selection.AnchorRow - minRow + 1
+            selectedRowCount = spdSheet.Models.Selection.AnchorRow - minRow + 1
         End If
-        spdSheet.RemoveRows(minRow, maxRow)
-        spdSheet.AddUnboundRows(spdSheet.RowCount, maxRow)
+        spdSheet.RemoveRows(minRow, selectedRowCount)
+        spdSheet.AddUnboundRows(spdSheet.RowCount, selectedRowCount)
     End Sub
 
     ' 小-大に並び替え
     Private Sub anchuusort(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' The table is marked as changed before sorting, even when nothing ends up moving.
         bolHozon = True
-        Dim Int_RowCount As Integer
+        Dim Int_Col As Integer
         Dim Int_I As Integer
         Dim intvalnum As Integer = 0
         Dim Int_J As Integer
-        Dim bufA As String
-        Dim bufB As String
+        Dim textI As String
+        Dim textJ As String
 
         ''一行目を取得 空の行が表れた時点の行は保存する
         For Int_I = 0 To Sheet.Rows.Count - 1
@@ -434,11 +430,11 @@ Friend Class MainForm2
 
                     ' Only cell text is swapped, so back colours set by the cable check stay with
                     ' the row position, not with the moved data.
-                    For Int_RowCount = 0 To Sheet.ColumnCount - 1
-                        bufA = Sheet.Cells(Int_I, Int_RowCount).Text
-                        bufB = Sheet.Cells(Int_J, Int_RowCount).Text
-                        Sheet.Cells(Int_I, Int_RowCount).Text = bufB
-                        Sheet.Cells(Int_J, Int_RowCount).Text = bufA
+                    For Int_Col = 0 To Sheet.ColumnCount - 1
+                        textI = Sheet.Cells(Int_I, Int_Col).Text
+                        textJ = Sheet.Cells(Int_J, Int_Col).Text
+                        Sheet.Cells(Int_I, Int_Col).Text = textJ
+                        Sheet.Cells(Int_J, Int_Col).Text = textI
                     Next
 
                 Else
@@ -447,11 +443,11 @@ Friend Class MainForm2
                     If Sheet.Cells(Int_I, 1).Text = Sheet.Cells(Int_J, 1).Text Then
                         If Sheet.Cells(Int_I, 0).Text > Sheet.Cells(Int_J, 0).Text Then
                             ''入れかえ処理
-                            For Int_RowCount = 0 To Sheet.ColumnCount - 1
-                                bufA = Sheet.Cells(Int_I, Int_RowCount).Text
-                                bufB = Sheet.Cells(Int_J, Int_RowCount).Text
-                                Sheet.Cells(Int_I, Int_RowCount).Text = bufB
-                                Sheet.Cells(Int_J, Int_RowCount).Text = bufA
+                            For Int_Col = 0 To Sheet.ColumnCount - 1
+                                textI = Sheet.Cells(Int_I, Int_Col).Text
+                                textJ = Sheet.Cells(Int_J, Int_Col).Text
+                                Sheet.Cells(Int_I, Int_Col).Text = textJ
+                                Sheet.Cells(Int_J, Int_Col).Text = textI
                             Next
                         End If
                     End If
@@ -475,11 +471,11 @@ Friend Class MainForm2
     End Sub
 
     Private Sub Insert_ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles InsertMenu.Click
-        Call Insert_ToolStripMenuItem2(Sheet)
+        Call InsertRows(Sheet)
     End Sub
 
     Private Sub Delete_ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteMenu.Click
-        Call delete_ToolStripMenuItem2(Sheet)
+        Call DeleteRows(Sheet)
     End Sub
 
     '' 並び替え

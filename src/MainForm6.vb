@@ -124,7 +124,7 @@ Friend Class MainForm6
                             Case 2
                                 SheetView.Cells(iRowCnt - 1, iColCnt).Text = CStr(saCrt_Data(iRowCnt).Value)
                             Case 3
-                                SheetView.Cells(iRowCnt - 1, iColCnt).Text = CStr(CInt(saCrt_Data(iRowCnt).Count))
+                                SheetView.Cells(iRowCnt - 1, iColCnt).Text = CStr(saCrt_Data(iRowCnt).Count)
                         End Select
                     Next
 
@@ -172,7 +172,7 @@ Friend Class MainForm6
                         Case 2
                             SheetView.Cells(iRowCnt - 1, iColCnt).Text = CStr(saCrt_Data(iRowCnt).Value)
                         Case 3
-                            SheetView.Cells(iRowCnt - 1, iColCnt).Text = CStr(CInt(saCrt_Data(iRowCnt).Count))
+                            SheetView.Cells(iRowCnt - 1, iColCnt).Text = CStr(saCrt_Data(iRowCnt).Count)
                     End Select
                 Next
 
@@ -318,14 +318,11 @@ Friend Class MainForm6
             Exit Sub
         End If
 
-        Dim Result As System.Windows.Forms.DialogResult
-
         ' The check runs silently first. On failure the user may leave without saving (Yes) or
         ' stay (No, the default). Staying runs the check again to show the message and focus the
         ' cell.
         If Not Input_Check(1) Then
-            Result = MessageBox.Show(StringTable.TextAt10734Len58(), StringTable.TextAt2520Len20(), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
-            If Result = System.Windows.Forms.DialogResult.Yes Then
+            If MessageBox.Show(StringTable.TextAt10734Len58(), StringTable.TextAt2520Len20(), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.Yes Then
                 If cls_MainForm5 Is Nothing OrElse cls_MainForm5.IsDisposed Then
                     cls_MainForm5 = New MainForm5
                 End If
@@ -338,8 +335,7 @@ Friend Class MainForm6
         End If
 
         Collect_Rows()
-        Dim iMode As Integer = 1
-        GridCalculator.TableFileIO(iMode, Cur_Max_Rcnt, saCrt_Data, Nothing)
+        GridCalculator.TableFileIO(1, Cur_Max_Rcnt, saCrt_Data, Nothing)
         AppSettings.DataChanged = AppSettings.DataChanged Or sw_DataChange
 
         If cls_MainForm5 Is Nothing OrElse cls_MainForm5.IsDisposed Then
@@ -354,7 +350,7 @@ Friend Class MainForm6
 
         PrintPreviewForm._paperCode = 4
 
-        Dim frm2 As New PrintPreviewForm
+        Dim frmPreview As New PrintPreviewForm
 
         Dim iColMax As Integer = 3
         ' ReDim Preserve can only grow the last dimension, so ItemTable is laid out as (column,
@@ -384,7 +380,7 @@ Friend Class MainForm6
                 ReDim Preserve GridCalculator.ItemTable(iColMax, 0)
             End If
 
-            frm2.ShowDialog()
+            frmPreview.ShowDialog()
             Exit Sub
 
         End If
@@ -402,7 +398,7 @@ Friend Class MainForm6
             Next
         Next
 
-        frm2.ShowDialog()
+        frmPreview.ShowDialog()
 
     End Sub
 
@@ -519,54 +515,54 @@ Friend Class MainForm6
 
         sw_DataChange = True
 
-        Dim InsertKey1 As String
-        Dim InsertKey3 As String
-        Dim InsertKey2 As String
-        Dim InsertKey4 As String
+        Dim sMajorI As String
+        Dim sMajorJ As String
+        Dim sMinorI As String
+        Dim sMinorJ As String
 
         Dim i As Integer
-        Dim sNowRow As Integer = 0
+        Dim iBlankRow As Integer = 0
         Dim j As Integer
 
-        Dim KeyChk1 As String
-        Dim KeyChk2 As String
+        Dim sTextI As String
+        Dim sTextJ As String
 
-        ' The sort range ends at the first row with a blank name. If there is no such row, sNowRow
+        ' The sort range ends at the first row with a blank name. If there is no such row, iBlankRow
         ' stays 0 and nothing is sorted. Rows below the blank row are left in place even if they
         ' hold data.
         For i = 0 To SheetView.Rows.Count - 1
 
             If Trim(SheetView.Cells(i, 1).Text) = "" Then
-                sNowRow = i
+                iBlankRow = i
                 Exit For
             End If
 
         Next
 
-        ' Exchange sort over rows 0 to sNowRow - 1. Every column's text is swapped, but cell
+        ' Exchange sort over rows 0 to iBlankRow - 1. Every column's text is swapped, but cell
         ' colors stay at their row positions.
-        For i = 0 To sNowRow
+        For i = 0 To iBlankRow
 
-            For j = i + 1 To sNowRow - 1
+            For j = i + 1 To iBlankRow - 1
 
-                InsertKey1 = CStr(Val(AppSettings.MajorNumber(SheetView.Cells(i, 1).Text)))
-                InsertKey3 = CStr(Val(AppSettings.MajorNumber(SheetView.Cells(j, 1).Text)))
-                InsertKey2 = CStr(Val(AppSettings.MinorNumber(SheetView.Cells(i, 1).Text)))
-                InsertKey4 = CStr(Val(AppSettings.MinorNumber(SheetView.Cells(j, 1).Text)))
+                sMajorI = CStr(Val(AppSettings.MajorNumber(SheetView.Cells(i, 1).Text)))
+                sMajorJ = CStr(Val(AppSettings.MajorNumber(SheetView.Cells(j, 1).Text)))
+                sMinorI = CStr(Val(AppSettings.MinorNumber(SheetView.Cells(i, 1).Text)))
+                sMinorJ = CStr(Val(AppSettings.MinorNumber(SheetView.Cells(j, 1).Text)))
 
                 ' VB evaluates And before Or, so this reads major(i) > major(j) Or (majors equal
                 ' And minor(i) > minor(j)). Val turns non-numeric text into 0, so such names sort
                 ' first. When two names are identical, the row with the greater code text moves
                 ' down.
-                If Val(InsertKey1) > Val(InsertKey3) Or Val(InsertKey1) = Val(InsertKey3) And Val(InsertKey2) > Val(InsertKey4) Then
+                If Val(sMajorI) > Val(sMajorJ) Or Val(sMajorI) = Val(sMajorJ) And Val(sMinorI) > Val(sMinorJ) Then
 
                     For X As Integer = 0 To SheetView.ColumnCount - 1
 
-                        KeyChk1 = SheetView.Cells(i, X).Text
-                        KeyChk2 = SheetView.Cells(j, X).Text
+                        sTextI = SheetView.Cells(i, X).Text
+                        sTextJ = SheetView.Cells(j, X).Text
 
-                        SheetView.Cells(i, X).Text = KeyChk2
-                        SheetView.Cells(j, X).Text = KeyChk1
+                        SheetView.Cells(i, X).Text = sTextJ
+                        SheetView.Cells(j, X).Text = sTextI
 
                     Next
 
@@ -574,11 +570,11 @@ Friend Class MainForm6
 
                     For X As Integer = 0 To SheetView.ColumnCount - 1
 
-                        KeyChk1 = SheetView.Cells(i, X).Text
-                        KeyChk2 = SheetView.Cells(j, X).Text
+                        sTextI = SheetView.Cells(i, X).Text
+                        sTextJ = SheetView.Cells(j, X).Text
 
-                        SheetView.Cells(i, X).Text = KeyChk2
-                        SheetView.Cells(j, X).Text = KeyChk1
+                        SheetView.Cells(i, X).Text = sTextJ
+                        SheetView.Cells(j, X).Text = sTextI
 
                     Next
 
@@ -852,11 +848,8 @@ Friend Class MainForm6
 
             sw_ReadEvent = False
 
-            Dim sValue As Single = CSng(Val(SheetView.Cells(SheetView.ActiveRowIndex, 2).Text))
-            Dim sValue2 As Single = 0
-
             ' Value2 is passed as 0 for a value just typed in.
-            GridCalculator.CalculateCable(iResult, sValue, sValue2, Trim(SheetView.Cells(SheetView.ActiveRowIndex, 1).Text), saToName, Cur_by_Width, Pre_by_Width, sUnitPrice, Cur_Width, Pre_Width, Cur_Col, sAutoDate, sUnitPrice2, sUnitType, iVat_Rate, iProfit_Rate)
+            GridCalculator.CalculateCable(iResult, CSng(Val(SheetView.Cells(SheetView.ActiveRowIndex, 2).Text)), 0, Trim(SheetView.Cells(SheetView.ActiveRowIndex, 1).Text), saToName, Cur_by_Width, Pre_by_Width, sUnitPrice, Cur_Width, Pre_Width, Cur_Col, sAutoDate, sUnitPrice2, sUnitType, iVat_Rate, iProfit_Rate)
 
             Dim iColCnt As Integer
             ' Unlike the load loops, result 0 reaches the Select here and clears an earlier red or
