@@ -1,7 +1,7 @@
 Imports System.IO
 
 Public Class CleanupForm
-    Dim mainForm As MainForm3
+    Dim menuForm As MainForm3
     Dim isCleared As Boolean
     Dim formMode As Integer = 1
 
@@ -30,8 +30,8 @@ Public Class CleanupForm
     Private Sub CleanupForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
         ' Button1 and Button2 have already opened the menu; leaving any other way opens it here.
         If Not isCleared Then
-            If mainForm Is Nothing OrElse mainForm.IsDisposed = True Then mainForm = New MainForm3
-            mainForm.Show()
+            If menuForm Is Nothing OrElse menuForm.IsDisposed = True Then menuForm = New MainForm3
+            menuForm.Show()
         End If
     End Sub
 
@@ -50,7 +50,6 @@ Public Class CleanupForm
         Dim ProjectPath As String
         Dim DirArray, DirArrayTemp, DirArray2, DirArray2Temp, DirArray3, DirArray3Temp As String()
         Dim i3, i3Temp As Integer
-        Dim result As DialogResult
         Dim i1, i1Temp, i2, i2Temp As Integer
 
         ProjectPath = AppSettings.ProjectInfo.PathPrefix & AppSettings.ProjectInfo.Folder & StringTable.ReadText2068Length10() & AppSettings.ProjectInfo.ProjectName & StringTable.ReadText768Length8()
@@ -70,12 +69,11 @@ Public Class CleanupForm
             ' pattern. Otherwise only the files of the third pattern are deleted, and the database
             ' is recreated.
             If DirArray.Length - 1 >= 0 Then
-                result = MessageBox.Show(StringTable.TextAt1410Len86(), Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
-                If result = DialogResult.No Then
-                    ' This path always creates a new main window, while the others reuse one that
+                If MessageBox.Show(StringTable.TextAt1410Len86(), Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = DialogResult.No Then
+                    ' This path always creates a new menu, while the others reuse one that
                     ' is still open.
-                    mainForm = New MainForm3
-                    mainForm.Show()
+                    menuForm = New MainForm3
+                    menuForm.Show()
                     Me.Close()
                     Exit Sub
                 End If
@@ -105,8 +103,8 @@ Public Class CleanupForm
             AppSettings.CreateDatabase()
         End If
 
-        If mainForm Is Nothing OrElse mainForm.IsDisposed = True Then mainForm = New MainForm3
-        mainForm.Show()
+        If menuForm Is Nothing OrElse menuForm.IsDisposed = True Then menuForm = New MainForm3
+        menuForm.Show()
         Me.Close()
     End Sub
 
@@ -115,13 +113,12 @@ Public Class CleanupForm
 
         isCleared = True
 
-        ' With no project open, this button only returns to the main window and deletes nothing.
+        ' With no project open, this button only returns to the menu and deletes nothing.
         If AppSettings.HasProject Then
-            Dim TargetPath, ProjectPath, fileName, SourceDir As String
+            Dim TargetPath, ProjectPath, fileName As String
             Dim answer As DialogResult
             Dim SourcePath As String
             Dim DirArray, DirArrayTemp, DirArray2, DirArray2Temp, DirArray3, DirArray3Temp As String()
-            Dim result As DialogResult
             Dim i1, i1Temp, i2, i2Temp, i3, i3Temp As Integer
 
             ProjectPath = AppSettings.ProjectInfo.PathPrefix & AppSettings.ProjectInfo.Folder & StringTable.ReadText2068Length10() & AppSettings.ProjectInfo.ProjectName & StringTable.ReadText768Length8()
@@ -134,10 +131,9 @@ Public Class CleanupForm
             DirArray3Temp = IO.Directory.GetFiles(AppSettings.DataPath, StringTable.TextAt14236Len10())
 
             If DirArray.Length - 1 >= 0 Then
-                result = MessageBox.Show(StringTable.TextAt1410Len86(), Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
-                If result = DialogResult.No Then
-                    If mainForm Is Nothing OrElse mainForm.IsDisposed = True Then mainForm = New MainForm3
-                    mainForm.Show()
+                If MessageBox.Show(StringTable.TextAt1410Len86(), Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = DialogResult.No Then
+                    If menuForm Is Nothing OrElse menuForm.IsDisposed = True Then menuForm = New MainForm3
+                    menuForm.Show()
                     Me.Close()
                     Exit Sub
                 End If
@@ -163,11 +159,10 @@ Public Class CleanupForm
 
                 ' The matching files in DataPath were already deleted above, so this copy only
                 ' brings over what is left.
-                SourceDir = AppSettings.DataPath
                 ' Dir keeps one shared enumeration that Dir() continues; any other Dir call inside
                 ' this loop would restart it. SourcePath is built as DataPath plus the name, so
                 ' DataPath must end with a path separator.
-                fileName = Dir(SourceDir, FileAttribute.Normal)
+                fileName = Dir(AppSettings.DataPath, FileAttribute.Normal)
                 While fileName <> ""
                     ' Two names from the string table are never copied.
                     If Not fileName = StringTable.ReadText768Length2() And Not fileName = StringTable.ReadText3954Length4() Then
@@ -180,8 +175,8 @@ Public Class CleanupForm
 
                 AppSettings.SetSetting(AppSettings.DataPath, False)
 
-                If mainForm Is Nothing OrElse mainForm.IsDisposed = True Then mainForm = New MainForm3
-                mainForm.Show()
+                If menuForm Is Nothing OrElse menuForm.IsDisposed = True Then menuForm = New MainForm3
+                menuForm.Show()
                 Me.Close()
                 Exit Sub
             End If
@@ -191,20 +186,20 @@ Public Class CleanupForm
             answer = MessageBox.Show(StringTable.DecodeTextAt3508Len40(), StringTable.ReadDialogCaption(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
             If answer = DialogResult.Yes Then
                 AppSettings.CreateDatabase()
-                If mainForm Is Nothing OrElse mainForm.IsDisposed = True Then mainForm = New MainForm3
-                mainForm.Show()
+                If menuForm Is Nothing OrElse menuForm.IsDisposed = True Then menuForm = New MainForm3
+                menuForm.Show()
                 Me.Close()
                 Exit Sub
             End If
             If answer = DialogResult.No Then
-                If mainForm Is Nothing OrElse mainForm.IsDisposed = True Then mainForm = New MainForm3
-                mainForm.Show()
+                If menuForm Is Nothing OrElse menuForm.IsDisposed = True Then menuForm = New MainForm3
+                menuForm.Show()
                 Me.Close()
                 Exit Sub
             End If
         Else
-            If mainForm Is Nothing OrElse mainForm.IsDisposed = True Then mainForm = New MainForm3
-            mainForm.Show()
+            If menuForm Is Nothing OrElse menuForm.IsDisposed = True Then menuForm = New MainForm3
+            menuForm.Show()
             Me.Close()
         End If
 

@@ -12,8 +12,8 @@ Friend Module ListFile
         Dim memoMark As String = CStr(StringTable.ReadText160Length2())
         Dim fileNo As Integer
         Dim values() As String
-        Dim ee As String
-        Dim rr As Integer
+        Dim lineText As String
+        Dim row As Integer
         Dim y As Integer
 
         If mode = 0 Then
@@ -23,22 +23,22 @@ Friend Module ListFile
             FileOpen(fileNo, file, OpenMode.Input)
             Do Until EOF(fileNo)
                 values = Split(LineInput(fileNo), memoMark)
-                rr = UBound(data, 2) + 1
-                ReDim Preserve data(lastCol, rr)
+                row = UBound(data, 2) + 1
+                ReDim Preserve data(lastCol, row)
                 For y = 0 To Math.Min(lastCol, UBound(values))
-                    data(y, rr) = values(y)
+                    data(y, row) = values(y)
                 Next
             Loop
             FileClose(fileNo)
         Else
             fileNo = FreeFile()
             FileOpen(fileNo, file, OpenMode.Output)
-            For rr = 0 To UBound(data, 2)
-                ee = ""
+            For row = 0 To UBound(data, 2)
+                lineText = ""
                 For y = 0 To lastCol
-                    ee = ee & data(y, rr) & memoMark
+                    lineText = lineText & data(y, row) & memoMark
                 Next
-                PrintLine(fileNo, ee)
+                PrintLine(fileNo, lineText)
             Next
             FileClose(fileNo)
         End If

@@ -7,7 +7,7 @@ Partial Class MainForm3
     Friend Shared _isClosing As Boolean
 
     Private frm As MainForm
-    Private frm_pog As HelpForm
+    Private helpWindow As HelpForm
 
     Public Sub New()
         InitializeComponent()
@@ -20,24 +20,24 @@ Partial Class MainForm3
         AppSettings.RestoreForm(Me, DirectCast(StringTable.ReadText5474Length22(), String), DirectCast(StringTable.ReadText5208Length16(), String))
     End Sub
 
-    Private Sub M_Close(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub MainForm3_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Not _isClosing Then
             '종료버튼 클릭
             _isClosing = True
             AppSettings.Session.UserId = ""
             AppSettings.FinishApplication(1)
 
-            If frm_pog Is Nothing OrElse frm_pog.IsDisposed Then
-                frm_pog = New HelpForm
+            If helpWindow Is Nothing OrElse helpWindow.IsDisposed Then
+                helpWindow = New HelpForm
             End If
-            frm_pog.Show()
+            helpWindow.Show()
             ' Close is re-entered from FormClosing; the flag already set True makes the nested
             ' call skip the logout block.
             Me.Close()
         End If
     End Sub
 
-    Private Sub Menu_end(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub MainForm3_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' The designer sets Name to "Menu", so settings are stored under that key.
         AppSettings.SaveSetting(Me.Name, DirectCast(StringTable.ReadText5474Length22(), String), Me.WindowState.ToString())
         ' Size is saved only in Normal state, so maximized bounds never overwrite it.
@@ -46,7 +46,7 @@ Partial Class MainForm3
         End If
     End Sub
 
-    Private Sub menuall(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub MainForm3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Select Case e.KeyCode
             Case Keys.F1
                 AppSettings.ShowHelp()
@@ -98,21 +98,21 @@ Partial Class MainForm3
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-        Dim frm2 = New MainForm7
+        Dim masterListForm = New MainForm7
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
-        frm2.Cursor = System.Windows.Forms.Cursors.WaitCursor
+        masterListForm.Cursor = System.Windows.Forms.Cursors.WaitCursor
         ' Lets the wait cursor paint before the modal dialog blocks.
         Application.DoEvents()
 
-        frm2.ShowDialog()
+        masterListForm.ShowDialog()
 
         Me.Cursor = System.Windows.Forms.Cursors.Default
 
         ' ShowDialog does not dispose the form.
-        frm2.Dispose()
+        masterListForm.Dispose()
     End Sub
 
-    Private Sub Menu_Closea(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button5.Click
+    Private Sub Button5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button5.Click
         ' Resets a True left by an earlier menu click so this close runs the logout path.
         _isClosing = False
         Me.Close()

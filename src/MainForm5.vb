@@ -8,10 +8,10 @@ Partial Class MainForm5
 
 #Region " Member Variables "
 
-    Private _language As MainForm
+    Private _mainWindow As MainForm
     Private _form As MainForm2
     Private _frmOpt As MainForm6
-    Private _ToolTip As SpreadsheetForm
+    Private _spreadsheet As SpreadsheetForm
     Private _KeypressData As Boolean
     Private _Changed As Boolean
 
@@ -64,14 +64,13 @@ Partial Class MainForm5
         If Not CheckEntries(1) Then
             ' Button2 makes No the default, so pressing Enter on the prompt keeps the dialog open
             ' with the entries left as they are.
-            Dim answer As DialogResult = MessageBox.Show(StringTable.TextAt10734Len58(), Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
-            If answer = DialogResult.Yes Then
+            If MessageBox.Show(StringTable.TextAt10734Len58(), Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
                 ' The main window is reused while it is still alive and rebuilt only if it was
                 ' never made or has already been disposed.
-                If _language Is Nothing OrElse _language.IsDisposed Then
-                    _language = New MainForm()
+                If _mainWindow Is Nothing OrElse _mainWindow.IsDisposed Then
+                    _mainWindow = New MainForm()
                 End If
-                _language.Show()
+                _mainWindow.Show()
                 ' The entries are not saved here. Answering Yes discards them but still marks the
                 ' dialog as changed before it closes.
                 _Changed = True
@@ -87,10 +86,10 @@ Partial Class MainForm5
         ' This uses Or so a change flagged by another window is never cleared by this one.
         AppSettings.DataChanged = AppSettings.DataChanged Or RefreshData
         ' Like the discard path, saving returns to the main window.
-        If _language Is Nothing OrElse _language.IsDisposed Then
-            _language = New MainForm()
+        If _mainWindow Is Nothing OrElse _mainWindow.IsDisposed Then
+            _mainWindow = New MainForm()
         End If
-        _language.Show()
+        _mainWindow.Show()
         Me.Close()
     End Sub
 
