@@ -37,10 +37,10 @@ Partial Module GridCalculator
     Public FileErrorFlg As Boolean
 
     ''' <summary>True while a job (the lot split) is running.</summary>
-    Public fg_buildModify As Boolean
+    Public JobRunning As Boolean
 
     ''' <summary>Set to ask the running job to stop.</summary>
-    Public MODerr As Boolean
+    Public StopRequested As Boolean
 
     ''' <summary>The fit rule of MainForm4's datPfit_ASE: 0 or 1.</summary>
     Public A_Sel As Integer
@@ -49,9 +49,9 @@ Partial Module GridCalculator
     ''' The offset of stacked pieces in MainForm4's placement order. A type index is a row number
     ''' (a Short), so no type index is larger than this.
     ''' </summary>
-    Public Const bef_Next As Integer = Short.MaxValue
+    Public Const LayerOffset As Integer = Short.MaxValue
 
-    ''' <summary>Set by a table write that failed; cdc reports it.</summary>
+    ''' <summary>Set by a table write that failed; LastWriteResult reports it.</summary>
     Private writeFailed As Boolean
 
     ''' <summary>The master list as ReadMasterList last read it, for CalculateCable.</summary>
@@ -101,7 +101,7 @@ Partial Module GridCalculator
     ''' <summary>
     ''' After a table write: -1 when the write failed, 0 when it succeeded.
     ''' </summary>
-    Public Function cdc() As Integer
+    Public Function LastWriteResult() As Integer
         If writeFailed Then Return -1
         Return 0
     End Function

@@ -46,15 +46,15 @@ Public Class MainForm
     InitializeComponent()
 
     ' Add any initialization after the InitializeComponent() call.
-    AddHandler ActionButton.Click, AddressOf Button6_Click
+    AddHandler ActionButton.Click, AddressOf ActionButton_Click
     AddHandler FilterInput.Enter, AddressOf TextBox_Enter
     AddHandler PathInput.Enter, AddressOf TextBox_Enter
-    AddHandler CancelAction.Click, AddressOf Button5_Click
-    AddHandler BrowseAction.Click, AddressOf Button4_Click
+    AddHandler CancelAction.Click, AddressOf CancelAction_Click
+    AddHandler BrowseAction.Click, AddressOf BrowseAction_Click
     AddHandler ExitAction.Click, AddressOf ExitAction_Click
-    AddHandler DeleteAction.Click, AddressOf Button6_Click1
+    AddHandler DeleteAction.Click, AddressOf DeleteAction_Click
     AddHandler ScanAction.Click, AddressOf ScanAction_Click
-    AddHandler HelpAction.Click, AddressOf Button7_Click
+    AddHandler HelpAction.Click, AddressOf HelpAction_Click
     AddHandler Me.FormClosed, AddressOf MainForm_FormClosed
     AddHandler Me.FormClosing, AddressOf MainForm_FormClosing
     AddHandler Me.Load, AddressOf MainForm_Load
@@ -104,21 +104,21 @@ Public Class MainForm
   Private Sub Form_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
     Select Case e.KeyCode
       Case Keys.F1
-        ' Help opens only when no job is running and fg_buildModify is not set.
+        ' Help opens only when no export is running (EXPORTANDO) and no job is running (JobRunning).
         If EXPORTANDO = False Then
-          If Not GridCalculator.fg_buildModify Then AppSettings.ShowHelp()
+          If Not GridCalculator.JobRunning Then AppSettings.ShowHelp()
         End If
       Case Keys.Escape
-        ' While a job runs, Escape never closes the form. Yes sets MODerr, which asks the job to stop.
+        ' While a job runs, Escape never closes the form. Yes sets StopRequested, which asks the job to
+        ' stop.
         If EXPORTANDO Then
           If MessageBox.Show(CStr(StringTable.TextAt8666Len42()), CStr(StringTable.TextAt8226Len22()), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-            GridCalculator.MODerr = True
+            GridCalculator.StopRequested = True
           End If
         Else
-          If GridCalculator.fg_buildModify Then
-            Dim res_form As DialogResult = MessageBox.Show(CStr(StringTable.TextAt1552Len38()), CStr(StringTable.TextAt1132Len18()), MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-            If res_form = DialogResult.Yes Then
-              GridCalculator.MODerr = True
+          If GridCalculator.JobRunning Then
+            If MessageBox.Show(CStr(StringTable.TextAt1552Len38()), CStr(StringTable.TextAt1132Len18()), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+              GridCalculator.StopRequested = True
             End If
           Else
             ' While the extension list is open, Escape only clears the open flag. The form closes
@@ -134,7 +134,7 @@ Public Class MainForm
   End Sub
 #End Region
 
-  Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PathInput.TextChanged
+  Private Sub PathInput_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PathInput.TextChanged
     ' Edits made while Tag holds the marker value leave DataChanged unchanged. Any other edit to
     ' the path sets DataChanged.
     If Me.Tag.ToString() <> CStr(StringTable.ReadText8788Length8()) Then
@@ -144,7 +144,7 @@ Public Class MainForm
     AppSettings.ProjectInfo.PathPrefix = PathInput.Text
   End Sub
 
-  Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FilterInput.TextChanged
+  Private Sub FilterInput_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FilterInput.TextChanged
     ' Same rule as the path box: edits made while Tag holds the marker value don't set DataChanged.
     If Me.Tag.ToString() <> CStr(StringTable.ReadText8788Length8()) Then
       AppSettings.DataChanged = True
@@ -157,7 +157,7 @@ Public Class MainForm
     CType(sender, TextBox).SelectAll()
   End Sub
 
-  Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub BrowseAction_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     ' The path box takes the folder of the chosen file.
     If SourceDialog.ShowDialog() = DialogResult.OK Then
       PathInput.Text = IO.Path.GetDirectoryName(SourceDialog.FileName)
@@ -180,7 +180,7 @@ Public Class MainForm
       StatusText.Text = arquivo
       ScanProgress.PerformStep()
       Application.DoEvents()
-      If GridCalculator.MODerr Then Exit Do
+      If GridCalculator.StopRequested Then Exit Do
       ' These two names are always skipped. Every other file in the folder is copied under the
       ' AppSettings.DataPath prefix.
       If arquivo <> CStr(StringTable.ReadText768Length2()) And arquivo <> CStr(StringTable.ReadText3954Length4()) Then
@@ -247,15 +247,15 @@ Public Class MainForm
     tela.Dispose()
   End Sub
 
-  Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub ActionButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     ' While the job runs, Escape and CancelAction ask to stop it and closing is refused.
     EXPORTANDO = True
-    GridCalculator.fg_buildModify = True
-    GridCalculator.MODerr = False
+    GridCalculator.JobRunning = True
+    GridCalculator.StopRequested = False
     If ExisteArquivoFiltrado() Then CopiarArquivosBase()
     EXPORTANDO = False
-    GridCalculator.fg_buildModify = False
-    If GridCalculator.MODerr Then Exit Sub
+    GridCalculator.JobRunning = False
+    If GridCalculator.StopRequested Then Exit Sub
 
     ' The table editor of the chosen menu takes over; the marker in its Tag makes it load the table.
     Dim tela As Form = Nothing
@@ -276,7 +276,7 @@ Public Class MainForm
     Me.Close()
   End Sub
 
-  Private Sub Button6_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub DeleteAction_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     ' CleanupForm works on the project's files, so it opens only when the project holds any.
     If Not ExisteArquivo() Then
       StatusText.Text = CStr(StringTable.TextAt17246Len86())
@@ -288,7 +288,7 @@ Public Class MainForm
     Me.Close()
   End Sub
 
-  Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub CancelAction_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     ' During a job this asks to stop it, as Escape does.
     If EXPORTANDO Then Form_KeyDown(sender, New KeyEventArgs(Keys.Escape))
   End Sub
@@ -297,16 +297,16 @@ Public Class MainForm
     Me.Close()
   End Sub
 
-  Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub HelpAction_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     AppSettings.ShowHelp()
   End Sub
 
 #Region "Controles para multiselecao"
-  Private Sub ComboBox1_DropDown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExtensionPicker.DropDown
+  Private Sub ExtensionPicker_DropDown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExtensionPicker.DropDown
     ' This flag is true only while the list is open. It is cleared again on close.
     MATRIZ_FERRAMENTA = True
   End Sub
-  Private Sub Combobox1_DropClose(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExtensionPicker.DropDownClosed
+  Private Sub ExtensionPicker_DropDownClosed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExtensionPicker.DropDownClosed
     MATRIZ_FERRAMENTA = False
   End Sub
 #End Region

@@ -79,7 +79,7 @@ Friend Class MainForm4
     ''' Runs the fit once. Each section is the largest first side by the largest second side of the
     ''' types with stock, so the first of them always fits unturned and every section places at
     ''' least one piece. Sections are filled through pnSection until no piece is left, PndOrder is
-    ''' full or MODerr asks to stop; fg_buildModify is set meanwhile. Shown runs it too, because
+    ''' full or StopRequested asks to stop; JobRunning is set meanwhile. Shown runs it too, because
     ''' Mono raises Activated only through a window manager; IsFinished keeps it to one run.
     ''' </summary>
     Private Sub FormLOTSplit_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
@@ -108,23 +108,23 @@ Friend Class MainForm4
         Total = PiecesLeft()
         LeftCnt = Total
         ProgressBar1.Maximum = Total
-        GridCalculator.MODerr = False
-        GridCalculator.fg_buildModify = True
+        GridCalculator.StopRequested = False
+        GridCalculator.JobRunning = True
         Do
             ProgressBar1.Value = Total - LeftCnt
             Label2.Text = CStr(Total - LeftCnt)
             Label5.Text = CStr(Sections)
             Label8.Text = CStr(RA)
-            ' Lets Escape in, which may set MODerr.
+            ' Lets Escape in, which may set StopRequested.
             Application.DoEvents()
-            If LeftCnt = 0 Or PoCnt >= 3000 Or GridCalculator.MODerr Then
+            If LeftCnt = 0 Or PoCnt >= 3000 Or GridCalculator.StopRequested Then
                 Exit Do
             End If
             Call pnSection(X, JS, JE, RA, RC, Bp, Mode, Mode, Mode, Mode, Mode, LenA, LenB, SpecCnt)
             LeftCnt = PiecesLeft()
             Sections = Sections + 1
         Loop
-        GridCalculator.fg_buildModify = False
+        GridCalculator.JobRunning = False
     End Sub
 
     ''' <summary>
@@ -141,18 +141,17 @@ Friend Class MainForm4
     End Function
 
     Private Sub FormLOTSplit_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
-        Dim ii As DialogResult
-        Dim KeyCode As Keys = e.KeyCode
-        If KeyCode = Keys.Escape Then
+        Dim Answer As DialogResult
+        If e.KeyCode = Keys.Escape Then
 
-            If GridCalculator.fg_buildModify Then
-                ii = MessageBox.Show(StringTable.TextAt1552Len38(), StringTable.TextAt1132Len18(), MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            If GridCalculator.JobRunning Then
+                Answer = MessageBox.Show(StringTable.TextAt1552Len38(), StringTable.TextAt1132Len18(), MessageBoxButtons.YesNo, MessageBoxIcon.Question)
 
-                ' Yes leaves the dialog open: it sets MODerr and clears fg_buildModify, so the
+                ' Yes leaves the dialog open: it sets StopRequested and clears JobRunning, so the
                 ' next Escape closes the form. No keeps the change in progress.
-                If ii = DialogResult.Yes Then
-                    GridCalculator.MODerr = True
-                    GridCalculator.fg_buildModify = False
+                If Answer = DialogResult.Yes Then
+                    GridCalculator.StopRequested = True
+                    GridCalculator.JobRunning = False
                     Label11.Visible = True
                     Label11.Text = StringTable.doj()
                     Label11.ForeColor = Color.Red
@@ -393,7 +392,7 @@ Friend Class MainForm4
     End Sub
 
     Private Sub pnSpec(ByRef modP As Integer, ByRef Y As Integer, ByRef Z As Integer, ByRef r As String, _
-                       ByRef U As Integer, ByRef I As Integer, ByRef s As Integer, _
+                       ByRef Turn As Integer, ByRef Direction As Integer, ByRef SpecCnt As Integer, _
                        ByRef RA As Single, ByRef RC As Single, ByRef JS As Integer, ByRef JE As Integer)
         Dim fIc As Integer
         Dim W1 As Integer
@@ -403,23 +402,23 @@ Friend Class MainForm4
         JS = Y
         JE = Z
         Count = 1
-        ' When r equals the DecodeTextAt308Len2 string, a stage runs only if U (the accumulated
-        ' turn) equals I (its direction). For the first stage that lets only modes 1 and 4
+        ' When r equals the DecodeTextAt308Len2 string, a stage runs only if Turn (the accumulated
+        ' turn) equals Direction. For the first stage that lets only modes 1 and 4
         ' through.
-        If r = StringTable.DecodeTextAt308Len2() And Not (U = I) Then
+        If r = StringTable.DecodeTextAt308Len2() And Not (Turn = Direction) Then
             Exit Sub
         End If
 
         ' Only the first type with stock left is tried. If it does not fit, the section gets no
-        ' base piece, whereas pnSpec2 keeps scanning. fPNCnt(1) is read once even when s is below
-        ' 1.
+        ' base piece, whereas pnSpec2 keeps scanning. fPNCnt(1) is read once even when SpecCnt
+        ' is below 1.
         Do
             If fPNCnt(Count) > 0 Then
                 Exit Do
             End If
             Count = Count + 1
-        Loop Until Count > s
-        If Count > s Then
+        Loop Until Count > SpecCnt
+        If Count > SpecCnt Then
             Exit Sub
         End If
 
@@ -450,7 +449,7 @@ Friend Class MainForm4
             ' W1 is passed ByRef and pnFit shrinks it as it fills the strip, so RC below gets the
             ' area left after filling. Example: Y=1000, Z=600, E1=250, E2=40 gives JE=560 and a
             ' 750 by 40 strip.
-            Call pnFit(RA, Count, W1, W2, fIc, r, s)
+            Call pnFit(RA, Count, W1, W2, fIc, r, SpecCnt)
         Else
             If Y < fPfE2(Count) Or Z < fPfE1(Count) Then
                 Exit Sub
@@ -472,7 +471,7 @@ Friend Class MainForm4
             W1 = Y - fPfE2(Count)
             W2 = fPfE1(Count)
             fIc = 2
-            Call pnFit(RA, Count, W1, W2, fIc, r, s)
+            Call pnFit(RA, Count, W1, W2, fIc, r, SpecCnt)
         End If
         ' CSng keeps the product out of Integer arithmetic. RC keeps only the largest remainder
         ' seen.
@@ -482,7 +481,7 @@ Friend Class MainForm4
 
     End Sub
 
-    Private Sub pnFit(ByRef Y As Single, ByRef s As Integer, ByRef Z As Integer, ByRef U As Integer, ByRef fIc As Integer, ByRef RS As String, ByRef R As Integer)
+    Private Sub pnFit(ByRef Y As Single, ByRef s As Integer, ByRef Z As Integer, ByRef U As Integer, ByRef fIc As Integer, ByRef RS As String, ByRef SpecCnt As Integer)
         Dim ZC As Integer
         Dim UC As Integer
         Dim nZ As Integer
@@ -562,7 +561,7 @@ Friend Class MainForm4
                 End Select
                 ' ZC is the width just used and UC the height left beside it, and pnOrder2 fills
                 ' that column. nZ only holds the saved index.
-                Call pnOrder2(Y, J, nZ, R, ZC, UC, RS)
+                Call pnOrder2(Y, J, nZ, SpecCnt, ZC, UC, RS)
             Else
                 If (Z >= fPfE1(J) And U >= fPfE2(J)) Or (Z >= fPfE2(J) And U >= fPfE1(J)) Then
                 Else
@@ -617,30 +616,30 @@ Friend Class MainForm4
                     Case 1, 2
                         Y = Y + (fPfE1(J) * fPfE2(J)) / 100.0F
                 End Select
-                Call pnOrder(Y, J, nZ, R, ZC, UC, RS)
+                Call pnOrder(Y, J, nZ, SpecCnt, ZC, UC, RS)
             End If
             ' J is kept, so the same type repeats until its count runs out or it stops fitting;
             ' only then does l1 move on.
             Continue Do
 l1:
             J = J + 1
-            If J > R Then
+            If J > SpecCnt Then
                 Exit Sub
             End If
         Loop
 
     End Sub
 
-    Private Sub pnOrder(ByRef Y As Single, ByRef j As Integer, ByRef Z As Integer, ByRef R As Integer, ByRef U As Integer, ByRef I As Integer, ByRef S As String)
+    Private Sub pnOrder(ByRef Y As Single, ByRef j As Integer, ByRef SavedJ As Integer, ByRef SpecCnt As Integer, ByRef U As Integer, ByRef I As Integer, ByRef S As String)
         Dim pS As Integer
         Dim cCase3 As Integer
         Dim cCase3a As Integer
         Dim cCase4 As Integer
         Dim cCase4a As Integer
 
-        ' Z saves the caller's index so that j can be put back after the loop and pnFit resumes at
-        ' the same J.
-        Z = j
+        ' SavedJ keeps the caller's index so that j can be put back after the loop and pnFit
+        ' resumes at the same J.
+        SavedJ = j
         If I = 0 Then
             Exit Sub
         End If
@@ -683,10 +682,10 @@ l1:
             If PoCnt > 3000 Then
                 Exit Sub
             End If
-            ' Pieces stacked in the column above a strip piece are stored offset by bef_Next.
-            ' Telling them apart from strip entries (J*pS) needs bef_Next to be larger than every
+            ' Pieces stacked in the column above a strip piece are stored offset by LayerOffset.
+            ' Telling them apart from strip entries (J*pS) needs LayerOffset to be larger than every
             ' type index.
-            PndOrder(PoCnt) = (j + GridCalculator.bef_Next) * pS
+            PndOrder(PoCnt) = (j + GridCalculator.LayerOffset) * pS
             Select Case fPKind(j)
                 Case 0
                     Y = Y + fPfE1(j) / 10.0F
@@ -696,21 +695,21 @@ l1:
             Continue Do
 l2:
             j = j + 1
-            If j > R Then
+            If j > SpecCnt Then
                 Exit Do
             End If
         Loop
-        j = Z
+        j = SavedJ
     End Sub
 
-    Private Sub pnOrder2(ByRef Y As Single, ByRef j As Integer, ByRef Z As Integer, ByRef R As Integer, ByRef U As Integer, ByRef I As Integer, ByRef S As String)
+    Private Sub pnOrder2(ByRef Y As Single, ByRef j As Integer, ByRef SavedJ As Integer, ByRef SpecCnt As Integer, ByRef U As Integer, ByRef I As Integer, ByRef S As String)
         Dim pS As Integer
         Dim cCase3 As Integer
         Dim cCase3a As Integer
         Dim cCase4 As Integer
         Dim cCase4a As Integer
 
-        Z = j
+        SavedJ = j
         If I <> 0 Then
             j = j
             Do
@@ -752,7 +751,7 @@ l2:
                 If PoCnt > 3000 Then
                     Exit Sub
                 End If
-                PndOrder(PoCnt) = (j + GridCalculator.bef_Next) * pS
+                PndOrder(PoCnt) = (j + GridCalculator.LayerOffset) * pS
                 Select Case fPKind(j)
                     Case 0
                         Y = Y + fPfE1(j) / 10.0F
@@ -762,16 +761,16 @@ l2:
                 Continue Do
 l2:
                 j = j + 1
-                If j > R Then
+                If j > SpecCnt Then
                     Exit Do
                 End If
             Loop
         End If
-        j = Z
+        j = SavedJ
     End Sub
 
     Private Sub pnSpec2(ByRef modP As Integer, ByRef Y As Integer, ByRef Z As Integer, ByRef r As String, _
-                        ByRef U As Integer, ByRef I As Integer, ByRef s As Integer, _
+                        ByRef Turn As Integer, ByRef Direction As Integer, ByRef SpecCnt As Integer, _
                         ByRef RA As Single, ByRef RC As Single, ByRef JS As Integer, ByRef JE As Integer)
         Dim W1 As Integer
         Dim W2 As Integer
@@ -786,7 +785,7 @@ l2:
             Exit Sub
         End If
         Count = 1
-        If r = StringTable.DecodeTextAt308Len2() And Not (U = I) Then
+        If r = StringTable.DecodeTextAt308Len2() And Not (Turn = Direction) Then
             Exit Sub
         End If
 
@@ -813,7 +812,7 @@ l2:
                         W1 = Y - fPfE1(Count)
                         W2 = fPfE2(Count)
                         fIc = 1
-                        Call pnFit(RA, Count, W1, W2, fIc, r, s)
+                        Call pnFit(RA, Count, W1, W2, fIc, r, SpecCnt)
                         Exit Do
                     End If
                 Else
@@ -835,13 +834,13 @@ l2:
                         W1 = Y - fPfE2(Count)
                         W2 = fPfE1(Count)
                         fIc = 2
-                        Call pnFit(RA, Count, W1, W2, fIc, r, s)
+                        Call pnFit(RA, Count, W1, W2, fIc, r, SpecCnt)
                         Exit Do
                     End If
                 End If
             End If
             Count = Count + 1
-        Loop Until Count > s
+        Loop Until Count > SpecCnt
 
         ' If nothing was placed, W1 and W2 are still 0 and RC is unchanged unless it is negative.
         ' The product here is Integer.

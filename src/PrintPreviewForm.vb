@@ -56,8 +56,8 @@ Public Class PrintPreviewForm
     ''' </summary>
     Private draw_thickness As Single = 0.3
     ''' <summary>
-    ''' Passed to every header and row label. printing_set_printers sets it to 1 when the user
-    ''' narrows the page range and to 0 after printing.
+    ''' The text size passed to every header and row label. printing_set_printers sets it to 1 when
+    ''' the user narrows the page range and to 0 after printing.
     ''' </summary>
     Private head_color As Integer = 3
 
@@ -972,11 +972,11 @@ Public Class PrintPreviewForm
     Private Sub reportC4(ByVal fX As Single, ByVal fY As Single)
 
         Dim vf_font As System.Drawing.Font
-        Dim vs_name, vs_type As String   'getfmtextの戻り値格納用
-        Dim y_position As Integer
+        Dim vs_name, vs_type As String   'GetReportTitleの戻り値格納用
+        Dim next_row As Integer
 
         ' The title text and the type line used below come from this call.
-        GridCalculator.GetReportTitle(0, y_position, vs_name, vs_type)
+        GridCalculator.GetReportTitle(0, next_row, vs_name, vs_type)
         ' The frame runs from (20, 20) to (fX - 10, fY - 5), so its horizontal centre is (fX + 10)
         ' / 2, which the centred captions use. With fX = 210 the frame spans 20 to 200 and the
         ' centre is 110.
@@ -1018,11 +1018,9 @@ Public Class PrintPreviewForm
     ''' </summary>
     Private Sub SCROLL_ZAIKO(ByVal fX As Single, ByVal fY As Single)
 
-        Dim row_start As Integer = 0
-
         ' mf_detail_count and m_detail are read after this call as the row count and a 1-based row
         ' array.
-        GridCalculator.TableFileIO(row_start, mf_detail_count, m_detail, Nothing)
+        GridCalculator.TableFileIO(0, mf_detail_count, m_detail, Nothing)
         _pageNumber = _pageNumber + 1
         If _skipPageCount = False Then
             _pageCounter = _pageCounter + 1
@@ -1164,8 +1162,7 @@ Public Class PrintPreviewForm
     ''' </summary>
     Private Sub SCROLL_SYOHI(ByVal fX As Single, ByVal fY As Single)
 
-        Dim row_start As Integer = 0
-        GridCalculator.TableFileIO(row_start, mf_detail_count, m_detail, Nothing)
+        GridCalculator.TableFileIO(0, mf_detail_count, m_detail, Nothing)
         Dim mi_count1 As Integer = 0   '項目間カウント数
         Dim mi_count2 As Integer = 0   '項目間カウント数
         _pageNumber = _pageNumber + 1
@@ -1261,8 +1258,7 @@ Public Class PrintPreviewForm
     ''' </summary>
     Private Sub SCROLL_SEIDO(ByVal fX As Single, ByVal fY As Single)
 
-        Dim row_start As Integer = 0
-        GridCalculator.TableFileIO(row_start, mf_detail_count, m_detail, StringTable.TextAt13354Len8())
+        GridCalculator.TableFileIO(0, mf_detail_count, m_detail, StringTable.TextAt13354Len8())
         Dim mi_count1 As Integer = 0   '項目間カウント数
         Dim mi_count2 As Integer = 0   '項目間カウント数
         _pageNumber = _pageNumber + 1
@@ -1410,12 +1406,12 @@ Public Class PrintPreviewForm
                 step_y = 1
             End If
             part_index = part_ids(part_no)
-            ' An id whose magnitude exceeds GridCalculator.bef_Next marks a layered part. The
-            ' offset is removed and the sign kept, so -(bef_Next + 3) becomes -3. The part then
+            ' An id whose magnitude exceeds GridCalculator.LayerOffset marks a layered part. The
+            ' offset is removed and the sign kept, so -(LayerOffset + 3) becomes -3. The part then
             ' starts from alt_x/alt_y instead of the running next_x/next_y.
-            If Math.Abs(part_index) > GridCalculator.bef_Next Then
+            If Math.Abs(part_index) > GridCalculator.LayerOffset Then
                 layer_flag = 1
-                part_index = Math.Sign(part_index) * (Math.Abs(part_index) - GridCalculator.bef_Next)
+                part_index = Math.Sign(part_index) * (Math.Abs(part_index) - GridCalculator.LayerOffset)
                 base_x = alt_x
                 base_y = alt_y
             Else

@@ -1,8 +1,8 @@
 Imports FarPoint.Win.Spread
 Imports FarPoint.Win.Spread.CellType
 ''' <summary>
-''' Grid editor for the device rows. Column 1 must match an entry of Aasdfr, and columns 2 to 4 must
-''' hold positive numbers.
+''' Grid editor for the device rows. Column 1 must match an entry of MasterListNames, and columns 2
+''' to 4 must hold positive numbers.
 ''' </summary>
 Friend Class SpreadsheetForm
     ''' <summary>
@@ -11,21 +11,21 @@ Friend Class SpreadsheetForm
     Friend Shared _isBusy As Boolean
 
     Dim frmCleanup As CleanupForm
-    Dim frm2 As MainForm5
+    Dim entryForm As MainForm5
     Private isClick As Boolean
     Dim isClick2 As Boolean
     ''' <summary>
     ''' Guard for LeaveCell: recolouring runs only while this is True.
     ''' </summary>
     Dim ComboChanged As Boolean
-    Dim NNN As FarPoint.Win.Spread.CellType.ComboBoxCellType = New FarPoint.Win.Spread.CellType.ComboBoxCellType
+    Dim NameCellType As FarPoint.Win.Spread.CellType.ComboBoxCellType = New FarPoint.Win.Spread.CellType.ComboBoxCellType
     Dim AllIDs(-1, -1) As String
-    Dim AllRas(-1, -1) As String
+    Dim MasterListRates(-1, -1) As String
     ''' <summary>
     ''' Set by any insert, delete, sort or cell change, and merged into AppSettings.DataChanged when the
     ''' rows are handed on.
     ''' </summary>
-    Dim New_Row As Boolean
+    Dim RowsChanged As Boolean
     Dim K05 As Single()
     Dim K0495 As Single()
     Dim K15 As Single()
@@ -54,12 +54,12 @@ Friend Class SpreadsheetForm
     ''' Slot 0 is never filled; Fa1 holds the number of records.
     ''' </summary>
     Dim APODBOR() As GridCalculator.GridRow
-    Dim Aasdfr() As String
-    Dim Fa2 As Integer
+    Dim MasterListNames() As String
+    Dim MasterListCount As Integer
     Dim Fa3 As Integer
     Dim frmComboBox As MainForm3
     Dim frmMain As MainForm
-    Dim NG As Boolean
+    Dim debugSaved As Boolean
     ''' <summary>
     ''' Shared across instances. FourthButton reads it to choose between filtered and full printing.
     ''' </summary>
@@ -75,19 +75,19 @@ Friend Class SpreadsheetForm
     End Sub
 
     ''' <summary>
-    ''' Fills Aasdfr(1..Fa2) from the master list, offers its names in column 1 and restores the
-    ''' window.
+    ''' Fills MasterListNames(1..MasterListCount) from the master list, offers its names in column 1
+    ''' and restores the window.
     ''' </summary>
     Private Sub OnFormLoad(sender As Object, e As EventArgs)
-        Fa2 = GridCalculator.ReadMasterList(Aasdfr, AllRas)
+        MasterListCount = GridCalculator.ReadMasterList(MasterListNames, MasterListRates)
         ' The combo takes the names without the empty slot 0; other text may still be typed.
-        Dim Names(Fa2 - 1) As String
-        If Fa2 > 0 Then
-            Array.Copy(Aasdfr, 1, Names, 0, Fa2)
+        Dim Names(MasterListCount - 1) As String
+        If MasterListCount > 0 Then
+            Array.Copy(MasterListNames, 1, Names, 0, MasterListCount)
         End If
-        NNN.Items = Names
-        NNN.Editable = True
-        SheetView.Columns(1).CellType = NNN
+        NameCellType.Items = Names
+        NameCellType.Editable = True
+        SheetView.Columns(1).CellType = NameCellType
         AppSettings.RestoreForm(Me, StringTable.ReadText5474Length22(), StringTable.ReadText5208Length16())
     End Sub
 
@@ -104,23 +104,23 @@ Friend Class SpreadsheetForm
 
     ''' <summary>
     ''' Chooses which form to show as this one closes. No form is shown after FirstButton outside
-    ''' debug mode (isClick2). In debug mode it is MainForm3 or MainForm, depending on NG. Otherwise
+    ''' debug mode (isClick2). In debug mode it is MainForm3 or MainForm, depending on debugSaved. Otherwise
     ''' it is MainForm5, reusing the existing instance unless it has been disposed.
     ''' </summary>
     Private Sub SpreadsheetForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         If isClick = True Then
-            If frm2 Is Nothing Then
-                frm2 = New MainForm5
-            ElseIf frm2.IsDisposed Then
-                frm2 = New MainForm5
+            If entryForm Is Nothing Then
+                entryForm = New MainForm5
+            ElseIf entryForm.IsDisposed Then
+                entryForm = New MainForm5
             End If
-            frm2.Show()
+            entryForm.Show()
 
         ElseIf isClick2 Then
             Exit Sub
         ElseIf MainForm._debugMode = True Then 'для теста второй формы
-            If NG = True Then
+            If debugSaved = True Then
                 frmComboBox = New MainForm3
                 frmComboBox.Show()
             Else
@@ -128,12 +128,12 @@ Friend Class SpreadsheetForm
                 frmMain.Show()
             End If
         Else
-            If frm2 Is Nothing Then
-                frm2 = New MainForm5
-            ElseIf frm2.IsDisposed Then
-                frm2 = New MainForm5
+            If entryForm Is Nothing Then
+                entryForm = New MainForm5
+            ElseIf entryForm.IsDisposed Then
+                entryForm = New MainForm5
             End If
-            frm2.Show()
+            entryForm.Show()
         End If
     End Sub
 
@@ -142,7 +142,7 @@ Friend Class SpreadsheetForm
     ''' Shown does not reload. Tag must be set before the form is shown, because Tag.ToString throws
     ''' on Nothing.
     ''' </summary>
-    Private Sub Form4_Shown(sender As Object, e As EventArgs) Handles Me.Shown 'событие при открытии формы
+    Private Sub SpreadsheetForm_Shown(sender As Object, e As EventArgs) Handles Me.Shown 'событие при открытии формы
         Me.Cursor = Cursors.WaitCursor
         MainSpread.SuspendLayout()
         Dim iCol As Integer
@@ -156,7 +156,7 @@ Friend Class SpreadsheetForm
             GridCalculator.TableFileIO(0, Fa1, APODBOR, StringTable.TextAt13354Len8())
             If GridCalculator.FileErrorFlg Then
                 ComboChanged = True
-                New_Row = False
+                RowsChanged = False
                 Me.Tag = ""
                 MessageBox.Show(StringTable.TextAt17246Len86(), StringTable.TextAt4266Len32(),
                                 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -199,7 +199,7 @@ Friend Class SpreadsheetForm
                 SheetView.RowCount = Fa1
             End If
             ComboChanged = True
-            New_Row = False
+            RowsChanged = False
             Me.Tag = ""
         End If
         MainSpread.ResumeLayout(True)
@@ -209,17 +209,16 @@ Friend Class SpreadsheetForm
     End Sub
 
     ''' <summary>
-    ''' A result of -1 from cdc aborts and keeps this form open. isClick2 is set before Close, so
-    ''' FormClosing opens no other form.
+    ''' A result of -1 from LastWriteResult aborts and keeps this form open. isClick2 is set before
+    ''' Close, so FormClosing opens no other form.
     ''' </summary>
     Private Sub FirstButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FirstButton.Click 'записать в базу
         Dim radky As Integer
         Dim frmLineup As MainForm4
         If MainForm._debugMode = True Then
             CollectFilteredRows()
-            Dim Cc As Integer = 1
-            GridCalculator.FilterTableFileIO(Cc, Fa1, APODBOR, StringTable.TextAt13354Len8())
-            radky = GridCalculator.cdc()
+            GridCalculator.FilterTableFileIO(1, Fa1, APODBOR, StringTable.TextAt13354Len8())
+            radky = GridCalculator.LastWriteResult()
             If radky = -1 Then
                 Exit Sub
             End If
@@ -227,20 +226,19 @@ Friend Class SpreadsheetForm
             frmLineup = New MainForm4
             frmLineup.ShowDialog()
             frmLineup.Dispose()
-            NG = True
+            debugSaved = True
             Me.Close()
         Else
             If MyCheck(0) = True Then
-                ErrorCheck()
+                CollectRows()
 
-                Dim Cc As Integer = 1
-                GridCalculator.TableFileIO(Cc, Fa1, APODBOR, StringTable.TextAt13354Len8())
-                radky = GridCalculator.cdc()
+                GridCalculator.TableFileIO(1, Fa1, APODBOR, StringTable.TextAt13354Len8())
+                radky = GridCalculator.LastWriteResult()
                 If radky = -1 Then
                     Exit Sub
                 End If
-                ' DataChanged is never cleared here; it can only gain New_Row.
-                AppSettings.DataChanged = AppSettings.DataChanged Or New_Row
+                ' DataChanged is never cleared here; it can only gain RowsChanged.
+                AppSettings.DataChanged = AppSettings.DataChanged Or RowsChanged
 
                 If frmCleanup Is Nothing Then
                     frmCleanup = New CleanupForm
@@ -268,21 +266,20 @@ Friend Class SpreadsheetForm
                 If MessageBox.Show(StringTable.TextAt10734Len58(), StringTable.DecodeTextAt10976Len30(),
                                     MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) =
                                     Windows.Forms.DialogResult.Yes Then
-                    If frm2 Is Nothing Then
-                        frm2 = New MainForm5
-                    ElseIf frm2.IsDisposed Then
-                        frm2 = New MainForm5
+                    If entryForm Is Nothing Then
+                        entryForm = New MainForm5
+                    ElseIf entryForm.IsDisposed Then
+                        entryForm = New MainForm5
                     End If
-                    frm2.Show()
+                    entryForm.Show()
                     Me.Close()
                 Else
                     MyCheck(0)
                 End If
             Else
-                ErrorCheck()
-                Dim Cc As Integer = 1
-                GridCalculator.TableFileIO(Cc, Fa1, APODBOR, StringTable.TextAt13354Len8())
-                AppSettings.DataChanged = AppSettings.DataChanged Or New_Row
+                CollectRows()
+                GridCalculator.TableFileIO(1, Fa1, APODBOR, StringTable.TextAt13354Len8())
+                AppSettings.DataChanged = AppSettings.DataChanged Or RowsChanged
 
                 ' isClick makes FormClosing show MainForm5.
                 isClick = True
@@ -295,30 +292,29 @@ Friend Class SpreadsheetForm
 
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
         _isBusy = True
-        ' ErrorCheck must run first, because the next call receives the APODBOR and Fa1 it
+        ' CollectRows must run first, because the next call receives the APODBOR and Fa1 it
         ' rebuilds.
-        ErrorCheck()
+        CollectRows()
 
         Dim radky As Integer
-        Dim Fr As MainForm6
+        Dim editorForm As MainForm6
 
-        Dim Cc As Integer = 1
-        Call GridCalculator.TableFileIO(Cc, Fa1, APODBOR, StringTable.TextAt13354Len8())
-        radky = GridCalculator.cdc()
-        AppSettings.DataChanged = AppSettings.DataChanged Or New_Row
+        Call GridCalculator.TableFileIO(1, Fa1, APODBOR, StringTable.TextAt13354Len8())
+        radky = GridCalculator.LastWriteResult()
+        AppSettings.DataChanged = AppSettings.DataChanged Or RowsChanged
         If radky = -1 Then
             System.Windows.Forms.Cursor.Current = Cursors.Default
             _isBusy = False
             Exit Sub
         End If
 
-        Fr = New MainForm6
-        Fr.Cursor = Cursors.WaitCursor
+        editorForm = New MainForm6
+        editorForm.Cursor = Cursors.WaitCursor
         Me.Cursor = Cursors.WaitCursor
-        Fr.ShowInTaskbar = False
+        editorForm.ShowInTaskbar = False
         Application.DoEvents()
-        Fr.ShowDialog()
-        Fr.Dispose()
+        editorForm.ShowDialog()
+        editorForm.Dispose()
         Me.Cursor = Cursors.Default
         _isBusy = False
     End Sub
@@ -329,21 +325,21 @@ Friend Class SpreadsheetForm
     ''' </summary>
     Private Sub FourthButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FourthButton.Click
         PrintPreviewForm._paperCode = 5
-        Dim CRPrintForCRDesigner() As Integer = Nothing
+        Dim filteredRows() As Integer = Nothing
         Dim CRPrint As PrintPreviewForm
         CRPrint = New PrintPreviewForm
         ReDim GridCalculator.ItemTable(4, 0)
-        ' Only F4_AutoFilteredColumn updates _hasFilter, and only in debug mode. Otherwise it
+        ' Only MainSpread_AutoFilteredColumn updates _hasFilter, and only in debug mode. Otherwise it
         ' keeps its earlier value.
         If _hasFilter Then
             If FirstButton.Enabled Then
                 ' Copies only the rows that pass the filter, in the order the filter returns them,
                 ' without stopping at an empty column 0.
-                CRPrintForCRDesigner = SheetView.RowFilter.GetIntersectedFilteredInRows()
-                For i = 0 To CRPrintForCRDesigner.Count - 1
+                filteredRows = SheetView.RowFilter.GetIntersectedFilteredInRows()
+                For i = 0 To filteredRows.Count - 1
                     ReDim Preserve GridCalculator.ItemTable(4, i)
                     For j = 0 To 4
-                        GridCalculator.ItemTable(j, i) = SheetView.Cells(CRPrintForCRDesigner(i), j).Text
+                        GridCalculator.ItemTable(j, i) = SheetView.Cells(filteredRows(i), j).Text
                     Next
                 Next
             Else
@@ -352,7 +348,7 @@ Friend Class SpreadsheetForm
             CRPrint.ShowDialog()
         Else 'UnFiltered
             ' The array grows before the emptiness test, so it ends with one blank row when an
-            ' empty column 0 is met. For example, 3 filled rows followed by a blank row give eg(4,
+            ' empty column 0 is met. For example, 3 filled rows followed by a blank row give ItemTable(4,
             ' 3). If every row is filled, no blank row is added.
             For i = 0 To SheetView.RowCount - 1
                 ReDim Preserve GridCalculator.ItemTable(4, i)
@@ -398,18 +394,18 @@ Friend Class SpreadsheetForm
     ''' </summary>
     Private Sub Insert_rows(ByVal c As FarPoint.Win.Spread.SheetView)
         'Вставка строки
-        Dim StartR, EndR As Integer
+        Dim StartR, CountR As Integer
         Dim IsInsert As Boolean
         If c.Models.Selection.AnchorRow < c.Models.Selection.LeadRow Then
             StartR = c.Models.Selection.AnchorRow
-            ' EndR is a row count, not an end index. With anchor 7 and lead 4, rows are added
+            ' With anchor 7 and lead 4, rows are added
             ' starting at row 4, and 4 rows are added.
-            EndR = (c.Models.Selection.LeadRow - StartR) + 1
+            CountR = (c.Models.Selection.LeadRow - StartR) + 1
         Else
             StartR = c.Models.Selection.LeadRow
-            EndR = (c.Models.Selection.AnchorRow - StartR) + 1
+            CountR = (c.Models.Selection.AnchorRow - StartR) + 1
         End If
-        For j = 1 To EndR
+        For j = 1 To CountR
             If SheetView.Cells(3000 - j, 0).Text <> "" Then
                 MessageBox.Show(StringTable.DecodeTextAt10404Len62(), StringTable.DecodeTextAt10976Len30(),
                                 MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -421,12 +417,12 @@ Friend Class SpreadsheetForm
         Next
 
         If IsInsert = True Then
-            c.AddUnboundRows(StartR, EndR)
+            c.AddUnboundRows(StartR, CountR)
             ' After the insert, removing at index 3000 trims the rows that were pushed past the
             ' old bottom.
-            c.RemoveRows(3000, EndR)
+            c.RemoveRows(3000, CountR)
         End If
-        New_Row = True
+        RowsChanged = True
     End Sub
     ''' <summary>
     ''' Removes the selected rows and then appends the same number of blank rows, so the total row
@@ -434,17 +430,17 @@ Friend Class SpreadsheetForm
     ''' </summary>
     Private Sub Delete_Rows(ByVal c As FarPoint.Win.Spread.SheetView)
         'Delete a row
-        Dim StartR, EndR As Integer
+        Dim StartR, CountR As Integer
         If c.Models.Selection.AnchorRow < c.Models.Selection.LeadRow Then
             StartR = c.Models.Selection.AnchorRow
-            EndR = (c.Models.Selection.LeadRow - StartR) + 1
+            CountR = (c.Models.Selection.LeadRow - StartR) + 1
         Else
             StartR = c.Models.Selection.LeadRow
-            EndR = (c.Models.Selection.AnchorRow - StartR) + 1
+            CountR = (c.Models.Selection.AnchorRow - StartR) + 1
         End If
-        c.RemoveRows(StartR, EndR)
-        c.AddUnboundRows(c.RowCount, EndR)
-        New_Row = True
+        c.RemoveRows(StartR, CountR)
+        c.AddUnboundRows(c.RowCount, CountR)
+        RowsChanged = True
     End Sub
 
     ''' <summary>
@@ -453,7 +449,7 @@ Friend Class SpreadsheetForm
     ''' never blank, StartSort stays 0 and nothing is sorted.
     ''' </summary>
     Private Sub LineupToolStripButton_Click(sender As System.Object, e As System.EventArgs)
-        New_Row = True
+        RowsChanged = True
         Dim VarGoal As String
         Dim VarProverca As String
         Dim VarGoalN As String
@@ -499,7 +495,7 @@ Friend Class SpreadsheetForm
                 End If
             Next
         Next
-        New_Row = True
+        RowsChanged = True
     End Sub
 
     Private Sub CutMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CutMenuItem.Click
@@ -527,8 +523,8 @@ Friend Class SpreadsheetForm
     ''' Returns False at the first invalid row. Mode 0 shows the message and moves the active cell
     ''' to the faulty cell; any other mode stays silent. The checks run in this order: no row may
     ''' hold data while column 0 is empty. A row with column 0 filled needs column 1 filled and
-    ''' found in Aasdfr(1..Fa2), and positive values in columns 2, 3 and 4, column 4 at most 32767
-    ''' once rounded, as the record keeps it in a Short.
+    ''' found in MasterListNames(1..MasterListCount), and positive values in columns 2, 3 and 4,
+    ''' column 4 at most 32767 once rounded, as the record keeps it in a Short.
     ''' </summary>
     Private Function MyCheck(Optional ByVal mode As Integer = 0) As Boolean
         Dim iCol As Integer
@@ -565,15 +561,16 @@ Friend Class SpreadsheetForm
                         Exit For
                     End If
 
-                    For F15 = 1 To Fa2
-                        If SheetView.Cells(r, 1).Text.Trim() = Aasdfr(F15) Then
+                    For F15 = 1 To MasterListCount
+                        If SheetView.Cells(r, 1).Text.Trim() = MasterListNames(F15) Then
                             Exit For
                         End If
                     Next F15
 
-                    ' When a For loop runs to its end without Exit For, F15 ends as Fa2 + 1, so
-                    ' this test means no match. With Fa2 = 0, every row fails here.
-                    If F15 > Fa2 Then
+                    ' When a For loop runs to its end without Exit For, F15 ends as
+                    ' MasterListCount + 1, so this test means no match. With MasterListCount = 0,
+                    ' every row fails here.
+                    If F15 > MasterListCount Then
                         iCol = 1
                         QueryErrorMessage = StringTable.DecodeTextAt13216Len44()
                         Exit For
@@ -616,7 +613,7 @@ Friend Class SpreadsheetForm
     ''' taken. Collection stops at the first row with an empty column 0, so rows below a gap are
     ''' never included.
     ''' </summary>
-    Private Sub ErrorCheck()
+    Private Sub CollectRows()
         Dim nColor As Integer
         Fa1 = 0
         ReDim APODBOR(0)
@@ -674,13 +671,13 @@ Friend Class SpreadsheetForm
         End If
         ' Any cell change marks the table as changed, which is later merged into
         ' AppSettings.DataChanged.
-        New_Row = True ' для корректного определения ошибок в любом случае
+        RowsChanged = True ' для корректного определения ошибок в любом случае
     End Sub
 
     ''' <summary>
     ''' Marks the paste as handled only while a cell editor is open.
     ''' </summary>
-    Private Sub F4_ClipboardPasting(sender As Object, e As ClipboardPastingEventArgs) Handles MainSpread.ClipboardPasting
+    Private Sub MainSpread_ClipboardPasting(sender As Object, e As ClipboardPastingEventArgs) Handles MainSpread.ClipboardPasting
         If Me.MainSpread.EditMode = True Then
             e.Handled = True
         Else
@@ -692,13 +689,13 @@ Friend Class SpreadsheetForm
     ''' F2 opens the editor with EditModeReplace off so the existing text is kept, then turns
     ''' replace back on for normal typing. Escape cancels only while a cell is being edited.
     ''' </summary>
-    Private Sub MainSpread_PreviewKeyDown(sender As Object, e As KeyEventArgs) Handles MainSpread.KeyDown
-        Dim _KeyPress As Keys = e.KeyCode
-        If _KeyPress = Keys.F2 Then
+    Private Sub MainSpread_KeyDown(sender As Object, e As KeyEventArgs) Handles MainSpread.KeyDown
+        Dim pressedKey As Keys = e.KeyCode
+        If pressedKey = Keys.F2 Then
             MainSpread.EditModeReplace = False
             MainSpread.StartCellEditing(e, False)
             MainSpread.EditModeReplace = True
-        ElseIf (_KeyPress = Keys.Escape) Then
+        ElseIf (pressedKey = Keys.Escape) Then
             If MainSpread.EditMode Then
                 MainSpread.CancelCellEditing()
             End If
@@ -708,11 +705,11 @@ Friend Class SpreadsheetForm
     Private Sub MainSpread_EditModeOn(sender As Object, e As EventArgs) Handles MainSpread.EditModeOn
         ' The editing control gets this KeyDown handler so F2 and Escape also work inside the
         ' editor. EditModeOff removes it again, so handlers do not pile up across edits.
-        AddHandler MainSpread.EditingControl.KeyDown, AddressOf MainSpread_PreviewKeyDown
+        AddHandler MainSpread.EditingControl.KeyDown, AddressOf MainSpread_KeyDown
     End Sub
 
     Private Sub MainSpread_EditModeOff(sender As Object, e As EventArgs) Handles MainSpread.EditModeOff
-        RemoveHandler MainSpread.EditingControl.KeyDown, AddressOf MainSpread_PreviewKeyDown
+        RemoveHandler MainSpread.EditingControl.KeyDown, AddressOf MainSpread_KeyDown
     End Sub
 
     ''' <summary>
@@ -725,10 +722,9 @@ Friend Class SpreadsheetForm
             If SheetView.ActiveColumnIndex = 2 Or SheetView.ActiveColumnIndex = 3 Then
                 If Trim(SheetView.Cells(SheetView.ActiveRowIndex, SheetView.ActiveColumnIndex).Text) <> "" Then
                     ComboChanged = False
-                    Dim criticalSolder As Single = CSng(Val(SheetView.Cells(SheetView.ActiveRowIndex, 2).Text))
-                    Dim criticalSolderFace As Single = CSng(Val(SheetView.Cells(SheetView.ActiveRowIndex, 3).Text))
                     Dim nRazrashColor As Integer
-                    GridCalculator.CalculateCable(nRazrashColor, criticalSolder, criticalSolderFace, Trim(SheetView.Cells(SheetView.ActiveRowIndex, 1).Text),
+                    GridCalculator.CalculateCable(nRazrashColor, CSng(Val(SheetView.Cells(SheetView.ActiveRowIndex, 2).Text)),
+                    CSng(Val(SheetView.Cells(SheetView.ActiveRowIndex, 3).Text)), Trim(SheetView.Cells(SheetView.ActiveRowIndex, 1).Text),
                     AisRodFind, K05, K0495, ARazvertkaText, K15, K30, KG, criticalSolderBack, ARazm1,
                     ARazmVText, ARazm2, Aag_angleVaried)
                     For i = 0 To 4
@@ -755,7 +751,7 @@ Friend Class SpreadsheetForm
     Private Sub CollectFilteredRows()
         Dim isFiltered As Boolean
         Dim nColor As Integer
-        CheckMgr(isFiltered)
+        CheckFiltered(isFiltered)
         If isFiltered Then
             FilterApplied = True
         End If
@@ -812,7 +808,7 @@ Friend Class SpreadsheetForm
     ''' <summary>
     ''' Checks only columns 0 to 4, so a filter on any other column is not reported.
     ''' </summary>
-    Private Sub CheckMgr(ByRef isFiltered As Boolean)
+    Private Sub CheckFiltered(ByRef isFiltered As Boolean)
         If SheetView.RowFilter.IsFiltered(0) Then
             isFiltered = True
         ElseIf SheetView.RowFilter.IsFiltered(1) Then
@@ -828,10 +824,10 @@ Friend Class SpreadsheetForm
         End If
     End Sub
 
-    Private Sub F4_AutoFilteredColumn(sender As Object, e As AutoFilteredColumnEventArgs) Handles MainSpread.AutoFilteredColumn
+    Private Sub MainSpread_AutoFilteredColumn(sender As Object, e As AutoFilteredColumnEventArgs) Handles MainSpread.AutoFilteredColumn
         Dim indexMass() As Integer = Nothing
         If MainForm._debugMode Then
-            Call CheckMgr(_hasFilter)
+            Call CheckFiltered(_hasFilter)
             If _hasFilter Then
                 indexMass = SheetView.RowFilter.GetIntersectedFilteredInRows()
                 Dim IntNotFilter As ArrayList

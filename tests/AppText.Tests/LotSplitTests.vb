@@ -22,7 +22,7 @@ Public Class LotSplitTests
 		If onSections IsNot Nothing Then AddHandler f.Label5.TextChanged, onSections
 		f.Show()
 		Dim until As Date = Now.AddSeconds(10)
-		Do Until (f.IsFinished And Not GridCalculator.fg_buildModify) Or Now > until
+		Do Until (f.IsFinished And Not GridCalculator.JobRunning) Or Now > until
 			Application.DoEvents()
 		Loop
 		Return f
@@ -46,11 +46,11 @@ Public Class LotSplitTests
 
 	<Fact>
 	Sub MODerrStopsTheRun()
-		Dim f As MainForm4 = RunFit(Sub(s, e) If CType(s, Label).Text = "1" Then GridCalculator.MODerr = True)
+		Dim f As MainForm4 = RunFit(Sub(s, e) If CType(s, Label).Text = "1" Then GridCalculator.StopRequested = True)
 		Assert.Equal({0, 1, 0}, CType(Field(f, "fPNCnt"), Integer()).Skip(1))
 		Assert.Equal("1", f.Label5.Text)
-		Assert.False(GridCalculator.fg_buildModify)
-		GridCalculator.MODerr = False
+		Assert.False(GridCalculator.JobRunning)
+		GridCalculator.StopRequested = False
 		TestUi.CloseAll()
 	End Sub
 End Class

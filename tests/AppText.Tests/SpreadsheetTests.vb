@@ -60,13 +60,13 @@ Public Class SpreadsheetTests
 
 	<Fact>
 	Sub FailedWriteKeepsTheFormOpen()
-		' A folder in the table file's place makes the write fail, so cdc returns -1.
+		' A folder in the table file's place makes the write fail, so LastWriteResult returns -1.
 		IO.Directory.CreateDirectory(NewFolder() & StringTable.TextAt4392Len10())
 		Dim f As SpreadsheetForm = OpenEditor("C1", "N1", "2", "3", "4")
 		f.ThirdButton.PerformClick()
 		Assert.False(SpreadsheetForm._isBusy)
 		f.FirstButton.PerformClick()
-		Assert.Equal(-1, GridCalculator.cdc())
+		Assert.Equal(-1, GridCalculator.LastWriteResult())
 		Assert.True(f.Visible)
 		Assert.Null(TestUi.OpenForm(Of CleanupForm)())
 		' Closed afterwards, it still hands on to MainForm5.
