@@ -6,7 +6,7 @@ Partial Class MainForm3
     ''' </summary>
     Friend Shared _isClosing As Boolean
 
-    Private frm As MainForm
+    Private mainWindow As MainForm
     Private helpWindow As HelpForm
 
     Public Sub New()
@@ -64,11 +64,11 @@ Partial Class MainForm3
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         AppSettings.SelectedMenu = 1
         _isClosing = True
-        If frm Is Nothing OrElse frm.IsDisposed Then
-            frm = New MainForm
+        If mainWindow Is Nothing OrElse mainWindow.IsDisposed Then
+            mainWindow = New MainForm
         End If
 
-        frm.Show()
+        mainWindow.Show()
 
         Me.Close()
 
@@ -77,10 +77,10 @@ Partial Class MainForm3
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         AppSettings.SelectedMenu = 2
         _isClosing = True
-        If frm Is Nothing OrElse frm.IsDisposed Then
-            frm = New MainForm
+        If mainWindow Is Nothing OrElse mainWindow.IsDisposed Then
+            mainWindow = New MainForm
         End If
-        frm.Show()
+        mainWindow.Show()
 
         Me.Close()
     End Sub
@@ -88,10 +88,10 @@ Partial Class MainForm3
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         AppSettings.SelectedMenu = 3
         _isClosing = True
-        If frm Is Nothing OrElse frm.IsDisposed Then
-            frm = New MainForm
+        If mainWindow Is Nothing OrElse mainWindow.IsDisposed Then
+            mainWindow = New MainForm
         End If
-        frm.Show()
+        mainWindow.Show()
 
         Me.Close()
     End Sub

@@ -38,11 +38,11 @@ Friend Class SpreadEditorForm
     ''' </summary>
     Private Sub SpreadEditorForm_Load(ByVal sender As Object, ByVal e As System.EventArgs)
         ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip()
-        ContextMenuStrip1.Items.Add(CutMenuItem.Text, Nothing, AddressOf Contetx_Cut)
-        ContextMenuStrip1.Items.Add(CopyMenuItem.Text, Nothing, AddressOf Contetx_Copy)
-        ContextMenuStrip1.Items.Add(PasteMenuItem.Text, Nothing, AddressOf Contetx_Paste)
-        ContextMenuStrip1.Items.Add(InsertMenuItem.Text, Nothing, AddressOf Contetx_Insert)
-        ContextMenuStrip1.Items.Add(DeleteMenuItem.Text, Nothing, AddressOf Contetx_Delete)
+        ContextMenuStrip1.Items.Add(CutMenuItem.Text, Nothing, AddressOf Context_Cut)
+        ContextMenuStrip1.Items.Add(CopyMenuItem.Text, Nothing, AddressOf Context_Copy)
+        ContextMenuStrip1.Items.Add(PasteMenuItem.Text, Nothing, AddressOf Context_Paste)
+        ContextMenuStrip1.Items.Add(InsertMenuItem.Text, Nothing, AddressOf Context_Insert)
+        ContextMenuStrip1.Items.Add(DeleteMenuItem.Text, Nothing, AddressOf Context_Delete)
         AppSettings.RestoreForm(Me, CStr(StringTable.ReadText5474Length22()), CStr(StringTable.ReadText5208Length16()))
     End Sub
 
@@ -143,37 +143,38 @@ ReadDone:
         Me.Close()
     End Sub
     ''' <summary>
-    ''' Refills column 0 with each distinct measureData(1, *) value and blanks every other cell. BB
-    ''' uses index 1 to AA, and index 0 is unused.
+    ''' Refills column 0 with each distinct measureData(1, *) value and blanks every other cell.
+    ''' distinctValues uses index 1 to distinctCount, and index 0 is unused.
     ''' </summary>
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim jj As Integer
-        Dim BB(3, 0) As String
-        Dim AA As Integer
+        Dim distinctValues(3, 0) As String
+        Dim distinctCount As Integer
         Dim ii As Integer
         ''''''''''''''''''''''''''''' 행
-        AA = 0
+        distinctCount = 0
         W_Modify = True
         Call ReadMeasureInfo(0, measureData, Nothing)
 
-        ' Example: values X, Y, X give BB(1,1)=X, BB(1,2)=Y and AA=2, so rows 0 and 1 get X and Y.
+        ' Example: values X, Y, X give distinctValues(1,1)=X, distinctValues(1,2)=Y and
+        ' distinctCount=2, so rows 0 and 1 get X and Y.
         For ii = 0 To UBound(measureData, 2)
-            For jj = 1 To AA
-                If BB(1, jj) = measureData(1, ii) Then Exit For
+            For jj = 1 To distinctCount
+                If distinctValues(1, jj) = measureData(1, ii) Then Exit For
             Next jj
-            ' When the inner loop runs to the end without a match, jj ends at AA + 1.
-            If jj > AA Then
-                AA = AA + 1
-                ReDim Preserve BB(3, AA)
-                BB(1, AA) = measureData(1, ii)
+            ' When the inner loop runs to the end without a match, jj ends at distinctCount + 1.
+            If jj > distinctCount Then
+                distinctCount = distinctCount + 1
+                ReDim Preserve distinctValues(3, distinctCount)
+                distinctValues(1, distinctCount) = measureData(1, ii)
             End If
         Next ii
 
         ' Writes every row, 0 to Rows.Count - 1. Values past the last row are dropped.
         For ii = 1 To SheetView1.Rows.Count
             For jj = 0 To COL
-                If ii <= AA And jj = 0 Then
-                    SheetView1.Cells(ii - 1, jj).Text = BB(1, ii)
+                If ii <= distinctCount And jj = 0 Then
+                    SheetView1.Cells(ii - 1, jj).Text = distinctValues(1, ii)
                 Else
                     SheetView1.Cells(ii - 1, jj).Text = ""
                 End If
@@ -183,23 +184,23 @@ ReadDone:
 
 #Region "SPREAD 관련"
 
-    Private Sub Contetx_Cut(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Context_Cut(ByVal sender As System.Object, ByVal e As System.EventArgs)
         FpSpread1.ActiveSheet.ClipboardCut()
     End Sub
 
-    Private Sub Contetx_Copy(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Context_Copy(ByVal sender As System.Object, ByVal e As System.EventArgs)
         FpSpread1.ActiveSheet.ClipboardCopy()
     End Sub
 
-    Private Sub Contetx_Paste(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Context_Paste(ByVal sender As System.Object, ByVal e As System.EventArgs)
         FpSpread1.ActiveSheet.ClipboardPaste()
     End Sub
 
-    Private Sub Contetx_Insert(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Context_Insert(ByVal sender As System.Object, ByVal e As System.EventArgs)
         InsertSelectedRows(SheetView1)
     End Sub
 
-    Private Sub Contetx_Delete(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Context_Delete(ByVal sender As System.Object, ByVal e As System.EventArgs)
         RemoveSelectedRows(SheetView1)
     End Sub
 

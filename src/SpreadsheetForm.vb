@@ -12,8 +12,8 @@ Friend Class SpreadsheetForm
 
     Dim frmCleanup As CleanupForm
     Dim entryForm As MainForm5
-    Private isClick As Boolean
-    Dim isClick2 As Boolean
+    Private okSaved As Boolean
+    Dim cleanupOpened As Boolean
     ''' <summary>
     ''' Guard for LeaveCell: recolouring runs only while this is True.
     ''' </summary>
@@ -57,7 +57,7 @@ Friend Class SpreadsheetForm
     Dim MasterListNames() As String
     Dim MasterListCount As Integer
     Dim Fa3 As Integer
-    Dim frmComboBox As MainForm3
+    Dim frmMenu As MainForm3
     Dim frmMain As MainForm
     Dim debugSaved As Boolean
     ''' <summary>
@@ -104,12 +104,13 @@ Friend Class SpreadsheetForm
 
     ''' <summary>
     ''' Chooses which form to show as this one closes. No form is shown after FirstButton outside
-    ''' debug mode (isClick2). In debug mode it is MainForm3 or MainForm, depending on debugSaved. Otherwise
-    ''' it is MainForm5, reusing the existing instance unless it has been disposed.
+    ''' debug mode (cleanupOpened). In debug mode it is MainForm3 or MainForm, depending on
+    ''' debugSaved. Otherwise it is MainForm5, reusing the existing instance unless it has been
+    ''' disposed.
     ''' </summary>
     Private Sub SpreadsheetForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        If isClick = True Then
+        If okSaved = True Then
             If entryForm Is Nothing Then
                 entryForm = New MainForm5
             ElseIf entryForm.IsDisposed Then
@@ -117,12 +118,12 @@ Friend Class SpreadsheetForm
             End If
             entryForm.Show()
 
-        ElseIf isClick2 Then
+        ElseIf cleanupOpened Then
             Exit Sub
         ElseIf MainForm._debugMode = True Then 'для теста второй формы
             If debugSaved = True Then
-                frmComboBox = New MainForm3
-                frmComboBox.Show()
+                frmMenu = New MainForm3
+                frmMenu.Show()
             Else
                 frmMain = New MainForm
                 frmMain.Show()
@@ -209,17 +210,17 @@ Friend Class SpreadsheetForm
     End Sub
 
     ''' <summary>
-    ''' A result of -1 from LastWriteResult aborts and keeps this form open. isClick2 is set before
-    ''' Close, so FormClosing opens no other form.
+    ''' A result of -1 from LastWriteResult aborts and keeps this form open. cleanupOpened is set
+    ''' before Close, so FormClosing opens no other form.
     ''' </summary>
     Private Sub FirstButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FirstButton.Click 'записать в базу
-        Dim radky As Integer
+        Dim writeResult As Integer
         Dim frmLineup As MainForm4
         If MainForm._debugMode = True Then
             CollectFilteredRows()
             GridCalculator.FilterTableFileIO(1, Fa1, APODBOR, StringTable.TextAt13354Len8())
-            radky = GridCalculator.LastWriteResult()
-            If radky = -1 Then
+            writeResult = GridCalculator.LastWriteResult()
+            If writeResult = -1 Then
                 Exit Sub
             End If
             GridCalculator.FilterTableUpdate()
@@ -233,8 +234,8 @@ Friend Class SpreadsheetForm
                 CollectRows()
 
                 GridCalculator.TableFileIO(1, Fa1, APODBOR, StringTable.TextAt13354Len8())
-                radky = GridCalculator.LastWriteResult()
-                If radky = -1 Then
+                writeResult = GridCalculator.LastWriteResult()
+                If writeResult = -1 Then
                     Exit Sub
                 End If
                 ' DataChanged is never cleared here; it can only gain RowsChanged.
@@ -246,7 +247,7 @@ Friend Class SpreadsheetForm
                     frmCleanup = New CleanupForm
                 End If
                 frmCleanup.Show()
-                isClick2 = True
+                cleanupOpened = True
                 Me.Close()
             Else
                 Exit Sub
@@ -281,8 +282,8 @@ Friend Class SpreadsheetForm
                 GridCalculator.TableFileIO(1, Fa1, APODBOR, StringTable.TextAt13354Len8())
                 AppSettings.DataChanged = AppSettings.DataChanged Or RowsChanged
 
-                ' isClick makes FormClosing show MainForm5.
-                isClick = True
+                ' okSaved makes FormClosing show MainForm5.
+                okSaved = True
                 Me.Close()
             End If
         End If
@@ -296,13 +297,13 @@ Friend Class SpreadsheetForm
         ' rebuilds.
         CollectRows()
 
-        Dim radky As Integer
+        Dim writeResult As Integer
         Dim editorForm As MainForm6
 
         Call GridCalculator.TableFileIO(1, Fa1, APODBOR, StringTable.TextAt13354Len8())
-        radky = GridCalculator.LastWriteResult()
+        writeResult = GridCalculator.LastWriteResult()
         AppSettings.DataChanged = AppSettings.DataChanged Or RowsChanged
-        If radky = -1 Then
+        If writeResult = -1 Then
             System.Windows.Forms.Cursor.Current = Cursors.Default
             _isBusy = False
             Exit Sub
