@@ -159,10 +159,7 @@ Public Class EditorsTests
 	<Fact>
 	Sub MainForm6TableReadsBackInMainForm2()
 		NewFolder()
-		Dim f As MainForm6 = Open(Of MainForm6)()
-		For c As Integer = 0 To 3
-			f.SheetView.Cells(0, c).Text = {"C1", "N1", "5", "2"}(c)
-		Next
+		Dim f As MainForm6 = OpenMainForm6("C1", "N1", "5", "2")
 		f.Button2.PerformClick()
 		Dim g As MainForm2 = Open(Of MainForm2)()
 		Assert.Equal({"C1", "N1", "5", "2"}, {0, 1, 3, 5}.Select(Function(c) Trim(g.Sheet.Cells(0, c).Text)))
@@ -186,10 +183,7 @@ Public Class EditorsTests
 	<Fact>
 	Sub PrintTakesFourColumnsAndOneBlankRow()
 		NewFolder()
-		Dim f As MainForm6 = Open(Of MainForm6)()
-		For c As Integer = 0 To 3
-			f.SheetView.Cells(0, c).Text = {"C1", "N1", "5", "2"}(c)
-		Next
+		Dim f As MainForm6 = OpenMainForm6("C1", "N1", "5", "2")
 		TestUi.Answer(DialogResult.Cancel)
 		f.PrintToolStripMenuItem.PerformClick()
 		Assert.Equal(4, PrintPreviewForm._paperCode)
